@@ -1,0 +1,6 @@
+''' <summary>
+''' Help text comes from the form resources and is read-only.
+''' </summary>
+Public Class HilfeProgrammer
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class HouseControl
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrips As MenuStrip
+    Friend WithEvents linkhelp As LinkLabel
+    Friend WithEvents EinstellungenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Timer1 As Timer
+    Friend WithEvents NeustartToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents WerkseinstellungenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents VersionAuslesenToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents SliderZimmer As TrackBar
+    Friend WithEvents TürÖffnenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AlleLichterAusschaltenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RolladenRunterfahrenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SliderObjekt As TrackBar
+    Friend WithEvents SliderBrightness As TrackBar
+    Friend WithEvents prgLabel As Label
+    Friend WithEvents LabelHelligkeit As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents LabelZimmer As Label
+    Friend WithEvents LabelObjekt As Label
+    Friend WithEvents button_upORswitch As Button
+    Friend WithEvents button_down As Button
+    Friend WithEvents LinkLabel2 As LinkLabel
+    Friend WithEvents CheckBoxLDR As CheckBox
+    Friend WithEvents ErrorwarnungEntgegennehmenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PIRSchaltzeitenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PIR1StripMenue As ToolStripMenuItem
+    Friend WithEvents SchaltzeitSchreibenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PIR2StripMenue As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As ToolStripMenuItem
+    Friend WithEvents PIR3StripMenue As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As ToolStripMenuItem
+    Friend WithEvents PIR4StripMenue As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As ToolStripMenuItem
+    Friend WithEvents ZeigerFarbe As Label
+    Friend WithEvents Timer4 As Timer
+    Friend WithEvents Timer5 As Timer
+    Friend WithEvents LabelUP As Label
+    Friend WithEvents LabelDOWN As Label
+    Friend WithEvents CheckBoxTIME As CheckBox
+    Friend WithEvents TimeBoxUP As RichTextBox
+    Friend WithEvents TimeBoxDOWN As RichTextBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents CheckBoxALLTIME As CheckBox
+    Friend WithEvents CheckBoxLDRALL As CheckBox
+    Friend WithEvents CheckBoxcard As CheckBox
+    Friend WithEvents Timer7 As Timer
+    Friend WithEvents btn_setTime As Button
+    Friend WithEvents MechanischerGongAktiviertToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PIR1aktivieren As ToolStripMenuItem
+    Friend WithEvents PIR2aktivieren As ToolStripMenuItem
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class HouseControl
+    Inherits System.Windows.Forms.Form
+
+End Class

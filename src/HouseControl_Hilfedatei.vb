@@ -1,0 +1,22 @@
+Partial Public Class HouseControl_Hilfedatei
+    Private WithEvents RunningMode As Microsoft.Win32.SystemEvents
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub HouseControl_Hilfedatei_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    End Sub
+    ''' <summary>
+    ''' The system suspending pauses this form's layout, and waking resumes it. Each
+    ''' SuspendLayout needs exactly one matching ResumeLayout.
+    ''' </summary>
+    Private Sub PowerChanged(sender As Object, e As Microsoft.Win32.PowerModeChangedEventArgs) Handles RunningMode.PowerModeChanged
+        If e.Mode = Microsoft.Win32.PowerModes.Resume Then
+            Me.ResumeLayout()
+        ElseIf e.Mode = Microsoft.Win32.PowerModes.Suspend Then
+            Me.SuspendLayout()
+        End If
+    End Sub
+
+End Class

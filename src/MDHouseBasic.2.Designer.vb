@@ -1,0 +1,56 @@
+Partial Class MDHouseBasic
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents DateiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VersionAuslesenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WerkseinstellungToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TrackBar1 As System.Windows.Forms.TrackBar
+    Friend WithEvents POWER_1 As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Up As System.Windows.Forms.Button
+    Friend WithEvents Stopp As System.Windows.Forms.Button
+    Friend WithEvents Down As System.Windows.Forms.Button
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Public WithEvents TimerCalcRollTime As System.Windows.Forms.Timer
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents POWER_2 As System.Windows.Forms.Button
+    Friend WithEvents TrackBar2 As System.Windows.Forms.TrackBar
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents LabelChannel1 As System.Windows.Forms.Label
+    Friend WithEvents RollladeAktivierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DimmbarkeitAktivierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SchrankenmodusAktivierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ZeitsteuerungKanal1ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZeitsteuerungKanal2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BewHelligkeitssensorZeitsteuerungToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LampentypEinstellenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RollladenfahrzeitKonfigurierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NamenKonfigurierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NetzwerkregistrationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripComboBox1 As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents SendTrackBarValue1 As System.Windows.Forms.Timer
+    Friend WithEvents GetStates As System.Windows.Forms.Timer
+    Friend WithEvents CheckDeviceVersion_NOW As System.Windows.Forms.Timer
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents CheckDeviceVersion As System.Windows.Forms.Timer
+    Friend WithEvents SendTrackBarValue2 As System.Windows.Forms.Timer
+    Friend WithEvents DimmingKanal2AktivierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DebugModeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WLAN_DEVICES As ComboBox
+    Friend WithEvents HumidyLabel As Label
+    Friend WithEvents TempLabel As Label
+    Friend WithEvents ToolStripComboBox2 As ToolStripComboBox
+    Friend WithEvents ProzentDrive As ToolStripComboBox
+    Friend WithEvents GerätAusListeLöschenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GerätInListeAufnehmenToolStripMenuItem As ToolStripMenuItem
+End Class

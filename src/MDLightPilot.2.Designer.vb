@@ -1,0 +1,51 @@
+Partial Class MDLightPilot
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As Label
+    Friend WithEvents btniceblau As Button
+    Friend WithEvents btnveilch As Button
+    Friend WithEvents btnweiss As Button
+    Friend WithEvents btnlila As Button
+    Friend WithEvents btncyan As Button
+    Friend WithEvents btngelb As Button
+    Friend WithEvents btnrose As Button
+    Friend WithEvents btngrun As Button
+    Friend WithEvents btnsmartgrun As Button
+    Friend WithEvents btnlimette As Button
+    Friend WithEvents btnwarmweiss As Button
+    Friend WithEvents btnlighblau As Button
+    Friend WithEvents btnorange As Button
+    Friend WithEvents btnblutorage As Button
+    Friend WithEvents btnblau As Button
+    Friend WithEvents btnrot As Button
+    Friend WithEvents LinkLabel1 As LinkLabel
+    Friend WithEvents LinkLabel2 As LinkLabel
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents TrennenVerbinden As ToolStripMenuItem
+    Friend WithEvents DateiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SmoothModeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GerätAusschaltenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SensorikEinToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SmoothZeitErhöhenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents VersionAuslesenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents WerkseinstellungToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LinkLabel4 As LinkLabel
+    Friend WithEvents SmoothFarbeÜberspringenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FadeModusToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FadeZeitEinstellenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FadeZeitVerringernToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Label2 As Label
+    Friend WithEvents SliderBrighness As TrackBar
+    Friend WithEvents GetDevices As Timer
+    Friend WithEvents Bonus1 As Button
+    Friend WithEvents Bonus2 As Button
+    Friend WithEvents Bonus3 As Button
+    Friend WithEvents FarbauswahlAktivierenToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Bonusfarbe1SpeichernToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Bonusfarbe2SpeichernToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Bonusfarbe3SpeichernToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ColorMirroring As Timer
+    Friend WithEvents ZeigerFarbe As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents PictureBox1 As PictureBox
+End Class
