@@ -54,10 +54,8 @@ Partial Public Class MDHouseBasic
     ''' </summary>
     Private WithEvents RunningMode As SystemEvents
 
-    Private TrackBarValue2 As Integer
 
 
-    Private CalcedDriveTime As Integer
 
     ''' <summary>
     ''' These four flags are independent Booleans, and nothing in these declarations makes them
@@ -113,7 +111,6 @@ Partial Public Class MDHouseBasic
 
     Private ReceiveSwitch As Integer
 
-    Private getIpCnt As Integer
     Private GetIPNowOver As Boolean
     Private NewDeviceSelected As Boolean
     Private IPisWrong As Boolean

@@ -6,7 +6,6 @@ Partial Public Class MDUpdater
     Inherits System.Windows.Forms.Form
 
 
-    Private Const key_enctrypt = "YOUR_FIRMWARE_KEY" 'attention the must be equal here and at the PIC!
     '##########################################################
     '##########################################################
     '################################################################

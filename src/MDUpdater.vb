@@ -81,7 +81,6 @@ Partial Public Class MDUpdater
     ''' </summary>
     Dim ep As New IPEndPoint(IPAddress.Any, 0)
 
-    Const key_enctrypt As String = "ENCRYPTION_KEY_PLACEHOLDER"
     Dim RefreshCounter As Integer = 0
     Dim CheckConnectionWlanCounter As Byte = 0
 
@@ -119,7 +118,6 @@ Partial Public Class MDUpdater
     ''' <summary>
     ''' ASCII carriage return and line feed codes, and LE has the same value as LF.
     ''' </summary>
-    Public Const CR = 13
     Public Const LF = 10
     Public Const LE As Integer = 10
     Public Const HEXLINEERROR As Integer = 1
@@ -254,29 +252,8 @@ Partial Public Class MDUpdater
 
     Dim BasicVersion As Integer = 0
 
-    ''' <summary>
-    ''' Fields follow the RIFF/WAVE header order, and each is held as a 32-bit Integer.
-    ''' </summary>
-    Public Structure Header
-        Dim ChunkID As Integer
-        Dim ChunkSize As Integer
-        Dim SubChunkID As Integer
-        Dim SubChunkSize As Integer
-    End Structure
     Public FileHeader As Header
-
-    Public Structure FormatSubChunk
-        Dim AudioFromat As Integer
-        Dim NumChannels As Integer
-        Dim SampleRate As Integer
-        Dim SampleDepth As Integer
-    End Structure
     Public FileFormatSubChunk As FormatSubChunk
-
-    Public Structure DataSubChunk
-        Dim NumberOfDataBytes As Integer
-        Dim BytesPerSample As Integer
-    End Structure
     Public FileDataSubChunk As DataSubChunk
 
     ''' <summary>

@@ -379,6 +379,102 @@ Namespace My
                 Me("SpeedSteps") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("192.168.4.232")>  _
+        Public Property IP_HouseControl() As String
+            Get
+                Return CType(Me("IP_HouseControl"),String)
+            End Get
+            Set
+                Me("IP_HouseControl") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("192.168.4.1")>  _
+        Public Property IP_smartlight() As String
+            Get
+                Return CType(Me("IP_smartlight"),String)
+            End Get
+            Set
+                Me("IP_smartlight") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("192.168.4.1")>  _
+        Public Property IP_aerolightPro() As String
+            Get
+                Return CType(Me("IP_aerolightPro"),String)
+            End Get
+            Set
+                Me("IP_aerolightPro") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("192.168.4.1")>  _
+        Public Property IP_aerolight() As String
+            Get
+                Return CType(Me("IP_aerolight"),String)
+            End Get
+            Set
+                Me("IP_aerolight") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("192.168.4.1")>  _
+        Public Property IP_LaserLight() As String
+            Get
+                Return CType(Me("IP_LaserLight"),String)
+            End Get
+            Set
+                Me("IP_LaserLight") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("224.0.0.1")>  _
+        Public Property IP_Multicast() As String
+            Get
+                Return CType(Me("IP_Multicast"),String)
+            End Get
+            Set
+                Me("IP_Multicast") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("www.google.de")>  _
+        Public Property IP_PingCheck() As String
+            Get
+                Return CType(Me("IP_PingCheck"),String)
+            End Get
+            Set
+                Me("IP_PingCheck") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://vendor.example/firmware/")>  _
+        Public Property FirmwareDownload() As String
+            Get
+                Return CType(Me("FirmwareDownload"),String)
+            End Get
+            Set
+                Me("FirmwareDownload") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

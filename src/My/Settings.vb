@@ -1,0 +1,16 @@
+Namespace My
+
+    ''' <summary>
+    ''' Eine Umgebungsvariable ZALRIVIK_&lt;Name&gt; ersetzt die gespeicherte Einstellung, so kann ein
+    ''' Lauf z.B. die Geräteadressen auf 127.0.0.1 richten (ZALRIVIK_IP_Multicast=127.0.0.1).
+    ''' </summary>
+    Partial Friend NotInheritable Class MySettings
+
+        Private Sub MySettings_SettingsLoaded(sender As Object, e As Global.System.Configuration.SettingsLoadedEventArgs) Handles Me.SettingsLoaded
+            For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
+                Dim v As String = Environment.GetEnvironmentVariable("ZALRIVIK_" & p.Name)
+                If v IsNot Nothing Then Me(p.Name) = Convert.ChangeType(v, p.PropertyType)
+            Next
+        End Sub
+    End Class
+End Namespace
