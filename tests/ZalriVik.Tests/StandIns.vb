@@ -8,8 +8,8 @@ Imports System.Threading
 Public NotInheritable Class StandIn
     Implements IDisposable
 
-    ''' <summary>Folder of the pty links; the program's port listing reads it (ZALRIVIK_SERIAL_BY_ID).</summary>
-    Public Shared ReadOnly SerialFolder As String = "/tmp/zalrivik-by-id"
+    ''' <summary>Folder of the pty links, one per test run; the program's port listing reads it (ZALRIVIK_SERIAL_BY_ID).</summary>
+    Public Shared ReadOnly SerialFolder As String = "/tmp/zalrivik-by-id-" & Process.GetCurrentProcess().Id
 
     Public Shared ReadOnly DevicesExe As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "Devices", "bin", "Debug", "net48", "Devices.exe"))
 
