@@ -1,7 +1,7 @@
 Imports System.Threading
 
 ''' <summary>
-''' Answers the modal message box (MsgBox) that the program shows next, as a user would click it.
+''' Drives the program as a user would: answers its message boxes, lets its timers run.
 ''' </summary>
 Public Module Dialogs
 
@@ -23,5 +23,16 @@ Public Module Dialogs
         Finally
             clicker.Stop()
         End Try
+    End Function
+
+    ''' <summary>Lets the program's timers and events run until condition holds; False after the time.</summary>
+    Public Function WaitFor(condition As Func(Of Boolean), Optional seconds As Double = 10) As Boolean
+        Dim until = DateTime.Now.AddSeconds(seconds)
+        Do
+            Application.DoEvents()
+            If condition() Then Return True
+            Thread.Sleep(10)
+        Loop While DateTime.Now < until
+        Return False
     End Function
 End Module
