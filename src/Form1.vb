@@ -42,6 +42,7 @@ Public Class Form1
     Public Version_aerolight As Integer = 100
     Public Version_LaserLight As Integer = 100
     Public Version_HouseControl As Integer = 100
+    Public Version_HouseBasic As Integer = 100
 
     'Desktop, endet mit dem Trennzeichen
     Public Speicherort_Desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory, Environment.SpecialFolderOption.Create) & Path.DirectorySeparatorChar

@@ -9,7 +9,8 @@ Namespace My
         Private Sub MySettings_SettingsLoaded(sender As Object, e As Global.System.Configuration.SettingsLoadedEventArgs) Handles Me.SettingsLoaded
             For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
                 Dim v As String = Environment.GetEnvironmentVariable("ZALRIVIK_" & p.Name)
-                If v IsNot Nothing Then Me(p.Name) = Convert.ChangeType(v, p.PropertyType)
+                ' Mono speichert einen nie gelesenen Standardwert als leer: jeder Wert wird einmal gelesen.
+                If v IsNot Nothing Then Me(p.Name) = Convert.ChangeType(v, p.PropertyType) Else Me(p.Name) = Me(p.Name)
             Next
         End Sub
     End Class
