@@ -95,7 +95,7 @@ Partial Public Class MDUpdater
         End If
         Return rcvString
     End Function
-    Private Sub Timer7_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer7_Tick(sender As Object, e As EventArgs) Handles Timer7.Tick
         ' Polls only while the serial port is closed and IsmXionZ21WLAN holds; the result is left
         ' in rcvString.
         If Not SerialPort1.IsOpen And IsmXionZ21WLAN() Then ' MODZE OR MODZ    
@@ -495,15 +495,15 @@ Partial Public Class MDUpdater
             If method = False Then          '  TIME OUT
                 If BootloaderWithOtherPort = True And BootPortUsageNow = True Then
                     If isHouseBsaic() = True Then
-                        Form1.udpClient.Connect("224.0.0.1", 3020)
+                        Form1.udpClient.Connect(My.Settings.IP_Multicast, 3020)
                     Else
-                        Form1.udpClient.Connect("224.0.0.1", 4030)
+                        Form1.udpClient.Connect(My.Settings.IP_Multicast, 4030)
                     End If
                 Else
                     If isHouseBsaic() = True Then
-                        Form1.udpClient.Connect("224.0.0.1", 3030)
+                        Form1.udpClient.Connect(My.Settings.IP_Multicast, 3030)
                     Else
-                        Form1.udpClient.Connect("224.0.0.1", 4040)
+                        Form1.udpClient.Connect(My.Settings.IP_Multicast, 4040)
                     End If
                 End If
             Else

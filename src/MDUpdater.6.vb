@@ -181,6 +181,7 @@ Partial Public Class MDUpdater
         BringToFront()
         Activate()
         Timer2.Interval = 5
+        IP_TEXTBOX.Text = My.Settings.IP_30Z
         PingAsyncDevice(CheckConnectionWlanCounter)
         CounterReadWlan = 5
         buffer = 0

@@ -413,14 +413,14 @@ Partial Public Class MDUpdater
             SuspendLayout()
         End If
     End Sub
-    Private Sub TimerDataReceived_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerDataReceived_Tick(sender As Object, e As EventArgs) Handles TimerDataReceived.Tick
         SendDataFunction(True)
     End Sub
-    Private Sub TimerSendData_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerSendData_Tick(sender As Object, e As EventArgs) Handles TimerSendData.Tick
         ReceiveDataFunction(True)
     End Sub
 
-    Private Sub TimerErrorOccoured_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerErrorOccoured_Tick(sender As Object, e As EventArgs) Handles TimerErrorOccoured.Tick
         ' Stopped first so the timeout is reported only once per start; the interval is capped at
         ' 30 s for the next start.
         TimerErrorOccoured.Stop()
@@ -453,7 +453,7 @@ Partial Public Class MDUpdater
 
     End Sub
 
-    Private Sub Timer3_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles TimerUDPTimeOut.Tick
         ' One-shot: stops itself, then marks that the UDP reply did not arrive in time.
         TimerUDPTimeOut.Stop()
         isNotReceivedUDPTimeout = True
