@@ -172,24 +172,24 @@ Partial Public Class MDUpdater
                         ' "g+" is awaited. On a match IntelJumper is set to 850, which equals
                         ' &H352, so the completion block below runs in this same call.
                         If IntelJumper = &H226 And (SerialPort1.IsOpen Or ifWLAN_UPDATED()) Then
-                            If SerialPort1.IsOpen Then receiveRead = SerialPort1.ReadExisting()
+                            If SerialPort1.IsOpen Then receiveRead = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                             statePrg = 5
                             If ifWLAN_UPDATED() Then
                                 If RealWLAN_UPDATE = False Then
                                     SendLikeWLAN_STRING(vbLf, 9, False)
                                     Threading.Thread.Sleep(2)
-                                    receiveRead = SerialPort1.ReadExisting().ToString()
+                                    receiveRead = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString()
                                 End If
                                 Threading.Thread.Sleep(10)
                                 SendLikeWLAN_STRING("g", 9, True)
                             Else
                                 SerialPort1.Write(vbLf)
                                 Threading.Thread.Sleep(50)
-                                receiveRead = SerialPort1.ReadExisting().ToString()
+                                receiveRead = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString()
                                 Threading.Thread.Sleep(10)
                                 SerialPort1.Write("g")
                                 SerialPort1.Write(vbLf)
-                                receiveRead = SerialPort1.ReadExisting()
+                                receiveRead = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                             End If
                             Threading.Thread.Sleep(10)
                             Try
@@ -234,7 +234,7 @@ Partial Public Class MDUpdater
                             Else
                                 Me.Refresh()
                                 If RealWLAN_UPDATE = False Then
-                                    receiveRead = SerialPort1.ReadExisting()
+                                    receiveRead = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                                     receiveRead = 0
                                 End If
                                 receiveData = 0
@@ -360,7 +360,7 @@ Partial Public Class MDUpdater
                                                             SerialPort1.Open()
                                                         End If
 
-                                                    ElseIf InStr(1, COM_BOX.Text, "MD Programmer (COM") > 0 Or InStr(1, receiveData, "DTB (COM") > 0 Then
+                                                    ElseIf InStr(1, COM_BOX.Text, "MD Programmer (COM") > 0 Or InStr(1, COM_BOX.Text, "DTB (COM") > 0 Then
                                                         Threading.Thread.Sleep(200)
                                                         SerialPort1.Close()
                                                         SerialPort1.BaudRate = 57600
@@ -384,7 +384,7 @@ Partial Public Class MDUpdater
                                             If ifWLAN_UPDATED() Then
                                                 receiveData = receiveData & GetLikeWLAN_DATA(Switch_USB_WLAN_RECEIVE().ToString)
                                             Else
-                                                receiveData = receiveData & SerialPort1.ReadExisting().ToString()
+                                                receiveData = receiveData & If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString()
                                             End If
                                             If InStr(1, receiveData, ConDevice) > 0 Or InStr(1, receiveData, ConDeviceHalf) > 0 Then
                                                 startProgramm = 10
@@ -452,6 +452,7 @@ nexti:
             End If
         End If
 exi:
+        If ErrorOcoured = True Then myLoopError = True
         ' Every failure path jumps here. ResetFormToBegin runs only when ErrorOcoured was set, so
         ' a plain return after a sent line keeps the transfer state.
         If ErrorOcoured = True Then

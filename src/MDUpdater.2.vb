@@ -88,7 +88,7 @@ Partial Public Class MDUpdater
                         ' The last record is handled differently: after its G, a second line must
                         ' report FINISHED_FLASH, and anything else sets WriteByte to 6.
                         If IntelLineHEX(IntelJumper) <> END_RECORD Then
-                            If InStr(1, ReadedData, "ERROR_CHECKSUM") > 0 Then
+                            If InStr(1, ucHandShake, "ERROR_CHECKSUM") > 0 Then
                                 NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Übertragungsfehler! Bitte erneut versuchen!", ToolTipIcon.Error)
                                 ' Only device types for which ismXionORprg_Type is true get the
                                 ' "-" line before the failure is reported.
@@ -109,7 +109,7 @@ Partial Public Class MDUpdater
                                 End If
                             End If
                         Else
-                            If InStr(1, ReadedData, "ERROR_CHECKSUM") > 0 Then
+                            If InStr(1, ucHandShake, "ERROR_CHECKSUM") > 0 Then
                                 NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Übertragungsfehler! Bitte erneut versuchen!", ToolTipIcon.Error)
                                 If ismXionORprg_Type() Then
                                     SerialPort1.Write("-")
@@ -221,7 +221,7 @@ Partial Public Class MDUpdater
                     ucHandShake = SerialPort1.ReadLine().ToString()
                     If ucHandShake <> "" Then
                         If IntelLineEEP(IntelJumper) <> END_RECORD Then
-                            If InStr(1, ReadedData, "ERROR_CHECKSUM") > 0 Then
+                            If InStr(1, ucHandShake, "ERROR_CHECKSUM") > 0 Then
                                 NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Übertragungsfehler! Bitte erneut versuchen!", ToolTipIcon.Error)
                                 If ismXionORprg_Type() Then
                                     SerialPort1.Write("-")
@@ -240,7 +240,7 @@ Partial Public Class MDUpdater
                                 End If
                             End If
                         Else
-                            If InStr(1, ReadedData, "ERROR_CHECKSUM") > 0 Then
+                            If InStr(1, ucHandShake, "ERROR_CHECKSUM") > 0 Then
                                 NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Übertragungsfehler! Bitte erneut versuchen!", ToolTipIcon.Error)
                                 If ismXionORprg_Type() Then
                                     SerialPort1.Write("-")
@@ -386,7 +386,7 @@ Partial Public Class MDUpdater
                                         If SerialPort1.IsOpen Then
                                             ' Bytes still buffered are read off so they do not mix
                                             ' with the reply to "pe".
-                                            ErrorTimeOutStart = SerialPort1.ReadExisting()
+                                            ErrorTimeOutStart = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                                         End If
 
                                         startProgramm = 0
@@ -397,7 +397,7 @@ Partial Public Class MDUpdater
                                         End If
                                         If SerialPort1.IsOpen Then
                                             Threading.Thread.Sleep(2)
-                                            ErrorTimeOutStart = SerialPort1.ReadExisting().ToString
+                                            ErrorTimeOutStart = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString
                                         End If
                                         Threading.Thread.Sleep(10)
                                         If ifWLAN_UPDATED() Then

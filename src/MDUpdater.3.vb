@@ -458,7 +458,7 @@ Partial Public Class MDUpdater
         SoundConversion = False
 
         Form1.EXT_UPDATE_START = 0
-        Form1.COM_PORT_UPDATE = 0
+        Form1.COM_PORT_UPDATE = ""
         Form1.HouseControlTyp = 0
         Timer2.Start()
         Rows = 2

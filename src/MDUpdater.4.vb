@@ -212,7 +212,7 @@ Partial Public Class MDUpdater
                         Do
                             SerialPort1.Write(SendString)
                             Thread.Sleep(20)
-                            SerialInput = SerialPort1.ReadExisting
+                            SerialInput = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                             If InStr(1, SerialInput, "MDTERM") > 0 Then
                                 Exit Do
                             End If
@@ -236,7 +236,7 @@ Partial Public Class MDUpdater
                     Do
                         SerialPort1.Write(SendString)
                         Thread.Sleep(20)
-                        SerialInput = SerialPort1.ReadExisting
+                        SerialInput = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                         If InStr(1, SerialInput, "MDTERM") > 0 Then
                             Exit Do
                         End If
@@ -252,16 +252,15 @@ Partial Public Class MDUpdater
             End If
 
             Thread.Sleep(350)
-            ' 57600 is the default for this branch. EEpromMatix is checked after DMSA, so a name
-            ' containing both ends at 38400.
             SerialPort1.BaudRate = 57600
-            If InStr(1, COM_BOX.Text, "DMSA") > 0 Then
-                SerialPort1.BaudRate = 115200
-            End If
-            If InStr(1, COM_BOX.Text, "EEpromMatix") > 0 Then
-                SerialPort1.BaudRate = 38400
-            End If
         Else
+            SerialPort1.BaudRate = 38400
+        End If
+        ' EEpromMatix is checked after DMSA, so a name containing both ends at 38400.
+        If InStr(1, COM_BOX.Text, "DMSA") > 0 Then
+            SerialPort1.BaudRate = 115200
+        End If
+        If InStr(1, COM_BOX.Text, "EEpromMatix") > 0 Then
             SerialPort1.BaudRate = 38400
         End If
         Exit Sub
@@ -373,7 +372,7 @@ Partial Public Class MDUpdater
                 ' Buffered input is read and discarded so that the "g+" check below only sees the
                 ' reply to this restart.
                 If SerialPort1.IsOpen = True Then
-                    Dim SerialReadid As String = SerialPort1.ReadExisting
+                    Dim SerialReadid As String = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                 End If
 
 
@@ -416,7 +415,7 @@ Partial Public Class MDUpdater
                                 SerialInput = SerialInput & "g+"
                             End If
                         Else
-                            SerialInput = SerialPort1.ReadExisting.ToString
+                            SerialInput = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString
                         End If
 
                         If InStr(1, SerialInput, "g+") > 0 Then

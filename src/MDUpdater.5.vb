@@ -255,7 +255,7 @@ Partial Public Class MDUpdater
         IntelJumper = 0
         Progress_HEX.Value = 0 'Starting with 0 entry
         Progress_HEX.Maximum = IntelLineMax
-        ReadedData = SerialPort1.ReadExisting().ToString  'read COM data if some is laying around (For garleVex Clones)
+        ReadedData = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString  'read COM data if some is laying around (For garleVex Clones)
         ok = 0
         accept_dcc_update = False
         If garleVexDeviceTypeIsDCC Then
@@ -287,7 +287,7 @@ Partial Public Class MDUpdater
                     Do
                         SerialPort1.Write(garlevex_start_sequence)
                         Thread.Sleep(20)
-                        outpost = SerialPort1.ReadExisting()
+                        outpost = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                         If InStr(1, outpost, "MDTERM", CompareMethod.Binary) > 0 Then
                             Exit Do
                         Else
@@ -510,7 +510,7 @@ Partial Public Class MDUpdater
                             Exit While
 
                         End If
-                    ElseIf InStr(1, ucHandShake, "H.->G", CompareMethod.Binary) > 0 Or InStr(1, ucHandShake, "H.*->G", CompareMethod.Binary) > 0 Then
+                    ElseIf InStr(1, rcvString, "H.->G", CompareMethod.Binary) > 0 Or InStr(1, rcvString, "H.*->G", CompareMethod.Binary) > 0 Then
                         NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Firmware könnte fehlerhaft sein. Bitte erneut versuchen", ToolTipIcon.Error)
                         ErrorOcoured = True
                         Exit While

@@ -159,7 +159,7 @@ Partial Public Class MDUpdater
         End If
         RestartOldFirmware()
         DeinitializeGetUDP()
-        GetComs.Abort()
+        GetComs?.Abort()
         NotifyIcon1.Visible = False
         labelState.BackColor = Color.WhiteSmoke
         labelState.Text = ""

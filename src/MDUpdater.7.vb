@@ -21,7 +21,7 @@ Partial Public Class MDUpdater
 
         RestartOldFirmware()
         ResetFormToBegin()
-        GetComs.Abort()
+        GetComs?.Abort()
         NotifyIcon1.Visible = False
         labelState.BackColor = Color.WhiteSmoke
         labelState.Text = ""
@@ -258,7 +258,7 @@ Partial Public Class MDUpdater
                 If SerialPort1.IsOpen Or ifWLAN_UPDATED() Then
                     Dim dataBuffer4 As String
                     If SerialPort1.IsOpen Then
-                        dataBuffer4 = SerialPort1.ReadExisting().ToString() '// EmptyRecBuffer function replacement for6 .net
+                        dataBuffer4 = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString() '// EmptyRecBuffer function replacement for6 .net
                         dataBuffer4 = 0
                     End If
                     ok = 0
@@ -304,11 +304,11 @@ Partial Public Class MDUpdater
                     startProgramm = 0
                     If SerialPort1.IsOpen Then
                         Dim dataBuffer3 As String
-                        dataBuffer3 = SerialPort1.ReadExisting() '///array empty in 1 position when reading from sBuf
+                        dataBuffer3 = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "") '///array empty in 1 position when reading from sBuf
                         dataBuffer3 = 0
                         SerialPort1.Write(ChrW(10))
                         System.Threading.Thread.Sleep(10)
-                        dataBuffer3 = SerialPort1.ReadExisting().ToString()
+                        dataBuffer3 = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString()
                     End If
 
                     System.Threading.Thread.Sleep(RefreshTimerIntervall)
@@ -327,7 +327,7 @@ Partial Public Class MDUpdater
                             If ifWLAN_UPDATED() Then
                                 dataBuffer5 = GetLikeWLAN_DATA(Switch_USB_WLAN_RECEIVE().ToString())
                             Else
-                                dataBuffer5 = SerialPort1.ReadExisting().ToString()
+                                dataBuffer5 = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString()
                             End If
 
                             If InStr(1, dataBuffer5, "B+G") > 0 And InStr(1, SetBaseCardorDisplayPRG, "B") > 0 Then
@@ -414,6 +414,7 @@ Partial Public Class MDUpdater
                             HEXpercent.Visible = True
                             UpdateFinished = False
                             ErrorOcoured = False
+                            myLoopError = False
                             HEXpercent.Text = "0%"
                             startProgramm += 1
                             GlobalAktivPrg = 1
@@ -434,7 +435,7 @@ Partial Public Class MDUpdater
                                 SerialPort1.ReadTimeout = 5500
                                 System.Threading.Thread.Sleep(200)
                                 Dim dataBuffer6 As String
-                                dataBuffer6 = SerialPort1.ReadExisting()
+                                dataBuffer6 = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                             End If
 
                             If garleVexZ21WLANUPDATE Then
@@ -444,8 +445,8 @@ Partial Public Class MDUpdater
                                 Dim FirstScan As Boolean = True
                                 TimerSendData.Stop()
                                 TimerDataReceived.Stop()
-                                While Not ErrorOcoured And Not UpdateFinished
-                                    If Not ErrorOcoured And Not UpdateFinished Then
+                                While Not myLoopError And Not UpdateFinished
+                                    If Not myLoopError And Not UpdateFinished Then
                                         ReceiveDataFunction(False)
                                         SendDataFunction(False)
                                     End If
