@@ -35,7 +35,7 @@ Partial Public Class MDLightPilot
         Try
 
             If _udp = False Then
-                Form1.udpClient.Connect("224.0.0.1", 4040)
+                Form1.udpClient.Connect(My.Settings.IP_Multicast, 4040)
             Else
                 tcpClient = New System.Net.Sockets.TcpClient()
                 tcpClient.Connect(Form1.IP_TO_CONNECT, 2020)
