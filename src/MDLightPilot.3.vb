@@ -112,13 +112,13 @@ Partial Public Class MDLightPilot
                 Try
                     _readMessage = SerialPort1.ReadLine.ToString
                     If _readMessage <> "" Then
-                        Dim data As String = SerialPort1.ReadExisting.ToString ' DO not delete it!!!! --> prevent next thread case! -> bottleneck
+                        Dim data As String = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting.ToString, "") ' DO not delete it!!!! --> prevent next thread case! -> bottleneck
                     End If
                 Catch ex As Exception
                     Return "ERROR"
                 End Try
 
-                Dim data_large As String = SerialPort1.ReadExisting.ToString ' DO not delete it!!!! --> prevent next thread case! -> bottleneck
+                Dim data_large As String = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting.ToString, "") ' DO not delete it!!!! --> prevent next thread case! -> bottleneck
 
             End If
 
@@ -154,9 +154,8 @@ Partial Public Class MDLightPilot
                     End If
                 End If
             Next
-        Else
-            Return "-"
         End If
+        Return "-"
     End Function
 
     Public Function IsDeviceAliveTCP_IP() As Boolean

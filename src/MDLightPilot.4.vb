@@ -202,7 +202,7 @@ Partial Public Class MDLightPilot
     ''' <summary>
     ''' Polls the device with "Z" and updates menus and controls from the reply. Runs only when
     ''' a device is reachable and colour mirroring is off. A read that throws or returns an
-    ''' empty string skips the whole update.
+    ''' empty string or "ERROR" skips the whole update.
     ''' </summary>
     Sub SetValuesFromDevice()
         If CheckIfDeviceIsExisting() And Not ColorMirroring.Enabled Then
@@ -212,7 +212,7 @@ Partial Public Class MDLightPilot
             Threading.Thread.Sleep(5)
             Try
                 myvalue = GetLikeWLAN_DATA()
-                If (myvalue <> "") Then
+                If (myvalue <> "" And myvalue <> "ERROR") Then
                     test = True
                 End If
             Catch ex As Exception

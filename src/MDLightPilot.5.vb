@@ -52,7 +52,7 @@ Partial Public Class MDLightPilot
         ElseIf Character = "g" Then
             GetCharacterColor = "smartgrün"
         ElseIf Character = "h" Then
-            GetCharacterColor = "eisblauh"
+            GetCharacterColor = "eisblau"
         ElseIf Character = "n" Then
             GetCharacterColor = "limogelb"
         ElseIf Character = "o" Then
@@ -558,7 +558,7 @@ Partial Public Class MDLightPilot
                     notifyIcon1.ShowBalloonTip(1500, "LightPilot", "Gerät nicht erreichbar. Gerätesuche gestartet.", ToolTipIcon.Warning)
                     SearchNewIp = True
                     NewDeviceSelected = False
-                    SearchDevicesNow = False
+                    SearchDevicesNow = True
                     GotIpCorrect = False
 
                     CheckDeviceVersion_NOW.Stop()

@@ -1,0 +1,255 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports ZalriVik
+
+''' <summary>
+''' MDLightPilot, wie Form1 es öffnet, gegen den Licht-Stand-in (stubs/Devices/LightMode.vb) auf
+''' 127.0.0.3: Suche, Farben, Kanäle, Helligkeit, Modi, Zeitphasen, Version und Update, USB.
+''' </summary>
+Public Class MDLightPilotTests
+    Const Light As String = "127.0.0.3"
+
+    Private Shared ReadOnly Property Lp As MDLightPilot
+        Get
+            Return ZalriVik.My.MyProject.Forms.MDLightPilot
+        End Get
+    End Property
+
+    ''' <summary>Settings the form reads; the device file holds exactly these lines (Nothing: no file).</summary>
+    Private Shared Sub Prepare(ParamArray deviceLines As String())
+        ZalriVik.My.Settings.IP_Multicast = Light
+        ZalriVik.My.Settings.DeviceLightPilot = "aerolightPro (unbenannt)"
+        ZalriVik.My.Settings.ChannelsLightPilot = 255
+        ZalriVik.My.Settings.LightPilotCOM = "Bitte wählen"
+        Dim path = Lp.pathLP_DEVICES
+        If File.Exists(path) Then File.Delete(path)
+        If deviceLines IsNot Nothing Then File.WriteAllLines(path, deviceLines)
+    End Sub
+
+    Private Shared Sub Open()
+        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDLightPilot")
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Closes the form as the user does (which closes Form1), the hub starts at Form1 again.</summary>
+    Private Shared Sub CloseAll()
+        Lp.Close()
+        Application.DoEvents()
+        ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
+    End Sub
+
+    ''' <summary>The light's own status reply ("Z"), as its fields.</summary>
+    Private Shared Function LightState() As String()
+        Using c As New TcpClient(Light, 2020)
+            Dim s = c.GetStream()
+            Dim w As New StreamWriter(s) With {.AutoFlush = True}
+            w.WriteLine("Z")
+            Return New StreamReader(s).ReadLine().Split(","c)
+        End Using
+    End Function
+
+    ''' <summary>A found device's line gets its IP; the file is made from the default list when missing.</summary>
+    <Fact>
+    Public Sub MissingDeviceFileIsCreatedAndTheSearchFindsTheLight()
+        Prepare(Nothing)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Assert.True(File.Exists(Lp.pathLP_DEVICES))
+                Assert.Contains("smartlight (unbenannt) Sound|-", File.ReadAllLines(Lp.pathLP_DEVICES))
+                Assert.True(Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.Form1.IP_TO_CONNECT = Light, 5))
+                Assert.Contains("aerolightPro (unbenannt)|" & Light, File.ReadAllLines(Lp.pathLP_DEVICES))
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchMenuAddsANamedLightToListAndFile()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net", "Küche")
+            Try
+                Open()
+                Lp.SearchDevices.PerformClick()
+                Assert.True(Dialogs.WaitFor(Function() Lp.WLAN_DEVICES.Items.Contains("aerolightPro (Küche)"), 5))
+                Assert.Contains("aerolightPro (Küche)|" & Light, File.ReadAllLines(Lp.pathLP_DEVICES))
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A known IP that does not answer starts a search, which adopts the light's new IP.</summary>
+    <Fact>
+    Public Sub UnreachableIpIsSearchedAgain()
+        Prepare("aerolightPro (unbenannt)|0.0.0.1")
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Assert.True(Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.Form1.IP_TO_CONNECT = Light, 5))
+                Assert.Contains("aerolightPro (unbenannt)|" & Light, File.ReadAllLines(Lp.pathLP_DEVICES))
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A colour goes out with the channel mask of the ticked boxes.</summary>
+    <Fact>
+    Public Sub ColourButtonSendsColourWithTheChosenChannels()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Lp.CheckBox2.Checked = False
+                Lp.btnblau.PerformClick()
+                Dim state = LightState()
+                Assert.Equal("3", state(11))
+                Assert.Equal("253", state(12))
+                Assert.Equal(253, CInt(ZalriVik.My.Settings.ChannelsLightPilot))
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BrightnessSliderSetsTheLightsBrightness()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Lp.SliderBrighness.Value = 30
+                GetType(TrackBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Lp.SliderBrighness, {EventArgs.Empty})
+                Assert.True(Dialogs.WaitFor(Function() LightState()(13) = "30", 3))
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Each mode menu changes the light, and the status it reads back shows the new mode.</summary>
+    <Fact>
+    Public Sub ModeMenusChangeTheLightAndTheStatusShowsIt()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Lp.Muster_Tanz.PerformClick()
+                Assert.Equal("Lichtmuster (aktiv: Tanz)", Lp.LichtMusterStrip.Text)
+                Lp.SensorikEinToolStripMenuItem.PerformClick()
+                Assert.Equal("Sensorik ausschalten", Lp.SensorikEinToolStripMenuItem.Text)
+                Lp.FadeModusToolStripMenuItem.PerformClick()
+                Assert.Equal("Fade-Modus aktivieren", Lp.FadeModusToolStripMenuItem.Text)
+                Lp.SmoothTimeBox.Text = "12"
+                Lp.SmoothZeitEinstellenToolStripMenuItem.PerformClick()
+                Assert.Equal("12 min.", Lp.SmoothTimeBox.Text)
+                Lp.TimerColor.Text = "rot"
+                Lp.TimerON.Text = "07:15"
+                Lp.TimerOFF.Text = "22:30"
+                Lp.TimerControlActive.PerformClick()
+                Assert.Equal("Zeitsteuerung/Timer (aktiv)", Lp.ZeitsteuerungTimerToolStripMenuItem.Text)
+                Assert.Equal("07:15", Lp.TimerON.Text)
+                Assert.Equal("22:30", Lp.TimerOFF.Text)
+                Lp.Weckfarbe.Text = "blau"
+                Lp.WeckzeitStrip.Text = "06:00"
+                Lp.WeckerAusToolStripMenuItem.PerformClick()
+                Assert.Equal("Wecker (aktiv)", Lp.WeckerToolStripMenuItem.Text)
+                Lp.SleepTimerSleepTime.Text = "30"
+                Lp.SleepTimerCombo.SelectedIndex = 1
+                Lp.SleepTimerAktived.PerformClick()
+                Assert.Equal(1, Lp.SleepTimerCombo.SelectedIndex)
+                Lp.WerkseinstellungToolStripMenuItem.PerformClick()
+                Assert.Equal("Lichtmuster (deaktiv)", Lp.LichtMusterStrip.Text)
+                Assert.Equal("Wecker (deaktiv)", Lp.WeckerToolStripMenuItem.Text)
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Hours and colours of the time phases reach the light and are read back (eisblau is "h").</summary>
+    <Fact>
+    Public Sub TimePhasesAreSentAndReadBack()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Lp.ZeitphasenmodusKonfigurierenToolStripMenuItem.PerformClick()
+                Lp.NumericUpDown1.Value = 7
+                Lp.ComboBox1.Text = "eisblau"
+                Lp.ComboBox6.Text = "rot"
+                Lp.SendTimePhases.PerformClick()
+                Dim state = LightState()
+                Assert.Equal(ChrW(48 + 7), state(0)(7))
+                Assert.Equal("h"c, state(0)(13))
+                Assert.Equal("2"c, state(0)(18))
+                Assert.Equal("eisblau", Lp.ComboBox1.Text)
+                Assert.Equal(7D, Lp.NumericUpDown11.Value)
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A newer firmware is offered; Yes hands the light to the MD-Updater.</summary>
+    <Fact>
+    Public Sub NewerFirmwareIsOfferedAndYesOpensTheUpdater()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Dim hub = ZalriVik.My.MyProject.Forms.Form1
+        Using StandIn.Network("Light", "net")
+            Try
+                hub.Version_aerolightPro = 101
+                Assert.True(Dialogs.Answering(DialogResult.Yes, Function()
+                                                                    Open()
+                                                                    Return Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.MDUpdater.Visible, 5)
+                                                                End Function))
+                Assert.Equal(1, hub.EXT_UPDATE_START)
+                Assert.Equal("aerolightPro", hub.UpdateDevice)
+                Assert.Equal(Light, hub.MyUsedIPUpdate)
+                Assert.False(Lp.Visible)
+            Finally
+                hub.Version_aerolightPro = 100
+                hub.EXT_UPDATE_START = 0
+                ZalriVik.My.MyProject.Forms.MDUpdater.Close()
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A light that never answers gives "ERROR", which is no status: the menus stay.</summary>
+    <Fact>
+    Public Sub NoAnswerIsNotReadAsStatus()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Dim silent As New TcpListener(IPAddress.Parse(Light), 2020)
+        silent.Start()
+        Try
+            Open()
+            Lp.WeckerToolStripMenuItem.Text = "Wecker (aktiv)"
+            Lp.SetValuesFromDevice()
+            Assert.Equal("Wecker (aktiv)", Lp.WeckerToolStripMenuItem.Text)
+        Finally
+            silent.Stop()
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesANamedDeviceButNotTheDefaults()
+        Prepare("aerolightPro (unbenannt)|-", "aerolightPro (Flur)|0.0.0.1")
+        Try
+            Assert.Equal("-", Lp.GetIPforName("aerolightPro (fehlt)"))
+            ZalriVik.My.Settings.DeviceLightPilot = "aerolightPro (Flur)"
+            Open()
+            Lp.DeleteDevice.PerformClick()
+            Assert.DoesNotContain("aerolightPro (Flur)", Lp.WLAN_DEVICES.Items.Cast(Of String))
+            Assert.Equal({"aerolightPro (unbenannt)|-"}, File.ReadAllLines(Lp.pathLP_DEVICES))
+            Lp.DeleteDevice.PerformClick()
+            Assert.Contains("aerolightPro (unbenannt)", Lp.WLAN_DEVICES.Items.Cast(Of String))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+End Class
