@@ -236,9 +236,37 @@ Public Class MDLightPilotTests
         End Try
     End Sub
 
+    ''' <summary>The port listing offers the light on USB; connected, commands and status go over the serial link.</summary>
+    <Fact(Skip:="128000 Baud braucht TIOCGSERIAL/TIOCSSERIAL auf dem pty: stubs/ptyioctl beantwortet sie noch nicht")>
+    Public Sub UsbConnectionCarriesCommandsAndStatus()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using net = StandIn.Network("Light", "net"), usb = StandIn.Serial("Light", "usb-FTDI_aerolightPro_V201-if00-port0", "usb")
+            Try
+                Open()
+                Dim port As String = Nothing
+                Assert.True(Dialogs.WaitFor(Function()
+                                                port = Lp.toolboxcom.Items.Cast(Of String).FirstOrDefault(Function(i) i.Contains("usb-FTDI_aerolightPro_V201"))
+                                                Return port IsNot Nothing
+                                            End Function, 5))
+                Assert.StartsWith("aerolightPro (", port)
+                Lp.toolboxcom.SelectedItem = port
+                Lp.TrennenVerbinden.PerformClick()
+                Assert.Equal("Trennen USB", Lp.TrennenVerbinden.Text)
+                Lp.Muster_Wellen.PerformClick()
+                Assert.Equal("Lichtmuster (aktiv: Wellen)", Lp.LichtMusterStrip.Text)
+                Assert.Equal("0", LightState()(0)(4))
+                Lp.TrennenVerbinden.PerformClick()
+                Assert.Equal("Verbinden USB", Lp.TrennenVerbinden.Text)
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub DeleteRemovesANamedDeviceButNotTheDefaults()
         Prepare("aerolightPro (unbenannt)|-", "aerolightPro (Flur)|0.0.0.1")
+        Using StandIn.Network("Light", "net", "Flur")
         Try
             Assert.Equal("-", Lp.GetIPforName("aerolightPro (fehlt)"))
             ZalriVik.My.Settings.DeviceLightPilot = "aerolightPro (Flur)"
@@ -251,5 +279,6 @@ Public Class MDLightPilotTests
         Finally
             CloseAll()
         End Try
+        End Using
     End Sub
 End Class
