@@ -9,7 +9,7 @@
 '   Z            status: 7 flags (alarm, strobe, sensors, light on, pattern 0-3, timer, sleep mode),
 '                6 hours as Chr(48+h), 6 colour codes, then ",smoothMin,fadeTime,alarmColour(Asc),
 '                alarmH,alarmM,timerColour(Asc),onH,onM,offH,offM,colour,mask,brightness,volume,
-'                timeMode,sleepMin,bonus1,bonus2,bonus3,smoothStep"
+'                timeMode,sleepMin,bonus1,bonus2,bonus3,smoothStep" (colour "C"+RRGGBB after the picker)
 '   z            version: aerolightPro.1.0.0
 '   X<name>      rename
 '   <code><mask> colour 0-9, a-h, n, o, F/G/H (bonus colours), mask = Chr(channel bits); "0" is off
@@ -174,7 +174,7 @@ Module LightMode
                 Case "B"c
                     Bonus(CInt(rest.Substring(0, 1)) - 1) = rest.Substring(1, 6)
                 Case "C"c
-                    SetColour("C", rest.Substring(6))
+                    SetColour("C" & rest.Substring(0, 6), rest.Substring(6))
                 Case "D"c
                     Reset()
                 Case "I"c

@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
@@ -122,8 +123,30 @@ Public Class MDLightPilotTests
             Try
                 Open()
                 Lp.SliderBrighness.Value = 30
-                GetType(TrackBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Lp.SliderBrighness, {EventArgs.Empty})
+                GetType(TrackBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Lp.SliderBrighness, {EventArgs.Empty}) ' as the mouse does
                 Assert.True(Dialogs.WaitFor(Function() LightState()(13) = "30", 3))
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>The colour picker sends the colour under the pointer; Ctrl+1 keeps it as bonus colour 1.</summary>
+    <Fact>
+    Public Sub ColourPickerSendsThePointersColourAndSavesItAsBonus()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Lp.FarbauswahlAktivierenToolStripMenuItem.PerformClick()
+                Assert.Equal(Lp.MaximumSize, Lp.Size)
+                Lp.Label2.BackColor = Color.FromArgb(0, 128, 255)
+                Cursor.Position = Lp.Label2.PointToScreen(New Point(3, 3))
+                Assert.True(Dialogs.WaitFor(Function() LightState()(11) = "C0080FF", 3))
+                Lp.Bonusfarbe1SpeichernToolStripMenuItem.PerformClick()
+                Assert.Equal("0080FF", LightState()(17))
+                Lp.FarbauswahlAktivierenToolStripMenuItem.PerformClick()
+                Assert.False(Lp.ColorMirroring.Enabled)
             Finally
                 CloseAll()
             End Try
@@ -261,6 +284,76 @@ Public Class MDLightPilotTests
                 CloseAll()
             End Try
         End Using
+    End Sub
+
+    ''' <summary>"?" opens the help; the back link shows Form1 and makes it the start form again.</summary>
+    <Fact>
+    Public Sub HelpAndBackLinks()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                ClickLink(Lp.LinkLabel4)
+                Assert.True(ZalriVik.My.MyProject.Forms.LightPilot_hilfe.Visible)
+                ZalriVik.My.MyProject.Forms.LightPilot_hilfe.Close()
+                Dialogs.WaitFor(Function() False, 1.7) ' the port scan (GetDevices) has run once, as before any user reaches the link
+                ClickLink(Lp.LinkLabel2)
+                Assert.True(ZalriVik.My.MyProject.Forms.Form1.Visible)
+                Assert.False(Lp.Visible)
+                Assert.Equal("FORM1", ZalriVik.My.Settings.FORM_START_DEF)
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Sub ClickLink(link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+
+    ''' <summary>Rename sends the new name; the light answers the next search under it, list and file follow.</summary>
+    <Fact>
+    Public Sub RenameRenamesTheLightAndTheEntry()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Typing("Bad", Sub() Lp.RenameDevice.PerformClick())
+                Assert.Equal("aerolightPro (Bad)", Lp.WLAN_DEVICES.Text)
+                Assert.DoesNotContain("aerolightPro (unbenannt)", Lp.WLAN_DEVICES.Items.Cast(Of String))
+                Assert.Contains("aerolightPro (Bad)|" & Light, File.ReadAllLines(Lp.pathLP_DEVICES))
+                Using u As New UdpClient()
+                    u.Connect(Light, 4040)
+                    u.Send({AscW("Y"c)}, 1)
+                    Dim from As New IPEndPoint(IPAddress.Any, 0)
+                    Assert.Contains("aerolightPro (Bad)", System.Text.Encoding.ASCII.GetString(u.Receive(from)))
+                End Using
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Types text into the input box that action opens and confirms it.</summary>
+    Private Shared Sub Typing(text As String, action As Action)
+        Dim typer As New Timer With {.Interval = 50}
+        AddHandler typer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       Dim box = f.Controls.OfType(Of TextBox).FirstOrDefault()
+                                       If f.Modal AndAlso box IsNot Nothing Then
+                                           typer.Stop()
+                                           box.Text = text
+                                           f.DialogResult = DialogResult.OK
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        typer.Start()
+        Try
+            action()
+        Finally
+            typer.Stop()
+        End Try
     End Sub
 
     <Fact>
