@@ -198,8 +198,8 @@ Partial Public Class MDLightPilot
     End Sub
 
     ''' <summary>
-    ''' Die Menüs der Modi senden ihren Befehl (Liste im Stand-in stubs/Devices/LightMode.vb) und lesen
-    ''' danach den Zustand, der ihre Beschriftung setzt.
+    ''' Die Menüs der Modi senden ihren Befehl (Liste im Stand-in stubs/Devices/LightMode.vb); zeigt der
+    ''' Zustand die Änderung, lesen sie ihn danach gleich, statt auf GetStates zu warten.
     ''' </summary>
     Private Sub SmoothFarbeÜberspringenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SmoothFarbeÜberspringenToolStripMenuItem.Click
         If CheckIfDeviceIsExisting() Then

@@ -97,19 +97,23 @@ Public Class MDLightPilotTests
         End Using
     End Sub
 
-    ''' <summary>A colour goes out with the channel mask of the ticked boxes.</summary>
+    ''' <summary>A colour goes out with the channel mask of the ticked boxes, which are kept for the next start.</summary>
     <Fact>
     Public Sub ColourButtonSendsColourWithTheChosenChannels()
         Prepare("aerolightPro (unbenannt)|" & Light)
+        ZalriVik.My.Settings.ChannelsLightPilot = 254
         Using StandIn.Network("Light", "net")
             Try
                 Open()
+                Assert.False(Lp.CheckBox1.Checked)
                 Lp.CheckBox2.Checked = False
                 Lp.btnblau.PerformClick()
                 Dim state = LightState()
                 Assert.Equal("3", state(11))
-                Assert.Equal("253", state(12))
-                Assert.Equal(253, CInt(ZalriVik.My.Settings.ChannelsLightPilot))
+                Assert.Equal("252", state(12))
+                Assert.Equal(252, CInt(ZalriVik.My.Settings.ChannelsLightPilot))
+                Lp.GerätAusschaltenToolStripMenuItem.PerformClick()
+                Assert.Equal("0", LightState()(11))
             Finally
                 CloseAll()
             End Try
