@@ -96,7 +96,8 @@ Partial Public Class MDHouseBasic
 
                 ' Entries without a known IP are stored as "name|-", so a "-" in the looked-up IP
                 ' means there is no address to try and a device search has to start.
-                If InStr(1, GetIPforName(WLAN_DEVICES.Text), "-") > 0 Then
+                MyUsedIP = GetIPforName(WLAN_DEVICES.Text)
+                If InStr(1, MyUsedIP, "-") > 0 Then
                     NotifyIcon1.ShowBalloonTip(1500, "HouseBasic", "Geräteip nicht verfügbar. Gerätesuche gestartet.", ToolTipIcon.Warning)
                     method = False
                     CheckDeviceVersion.Stop()
@@ -192,7 +193,7 @@ Partial Public Class MDHouseBasic
         End If
     End Sub
 
-    Private Sub HelligkeitsschwelleSetzenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub HelligkeitsschwelleSetzenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelligkeitsschwelleSetzenToolStripMenuItem.Click
         If isDevicealive() Then
             adc_on = times.ldr.a_on
             adc_off = times.ldr.a_off
@@ -305,7 +306,7 @@ Partial Public Class MDHouseBasic
         End If
     End Sub
 
-    Private Sub BewegungsmelderAktivierenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BewegungsmelderAktivierenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BewegungsmelderAktivierenToolStripMenuItem.Click
 
         If isDevicealive() Then
             SendWLAN_STRING("3", True, method)
@@ -322,7 +323,7 @@ Partial Public Class MDHouseBasic
         End If
     End Sub
 
-    Private Sub LichtsensorAktivierenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LichtsensorAktivierenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LichtsensorAktivierenToolStripMenuItem.Click
 
         If isDevicealive() Then
             SendWLAN_STRING("2", True, method)
@@ -357,7 +358,7 @@ Partial Public Class MDHouseBasic
     End Sub
 
 
-    Private Sub TextBox2_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub TextBox2_MouseEnter(sender As Object, e As EventArgs) Handles PIR_TIME.MouseEnter
         ' DarkGray text marks the placeholder, so only the placeholder is cleared when the mouse
         ' enters, never a value the user typed.
         If PIR_TIME.ForeColor = Color.DarkGray Then
@@ -366,14 +367,14 @@ Partial Public Class MDHouseBasic
         End If
     End Sub
 
-    Private Sub TextBox2_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub TextBox2_MouseLeave(sender As Object, e As EventArgs) Handles PIR_TIME.MouseLeave
         If PIR_TIME.Text = "" Then
             PIR_TIME.ForeColor = Color.DarkGray
             PIR_TIME.Text = "bspw. 35"
         End If
     End Sub
 
-    Private Sub ZeitEinstellenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ZeitEinstellenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ZeitEinstellenToolStripMenuItem.Click
 
 
         If isDevicealive() Then
@@ -433,7 +434,7 @@ Partial Public Class MDHouseBasic
         End If
     End Sub
 
-    Private Sub GerätenamenKonfigurierenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GerätenamenKonfigurierenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GerätenamenKonfigurierenToolStripMenuItem.Click
         If isDevicealive() Then
             Dim NewDeviceName As String = InputBox("Bitte gewünschten Gerätenamen eingeben", "Gerätenamen ändern")
             Dim isValid As Boolean = True
@@ -570,9 +571,9 @@ Partial Public Class MDHouseBasic
         End If
     End Sub
 
-    Private Sub GerätelisteFürHandyübertragungAnzeigenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GerätelisteFürHandyübertragungAnzeigenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GerätelisteFürHandyübertragungAnzeigenToolStripMenuItem.Click
         ' NameLenghtMax serves here as the ping timeout in milliseconds.
-        If My.Computer.Network.IsAvailable And My.Computer.Network.Ping("www.google.de", NameLenghtMax) Then
+        If My.Computer.Network.IsAvailable And My.Computer.Network.Ping(My.Settings.IP_PingCheck, NameLenghtMax) Then
             'Liste vorher stets aktuell
             Dim strHouseBasicTransferDevice As String = ""
             Dim intCounterLine As Integer = 0
@@ -599,7 +600,7 @@ Partial Public Class MDHouseBasic
 
     End Sub
 
-    Private Sub GerätelisteVomHandyÜbertragenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GerätelisteVomHandyÜbertragenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GerätelisteVomHandyÜbertragenToolStripMenuItem.Click
         ' This sentinel stays in place if the dialog closes without storing a scanned list. It is
         ' read as a cancel.
         My.Settings.HouseBasicTransferDevice = "NOT_CORRECT_CODE_CANCEL" 'Startreset
@@ -657,24 +658,24 @@ Partial Public Class MDHouseBasic
 
     End Sub
 
-    Private Sub HelligkeitsComboBox_Click(sender As Object, e As EventArgs)
+    Private Sub HelligkeitsComboBox_Click(sender As Object, e As EventArgs) Handles HelligkeitsComboBox.SelectedIndexChanged
         If isDevicealive() Then
             SendWLAN_STRING("2" & HelligkeitsComboBox.SelectedIndex, False, method)
         End If
     End Sub
 
-    Private Sub BewegungsComboBox_Click(sender As Object, e As EventArgs)
+    Private Sub BewegungsComboBox_Click(sender As Object, e As EventArgs) Handles BewegungsComboBox.SelectedIndexChanged
         If isDevicealive() Then
             SendWLAN_STRING("3" & BewegungsComboBox.SelectedIndex, False, method)
         End If
     End Sub
 
-    Private Sub TouchSensorComboBox_Click(sender As Object, e As EventArgs)
+    Private Sub TouchSensorComboBox_Click(sender As Object, e As EventArgs) Handles TouchSensorComboBox.SelectedIndexChanged
         If isDevicealive() Then
             SendWLAN_STRING("m" & TouchSensorComboBox.SelectedIndex, False, method)
         End If
     End Sub
-    Private Sub ZeitenÄndernToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ZeitenÄndernToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ZeitenÄndernToolStripMenuItem2.Click
         If isDevicealive() Then
             time_hoff = times.timerLDRPIR.hoff
             time_hon = times.timerLDRPIR.hon

@@ -28,8 +28,8 @@ Public Class QR_CODE_HANDLER
             My.Settings.HouseBasicTransferDevice = result
             My.Settings.Save()
             QR_DETECED = True
-        Else
-            ' Stored only in memory here; Save is not called.
+        ElseIf Not QR_DETECED Then
+            ' Stored only in memory here; Save is not called. A code already found stays.
             My.Settings.HouseBasicTransferDevice = "NOT_CORRECT_CODE"
         End If
 
