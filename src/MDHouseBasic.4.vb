@@ -505,10 +505,10 @@ Partial Public Class MDHouseBasic
 
     Private Sub MDHouseBasic_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         NotifyIcon1.Visible = Me.Visible
-        If Me.Visible And method = TCP_USE Then
-            GetStates.Start()
-        Else
+        If Not Me.Visible Then
             StopTimers()
+        ElseIf method = TCP_USE Then
+            GetStates.Start()
         End If
     End Sub
 

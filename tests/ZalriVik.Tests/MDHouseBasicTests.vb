@@ -1,0 +1,190 @@
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports ZalriVik
+
+''' <summary>
+''' MDHouseBasic, wie Form1 es öffnet, gegen den HouseBasic-Stand-in auf 127.0.0.4.
+''' </summary>
+Public Class MDHouseBasicTests
+    Implements IDisposable
+
+    Private Const Addr As String = "127.0.0.4"
+    Private ReadOnly DeviceFile As String
+    Private ReadOnly QrImage As String = "/tmp/zalrivik-hb-qr-" & Process.GetCurrentProcess().Id & ".png"
+
+    Public Sub New()
+        ZalriVik.My.Settings.IP_Multicast = Addr
+        ZalriVik.My.Settings.IP_PingCheck = "127.0.0.1"
+        ZalriVik.My.Settings.HouseBasicUsed = "HouseBasic (unbenannt)"
+        ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
+        Environment.SetEnvironmentVariable("ZALRIVIK_CAMERA_IMAGE", Nothing)
+        DeviceFile = Form.pathHC_DEVICES
+        File.Delete(DeviceFile)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In {ZalriVik.My.MyProject.Forms.QR_CODE_HANDLER, ZalriVik.My.MyProject.Forms.Updater_Hilfedatei1, ZalriVik.My.MyProject.Forms.MDUpdater}
+            f.Hide()
+        Next
+        If Form.Visible Then Click(Form.LinkLabel2)
+        ZalriVik.My.MyProject.Forms.MDHouseBasic = Nothing
+        ZalriVik.My.MyProject.Forms.MDUpdater = Nothing
+        ' Ein neues Form1, wie beim Start (Shown kommt nur beim ersten Zeigen).
+        ZalriVik.My.MyProject.Forms.Form1 = Nothing
+        ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
+        Environment.SetEnvironmentVariable("ZALRIVIK_CAMERA_IMAGE", Nothing)
+        File.Delete(DeviceFile)
+        File.Delete(QrImage)
+    End Sub
+
+    Private ReadOnly Property Form As MDHouseBasic
+        Get
+            Return ZalriVik.My.MyProject.Forms.MDHouseBasic
+        End Get
+    End Property
+
+    Private Shared Sub Click(link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+
+    ''' <summary>Opens MDHouseBasic from the hub; True when it shows the stand-in's status.</summary>
+    Private Function OpenConnected() As Boolean
+        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
+        Return WaitFor(Function() Form.TempLabel.Text = "Temperatur: 21.5°C")
+    End Function
+
+    ''' <summary>The stand-in's status, asked directly.</summary>
+    Private Shared Function Device() As Dictionary(Of String, String)
+        Using c As New TcpClient(Addr, 2020)
+            Dim s = c.GetStream()
+            Dim w As New StreamWriter(s)
+            w.WriteLine("s")
+            w.Flush()
+            Return New StreamReader(s).ReadLine().Split(";"c).ToDictionary(Function(kv) kv.Split("="c)(0), Function(kv) kv.Split("="c)(1))
+        End Using
+    End Function
+
+    ''' <summary>Runs action while a timer fills the open TimeControlManagment with on/off and confirms.</summary>
+    Private Shared Sub WithTimes(timeOn As String, timeOff As String, action As Action)
+        Dim filler As New Timer With {.Interval = 100}
+        AddHandler filler.Tick, Sub()
+                                    Dim d = ZalriVik.My.MyProject.Forms.TimeControlManagment
+                                    If Not d.Visible Then Return
+                                    filler.Stop()
+                                    If timeOn Is Nothing Then
+                                        d.Close()
+                                        Return
+                                    End If
+                                    d.CheckBox4.Checked = False
+                                    d.CheckBox1.Checked = False
+                                    d.TimeBoxUP.Text = timeOn
+                                    d.TimeBoxDOWN.Text = timeOff
+                                    d.btn_setTime.PerformClick()
+                                End Sub
+        filler.Start()
+        Try
+            action()
+        Finally
+            filler.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MissingDeviceFileIsCreatedAndTheChosenDeviceIsFound()
+        Using StandIn.Network("HouseBasic", Addr)
+            Assert.True(OpenConnected())
+            Assert.Equal({"HouseBasic (unbenannt)", "HouseBasic (alle)"}, Form.WLAN_DEVICES.Items.Cast(Of String)().ToArray())
+            Assert.Equal("HouseBasic (unbenannt)", Form.WLAN_DEVICES.Text)
+            Assert.Contains("HouseBasic (unbenannt)|" & Addr, File.ReadAllLines(DeviceFile))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChannelSwitchesAndShutterDrives()
+        Using StandIn.Network("HouseBasic", Addr)
+            Assert.True(OpenConnected())
+            Form.POWER_1.PerformClick()
+            Assert.Equal("AUSSCHALTEN", Form.POWER_1.Text)
+            Assert.Equal("1", Device()("c1"))
+            Form.RollladeAktivierenToolStripMenuItem.PerformClick()
+            Assert.True(Form.Up.Visible)
+            Form.ProzentDrive.SelectedIndex = 9
+            Assert.True(WaitFor(Function() Device()("pos") = "50", 2))
+            Form.Up.PerformClick()
+            Assert.Equal("100", Device()("pos"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SensorTimeIsReadBackByTheStatusPoll()
+        Using StandIn.Network("HouseBasic", Addr)
+            Assert.True(OpenConnected())
+            WithTimes("06:30", "22:00", Sub() Form.ZeitenÄndernToolStripMenuItem2.PerformClick())
+            Assert.Equal("6,30,22,0", Device()("ts"))
+            Form.PIR_TIME.Text = "45"
+            Form.ZeitEinstellenToolStripMenuItem.PerformClick()
+            Assert.Equal("Bewegungsmelderzeit einstellen (akt.: 45 sek.)", Form.BewegungsmelderzeitEinstellenToolStripMenuItem.Text)
+            WaitFor(Function() False, 2.6)
+            Dim shownOn As String = Nothing
+            Dim reader As New Timer With {.Interval = 100}
+            AddHandler reader.Tick, Sub()
+                                        Dim d = ZalriVik.My.MyProject.Forms.TimeControlManagment
+                                        If Not d.Visible Then Return
+                                        reader.Stop()
+                                        shownOn = d.TimeBoxUP.Text & "-" & d.TimeBoxDOWN.Text
+                                        d.Close()
+                                    End Sub
+            reader.Start()
+            Form.ZeitenÄndernToolStripMenuItem2.PerformClick()
+            Assert.Equal("06:30-22:00", shownOn)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OlderFirmwareOffersTheUpdate()
+        Using StandIn.Network("HouseBasic", Addr, """HouseBasic (unbenannt)""", "0.9.9")
+            Dim hub = ZalriVik.My.MyProject.Forms.Form1
+            hub.EXT_UPDATE_START = 0
+            Try
+                hub.OpenDeviceForm("MDHouseBasic")
+                Assert.True(Dialogs.Answering(DialogResult.Yes, Function() WaitFor(Function() hub.EXT_UPDATE_START = 1)))
+                Assert.Equal("HouseBasic", hub.UpdateDevice)
+                Assert.Equal("unbenannt", hub.HouseBasicDevice)
+                Assert.Equal(Addr, hub.MyUsedIPUpdate)
+                Assert.True(ZalriVik.My.MyProject.Forms.MDUpdater.Visible)
+                Assert.False(Form.Visible)
+            Finally
+                hub.EXT_UPDATE_START = 0
+                hub.UpdateDevice = ""
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeviceListGoesToThePhoneAndComesBackByCamera()
+        File.WriteAllText(DeviceFile, "HouseBasic (unbenannt)|-" & vbCrLf & "HouseBasic (alle)|-" & vbCrLf & "Küche|127.0.0.9" & vbCrLf)
+        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
+        Form.GerätelisteFürHandyübertragungAnzeigenToolStripMenuItem.PerformClick()
+        Dim qr = ZalriVik.My.MyProject.Forms.QR_CODE_HANDLER
+        Assert.True(qr.Visible)
+        qr.PictureBox1.Image.Save(QrImage, Drawing.Imaging.ImageFormat.Png)
+        qr.Close()
+        Click(Form.LinkLabel2)
+        ZalriVik.My.MyProject.Forms.MDHouseBasic = Nothing
+        File.Delete(DeviceFile)
+
+        Environment.SetEnvironmentVariable("ZALRIVIK_CAMERA_IMAGE", QrImage)
+        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
+        Assert.DoesNotContain("Küche", Form.WLAN_DEVICES.Items.Cast(Of String)())
+        Dim guard As New Timer With {.Interval = 10000}
+        AddHandler guard.Tick, Sub()
+                                   guard.Stop()
+                                   ZalriVik.My.MyProject.Forms.QR_CODE_HANDLER.Close()
+                               End Sub
+        guard.Start()
+        Form.GerätelisteVomHandyÜbertragenToolStripMenuItem.PerformClick()
+        guard.Stop()
+        Assert.Contains("Küche", Form.WLAN_DEVICES.Items.Cast(Of String)())
+        Assert.Contains("Küche|127.0.0.9", File.ReadAllLines(DeviceFile))
+    End Sub
+End Class
