@@ -505,8 +505,10 @@ Partial Public Class MDHouseBasic
         If Not WLAN_DEVICES.Text = "HouseBasic (alle)" And Not WLAN_DEVICES.Text = "HouseBasic (unbenannt)" And Not WLAN_DEVICES.Text = "" Then
             NotifyIcon1.ShowBalloonTip(1500, "HouseBasic", "Eintrag wurde entfernt", ToolTipIcon.Info) 'löschenvon liste und file
             Dim HouseBasicDevice As String = WLAN_DEVICES.Text
-            WLAN_DEVICES.Items.Remove(HouseBasicDevice)
+            ' The fixed entry is selected before the removal: Mono keeps the index of a removed
+            ' selected item and throws on the next access.
             WLAN_DEVICES.Text = "HouseBasic (unbenannt)"
+            WLAN_DEVICES.Items.Remove(HouseBasicDevice)
             Me.Refresh()
             If File.Exists(pathHC_DEVICES) Then
 

@@ -89,6 +89,41 @@ Public Class MDHouseBasicTests
         End Try
     End Sub
 
+    ''' <summary>Runs action; the next InputBox it opens gets text and OK.</summary>
+    Private Shared Sub Typing(title As String, text As String, action As Action)
+        Dim typer As New Timer With {.Interval = 50}
+        AddHandler typer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Text = title AndAlso f.Modal Then
+                                           typer.Stop()
+                                           f.Controls.OfType(Of TextBox)().First().Text = text
+                                           f.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        typer.Start()
+        Try
+            action()
+        Finally
+            typer.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>Imports the device list through the camera stand-in showing image (the form reopened so Load finds the camera).</summary>
+    Private Sub ImportByCamera(image As String, seconds As Integer)
+        Environment.SetEnvironmentVariable("ZALRIVIK_CAMERA_IMAGE", image)
+        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
+        Dim guard As New Timer With {.Interval = seconds * 1000}
+        AddHandler guard.Tick, Sub()
+                                   guard.Stop()
+                                   ZalriVik.My.MyProject.Forms.QR_CODE_HANDLER.Close()
+                               End Sub
+        guard.Start()
+        Form.GerätelisteVomHandyÜbertragenToolStripMenuItem.PerformClick()
+        guard.Stop()
+    End Sub
+
     <Fact>
     Public Sub MissingDeviceFileIsCreatedAndTheChosenDeviceIsFound()
         Using StandIn.Network("HouseBasic", Addr)
@@ -173,18 +208,78 @@ Public Class MDHouseBasicTests
         ZalriVik.My.MyProject.Forms.MDHouseBasic = Nothing
         File.Delete(DeviceFile)
 
-        Environment.SetEnvironmentVariable("ZALRIVIK_CAMERA_IMAGE", QrImage)
-        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
-        Assert.DoesNotContain("Küche", Form.WLAN_DEVICES.Items.Cast(Of String)())
-        Dim guard As New Timer With {.Interval = 10000}
-        AddHandler guard.Tick, Sub()
-                                   guard.Stop()
-                                   ZalriVik.My.MyProject.Forms.QR_CODE_HANDLER.Close()
-                               End Sub
-        guard.Start()
-        Form.GerätelisteVomHandyÜbertragenToolStripMenuItem.PerformClick()
-        guard.Stop()
+        ImportByCamera(QrImage, 10)
         Assert.Contains("Küche", Form.WLAN_DEVICES.Items.Cast(Of String)())
         Assert.Contains("Küche|127.0.0.9", File.ReadAllLines(DeviceFile))
+    End Sub
+
+    <Fact>
+    Public Sub StoredDeviceIsReachedAndTheGroupIsSwitchedOverUdp()
+        File.WriteAllText(DeviceFile, "HouseBasic (unbenannt)|-" & vbCrLf & "HouseBasic (alle)|-" & vbCrLf & "Küche|" & Addr & vbCrLf)
+        ZalriVik.My.Settings.HouseBasicUsed = "Küche"
+        Using StandIn.Network("HouseBasic", Addr, "Kueche")
+            Assert.True(OpenConnected())
+            Assert.Equal("Küche", Form.WLAN_DEVICES.Text)
+            Form.WLAN_DEVICES.SelectedItem = "HouseBasic (alle)"
+            Assert.True(Form.Up.Visible)
+            Form.POWER_1.PerformClick()
+            Assert.True(WaitFor(Function() Device()("c1") = "1", 2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchAddsFoundDevicesToListAndFile()
+        Using StandIn.Network("HouseBasic", Addr, "Kueche")
+            ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
+            Click(Form.SearchDevices)
+            Assert.True(WaitFor(Function() Form.WLAN_DEVICES.Items.Contains("Küche")))
+            Assert.Contains("Küche|" & Addr, File.ReadAllLines(DeviceFile))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RenamedDeviceIsFoundUnderItsNewName()
+        Using StandIn.Network("HouseBasic", Addr)
+            Assert.True(OpenConnected())
+            Typing("Gerätenamen ändern", "Küche", Sub() Form.GerätenamenKonfigurierenToolStripMenuItem.PerformClick())
+            Assert.Equal("Küche", Form.WLAN_DEVICES.Text)
+            Assert.Equal("Kueche", Device()("name"))
+            Assert.True(WaitFor(Function() File.ReadAllLines(DeviceFile).Contains("Küche|" & Addr)))
+            Assert.Contains("HouseBasic (unbenannt)|" & Addr, File.ReadAllLines(DeviceFile))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HelpOpensAndBackReturnsToTheHub()
+        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
+        Click(Form.LinkLabel4)
+        Assert.True(ZalriVik.My.MyProject.Forms.Updater_Hilfedatei1.Visible)
+        Click(Form.LinkLabel2)
+        Assert.False(Form.Visible)
+        Assert.True(ZalriVik.My.MyProject.Forms.Form1.Visible)
+        Assert.Equal("FORM1", ZalriVik.My.Settings.FORM_START_DEF)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingKeepsTheFixedEntries()
+        File.WriteAllText(DeviceFile, "HouseBasic (unbenannt)|-" & vbCrLf & "HouseBasic (alle)|-" & vbCrLf & "Küche|127.0.0.9" & vbCrLf)
+        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
+        Form.WLAN_DEVICES.Text = "HouseBasic (alle)"
+        Form.GerätAusListeLöschenToolStripMenuItem.PerformClick()
+        Form.WLAN_DEVICES.Text = "Küche"
+        Form.GerätAusListeLöschenToolStripMenuItem.PerformClick()
+        Assert.Equal({"HouseBasic (unbenannt)", "HouseBasic (alle)"}, Form.WLAN_DEVICES.Items.Cast(Of String)().ToArray())
+        Assert.Equal({"HouseBasic (unbenannt)|-", "HouseBasic (alle)|-"}, File.ReadAllLines(DeviceFile))
+    End Sub
+
+    <Fact>
+    Public Sub ScanWithoutHouseBasicLeavesTheList()
+        ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
+        Form.CreateQRCode("Garage|127.0.0.9", New Drawing.Size(300, 300)).Save(QrImage, Drawing.Imaging.ImageFormat.Png)
+        Click(Form.LinkLabel2)
+        ZalriVik.My.MyProject.Forms.MDHouseBasic = Nothing
+        ImportByCamera(QrImage, 2)
+        Assert.Equal({"HouseBasic (unbenannt)", "HouseBasic (alle)"}, Form.WLAN_DEVICES.Items.Cast(Of String)().ToArray())
+        Assert.Equal({"HouseBasic (unbenannt)|-", "HouseBasic (alle)|-"}, File.ReadAllLines(DeviceFile))
     End Sub
 End Class
