@@ -235,9 +235,10 @@ Partial Public Class MDHouseBasic
         If Not st.ContainsKey("c1") Then Exit Sub
         POWER_1.Text = If(st("c1") = "1", "AUSSCHALTEN", "EINSCHALTEN")
         POWER_2.Text = If(st("c2") = "1", "AUSSCHALTEN", "EINSCHALTEN")
-        Dim strBoxed As String = If(BOXED_VERSION, "Dimming Kanal 1", "Dimming")
-        DimmbarkeitAktivierenToolStripMenuItem.Text = strBoxed & If(st("k0") = "1", " deaktivieren", " aktivieren")
-        DimmingKanal2AktivierenToolStripMenuItem.Text = "Dimming Kanal 2" & If(st("k1") = "1", " deaktivieren", " aktivieren")
+        ShowDimming(False, st("k0") = "1")
+        ShowDimming(True, st("k1") = "1")
+        If Not SendTrackBarValue1.Enabled Then TrackBar1.Value = st("v1")
+        If Not SendTrackBarValue2.Enabled Then TrackBar2.Value = st("v2")
         SchrankenmodusAktivierenToolStripMenuItem.Text = "Schrankenmodus" & If(st("d") = "1", " deaktivieren", " aktivieren")
         ChangeRolloMakeForm(If(st("i") = "1", "ON", "OFF"))
         LichtsensorAktivierenToolStripMenuItem.Text = If(st("l") = "1", "deaktivieren", "aktivieren")
@@ -262,6 +263,25 @@ Partial Public Class MDHouseBasic
         TempLabel.Text = "Temperatur: " & st("tmp") & "°C"
         HumidyLabel.Text = "Luftfeuchtigkeit: " & st("hum") & "%"
         LabelFeuchtTrocken.Text = If(Val(st("hum")) < 40, "zu trocken", If(Val(st("hum")) > 60, "zu feucht", "optimal"))
+    End Sub
+
+    ''' <summary>
+    ''' Dimming an/aus wie auf "k0"/"k1": Menütext, Helligkeitsregler mit seinen Beschriftungen.
+    ''' </summary>
+    Private Sub ShowDimming(ByVal channel2 As Boolean, ByVal _on As Boolean)
+        If channel2 Then
+            DimmingKanal2AktivierenToolStripMenuItem.Text = "Dimming Kanal 2" & If(_on, " deaktivieren", " aktivieren")
+            Label5.Visible = _on
+            Label4.Visible = _on
+            TrackBar2.Visible = _on
+            Label6.Visible = _on
+        Else
+            DimmbarkeitAktivierenToolStripMenuItem.Text = If(BOXED_VERSION, "Dimming Kanal 1", "Dimming") & If(_on, " deaktivieren", " aktivieren")
+            Label2.Visible = _on
+            Label3.Visible = _on
+            TrackBar1.Visible = _on
+            Label1.Visible = _on
+        End If
     End Sub
 
     Private Function ToTimer(ByVal hmhm As String) As myTimer
@@ -459,17 +479,9 @@ Partial Public Class MDHouseBasic
             Case 3
                 ChangeRolloMakeForm(_data)
             Case 4
-                DimmbarkeitAktivierenToolStripMenuItem.Text = If(BOXED_VERSION, "Dimming Kanal 1", "Dimming") & If(_on, " deaktivieren", " aktivieren")
-                Label2.Visible = _on
-                Label3.Visible = _on
-                TrackBar1.Visible = _on
-                Label1.Visible = _on
+                ShowDimming(False, _on)
             Case 5
-                DimmingKanal2AktivierenToolStripMenuItem.Text = "Dimming Kanal 2" & If(_on, " deaktivieren", " aktivieren")
-                Label5.Visible = _on
-                Label4.Visible = _on
-                TrackBar2.Visible = _on
-                Label6.Visible = _on
+                ShowDimming(True, _on)
             Case 6
                 SchrankenmodusAktivierenToolStripMenuItem.Text = "Schrankenmodus" & If(_on, " deaktivieren", " aktivieren")
             Case 7

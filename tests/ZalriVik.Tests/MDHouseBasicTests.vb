@@ -141,6 +141,9 @@ Public Class MDHouseBasicTests
             Form.POWER_1.PerformClick()
             Assert.Equal("AUSSCHALTEN", Form.POWER_1.Text)
             Assert.Equal("1", Device()("c1"))
+            Form.DimmbarkeitAktivierenToolStripMenuItem.PerformClick()
+            Assert.True(Form.TrackBar1.Visible)
+            Assert.Equal("1", Device()("k0"))
             Form.RollladeAktivierenToolStripMenuItem.PerformClick()
             Assert.True(Form.Up.Visible)
             Form.ProzentDrive.SelectedIndex = 9
