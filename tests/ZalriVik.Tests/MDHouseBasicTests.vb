@@ -64,22 +64,13 @@ Public Class MDHouseBasicTests
         End Using
     End Function
 
-    ''' <summary>Runs action while a timer fills the open TimeControlManagment with on/off and confirms.</summary>
-    Private Shared Sub WithTimes(timeOn As String, timeOff As String, action As Action)
+    ''' <summary>Runs action; once the dialog shows, fill runs on it (as a user would type and confirm).</summary>
+    Private Shared Sub WhileOpen(dialog As Form, fill As Action, action As Action)
         Dim filler As New Timer With {.Interval = 100}
         AddHandler filler.Tick, Sub()
-                                    Dim d = ZalriVik.My.MyProject.Forms.TimeControlManagment
-                                    If Not d.Visible Then Return
+                                    If Not dialog.Visible Then Return
                                     filler.Stop()
-                                    If timeOn Is Nothing Then
-                                        d.Close()
-                                        Return
-                                    End If
-                                    d.CheckBox4.Checked = False
-                                    d.CheckBox1.Checked = False
-                                    d.TimeBoxUP.Text = timeOn
-                                    d.TimeBoxDOWN.Text = timeOff
-                                    d.btn_setTime.PerformClick()
+                                    fill()
                                 End Sub
         filler.Start()
         Try
@@ -87,6 +78,18 @@ Public Class MDHouseBasicTests
         Finally
             filler.Stop()
         End Try
+    End Sub
+
+    ''' <summary>Runs action, entering on/off times in the TimeControlManagment it opens.</summary>
+    Private Shared Sub WithTimes(timeOn As String, timeOff As String, action As Action)
+        Dim d = ZalriVik.My.MyProject.Forms.TimeControlManagment
+        WhileOpen(d, Sub()
+                         d.CheckBox4.Checked = False
+                         d.CheckBox1.Checked = False
+                         d.TimeBoxUP.Text = timeOn
+                         d.TimeBoxDOWN.Text = timeOff
+                         d.btn_setTime.PerformClick()
+                     End Sub, action)
     End Sub
 
     ''' <summary>Runs action; the next InputBox it opens gets text and OK.</summary>
@@ -159,21 +162,19 @@ Public Class MDHouseBasicTests
             Assert.True(OpenConnected())
             WithTimes("06:30", "22:00", Sub() Form.ZeitenÄndernToolStripMenuItem2.PerformClick())
             Assert.Equal("6,30,22,0", Device()("ts"))
+            Form.TimeCntrl_SENS_Act.PerformClick()
+            Assert.Equal("deaktivieren", Form.TimeCntrl_SENS_Act.Text)
+            Assert.Equal("1", Device()("as"))
             Form.PIR_TIME.Text = "45"
             Form.ZeitEinstellenToolStripMenuItem.PerformClick()
             Assert.Equal("Bewegungsmelderzeit einstellen (akt.: 45 sek.)", Form.BewegungsmelderzeitEinstellenToolStripMenuItem.Text)
             WaitFor(Function() False, 2.6)
             Dim shownOn As String = Nothing
-            Dim reader As New Timer With {.Interval = 100}
-            AddHandler reader.Tick, Sub()
-                                        Dim d = ZalriVik.My.MyProject.Forms.TimeControlManagment
-                                        If Not d.Visible Then Return
-                                        reader.Stop()
-                                        shownOn = d.TimeBoxUP.Text & "-" & d.TimeBoxDOWN.Text
-                                        d.Close()
-                                    End Sub
-            reader.Start()
-            Form.ZeitenÄndernToolStripMenuItem2.PerformClick()
+            Dim d = ZalriVik.My.MyProject.Forms.TimeControlManagment
+            WhileOpen(d, Sub()
+                             shownOn = d.TimeBoxUP.Text & "-" & d.TimeBoxDOWN.Text
+                             d.Close()
+                         End Sub, Sub() Form.ZeitenÄndernToolStripMenuItem2.PerformClick())
             Assert.Equal("06:30-22:00", shownOn)
         End Using
     End Sub
@@ -284,5 +285,23 @@ Public Class MDHouseBasicTests
         ImportByCamera(QrImage, 2)
         Assert.Equal({"HouseBasic (unbenannt)", "HouseBasic (alle)"}, Form.WLAN_DEVICES.Items.Cast(Of String)().ToArray())
         Assert.Equal({"HouseBasic (unbenannt)|-", "HouseBasic (alle)|-"}, File.ReadAllLines(DeviceFile))
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationGoesToTheDeviceAndDebugModeShowsHiddenItems()
+        Using StandIn.Network("HouseBasic", Addr)
+            Assert.True(OpenConnected())
+            Dim d = ZalriVik.My.MyProject.Forms.NetworkRegistration
+            WhileOpen(d, Sub()
+                             d.SSID.Text = "Heimnetz"
+                             d.Passwort.Text = "geheim"
+                             d.btngrun.PerformClick()
+                         End Sub, Sub() Form.NetzwerkregistrationToolStripMenuItem.PerformClick())
+            Assert.Equal("Heimnetz", Device()("ssid"))
+            Assert.False(Form.GerätInListeAufnehmenToolStripMenuItem.Available)
+            Form.DebugModeToolStripMenuItem.PerformClick()
+            Assert.True(Form.GerätInListeAufnehmenToolStripMenuItem.Available)
+            Assert.True(Form.GerätelisteVomHandyÜbertragenToolStripMenuItem.Available)
+        End Using
     End Sub
 End Class
