@@ -147,12 +147,23 @@ Public Class MDHouseBasicTests
             Form.DimmbarkeitAktivierenToolStripMenuItem.PerformClick()
             Assert.True(Form.TrackBar1.Visible)
             Assert.Equal("1", Device()("k0"))
+            Form.TrackBar1.Value = 8
+            GetType(TrackBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form.TrackBar1, {EventArgs.Empty})
+            Assert.True(WaitFor(Function() Device()("v1") = "8", 2))
             Form.RollladeAktivierenToolStripMenuItem.PerformClick()
             Assert.True(Form.Up.Visible)
             Form.ProzentDrive.SelectedIndex = 9
             Assert.True(WaitFor(Function() Device()("pos") = "50", 2))
+            Dialogs.Answering(DialogResult.Yes, Function()
+                                                    Form.RollladenfahrzeitKonfigurierenToolStripMenuItem.PerformClick()
+                                                    Return True
+                                                End Function)
             Form.Up.PerformClick()
             Assert.Equal("100", Device()("pos"))
+            WaitFor(Function() False, 1.5)
+            Form.Stopp.PerformClick()
+            Assert.Equal("Rollladenfahrzeit einstellen (akt.: 1 sek.)", Form.RollladenfahrzeitKonfigurierenToolStripMenuItem.Text)
+            Assert.Equal("1", Device()("rt"))
         End Using
     End Sub
 
