@@ -7,22 +7,22 @@ Imports ZXing
 Imports ZXing.QrCode
 
 ''' <summary>
-''' Schaltzeiten eines Kanals oder des Sensorfensters, so wie sie das Gerät in seinem Status meldet
-''' (190 = Sonnenzeit, 200 = ignorieren).
+''' The switch times of a channel or of the sensor window as the device reports them in its status
+''' (190 = sun time, 200 = ignore).
 ''' </summary>
 Public Structure myTimer
     Dim hon, mon, hoff, moff As Integer
 End Structure
 
 ''' <summary>
-''' Schaltschwellen des Helligkeitssensors (1-10).
+''' The light sensor's thresholds (1-10).
 ''' </summary>
 Public Structure myLDR
     Dim a_on, a_off As Integer
 End Structure
 
 ''' <summary>
-''' Die Zeiten und Schwellen, die der Status des Geräts liefert.
+''' The times and thresholds that the device's status delivers.
 ''' </summary>
 Public Structure myTimes
     Dim ldr As myLDR
@@ -35,14 +35,14 @@ Partial Public Class MDHouseBasic
     Inherits Form
 
     ''' <summary>
-    ''' Neueste Firmwareversion der HouseBasic (Ziffern der Version, 1.0.0 = 100). Gehört zu den
-    ''' Version_* in Form1.
+    ''' Newest HouseBasic firmware (the version's digits joined, 1.0.0 = 100). Belongs with the
+    ''' Version_* values in Form1.
     ''' </summary>
     Public Const Version_HouseBasic As Integer = 100
 
     ''' <summary>
-    ''' UDP (Gruppe, Suche) oder TCP ist wie in SendWLAN_STRING: ohne TCP ist das Gerät stets
-    ''' erreichbar, sonst muss es innerhalb 50 ms auf den Ping antworten.
+    ''' With method UDP (group, search) the device counts as reachable; with TCP it must answer a
+    ''' ping to MyUsedIP within 50 ms.
     ''' </summary>
     Public Function isDevicealive() As Boolean
         If method = UDP_USE Then Return True
@@ -65,15 +65,15 @@ Partial Public Class MDHouseBasic
     End Function
 
     ''' <summary>
-    ''' TCP: eine Verbindung je Befehl zu MyUsedIP:2020, eine Zeile hin; sie bleibt offen, wenn eine
-    ''' Antwort erwartet wird (GetReceivedData liest und schließt). UDP: an alle Geräte
-    ''' (IP_Multicast:3030), ASCII mit CRLF.
+    ''' TCP: one connection per command to MyUsedIP:2020, one line out; it stays open when a reply
+    ''' is expected (GetReceivedData reads it and closes). UDP: to all devices (IP_Multicast:3030),
+    ''' ASCII with CRLF.
     ''' </summary>
     Public Sub SendWLAN_STRING(ByVal value As String, ByVal _ReceiveSTH As Boolean, ByVal _method As Boolean)
         If _method = UDP_USE Then
             Try
                 Form1.udpClient.Connect(My.Settings.IP_Multicast, 3030)
-                ' Die Antworten der Suche ("Y") sammeln sich, alle anderen gelten nur dem letzten Befehl.
+                ' Replies to the search ("Y") pile up; any other reply belongs to the last command only.
                 If InStr(1, value, "Y") = 0 Then Form1.FlushUDPBuffer()
                 Dim bytes As Byte() = Encoding.ASCII.GetBytes(value & vbCrLf)
                 Form1.udpClient.Send(bytes, bytes.Length)
@@ -121,8 +121,8 @@ Partial Public Class MDHouseBasic
     End Function
 
     ''' <summary>
-    ''' Legt die Gerätedatei mit den zwei festen Einträgen an, wenn sie fehlt, und füllt WLAN_DEVICES
-    ''' mit den Namen daraus.
+    ''' Creates the device file with the two fixed entries when it is missing, and fills WLAN_DEVICES
+    ''' with the names from it.
     ''' </summary>
     Public Sub LoadDeviceList()
         If Not File.Exists(pathHC_DEVICES) Then
@@ -137,7 +137,7 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Trägt die IP eines gefundenen Geräts in die Gerätedatei ein ("name|ip"), neu oder ersetzt.
+    ''' Writes a found device's IP into the device file ("name|ip"), replacing its line or adding one.
     ''' </summary>
     Private Sub SaveDeviceIP(ByVal _name As String, ByVal _ip As String)
         Dim buff As String = ""
@@ -159,7 +159,8 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Antwort "ON" auf "i": Rollladenform (Hoch/Stopp/Runter, Prozentfahrt, Fahrzeit), sonst Lichtform.
+    ''' A reply "ON" to "i" gives the shutter layout (Up/Stopp/Down, percentage drive, run time),
+    ''' anything else the light layout.
     ''' </summary>
     Public Sub ChangeRolloMakeForm(ByVal reply As String)
         RollerActive = (reply = "ON")
@@ -182,8 +183,8 @@ Partial Public Class MDHouseBasic
     End Function
 
     ''' <summary>
-    ''' Fragt das Gerät nach der Version ("z", Antwort "HouseBasic.1.0.0") und bietet ein Update an,
-    ''' wenn Version_HouseBasic höher ist. START_BOOL = True unterdrückt die Meldungen.
+    ''' Asks the device for its version ("z", reply "HouseBasic.1.0.0") and offers an update when
+    ''' Version_HouseBasic is higher. START_BOOL = True suppresses the notifications.
     ''' </summary>
     Public Sub CheckDeviceVersionForUpdate(ByVal START_BOOL As Boolean)
         If isDevicealive() Then
@@ -203,7 +204,7 @@ Partial Public Class MDHouseBasic
                     If Form1.MsgBoxResponse = Form1.MsgBoxYesReturn Then
                         Form1.EXT_UPDATE_START = 1
                         Form1.UpdateDevice = "HouseBasic"
-                        ' Der Updater nennt das Gerät "HouseBasic (<Name>)".
+                        ' The updater names the device "HouseBasic (<name>)".
                         Form1.HouseBasicDevice = WLAN_DEVICES.Text
                         If WLAN_DEVICES.Text = "" Or WLAN_DEVICES.Text = "HouseBasic (unbenannt)" Then Form1.HouseBasicDevice = "unbenannt"
                         Form1.MyUsedIPUpdate = MyUsedIP
@@ -222,8 +223,8 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Status des Geräts ("s"), Antwort "schlüssel=wert;..." (siehe stubs/Devices/HouseBasicMode.vb),
-    ''' zeigt Schalter, Menüs, Zeiten und Temperatur/Luftfeuchtigkeit.
+    ''' The device's status ("s", reply "key=value;...", see stubs/Devices/HouseBasicMode.vb) shown
+    ''' in the buttons, menus, times and the temperature/humidity labels.
     ''' </summary>
     Private Sub ReadStates()
         If Not isDevicealive() Or method = UDP_USE Then Exit Sub
@@ -266,7 +267,7 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Dimming an/aus wie auf "k0"/"k1": Menütext, Helligkeitsregler mit seinen Beschriftungen.
+    ''' Dimming on/off as on "k0"/"k1": menu text, brightness slider and its labels.
     ''' </summary>
     Private Sub ShowDimming(ByVal channel2 As Boolean, ByVal _on As Boolean)
         If channel2 Then
@@ -290,8 +291,8 @@ Partial Public Class MDHouseBasic
     End Function
 
     ''' <summary>
-    ''' Schaltzeiten über TimeControlManagment: Kanal 1 "4", Kanal 2 "5", dann wie beim Sensorfenster
-    ''' ("9") an-Stunde, an-Minute, aus-Stunde, aus-Minute je zwei Hex-Ziffern.
+    ''' Switch times through TimeControlManagment: channel 1 "4", channel 2 "5", then as for the
+    ''' sensor window ("9") on-hour, on-minute, off-hour, off-minute, each as two hex digits.
     ''' </summary>
     Private Sub SetChannelTimes(ByVal cmd As String, ByVal t As myTimer, ByVal _rollo As Boolean)
         If isDevicealive() Then
@@ -320,7 +321,7 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Zeitsteuerung Kanal 1 "6", Kanal 2 "7", Sensorfenster "8" an/aus; Antwort "ON" = aktiv.
+    ''' Time control of channel 1 "6", channel 2 "7", sensor window "8" on/off; reply "ON" = active.
     ''' </summary>
     Private Sub TimeCntrlAct_Click(sender As Object, e As EventArgs) Handles TimeCntrl1Act.Click, TimeCntrl2Act.Click, TimeCntrl_SENS_Act.Click
         If isDevicealive() Then
@@ -335,8 +336,8 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Rollladen: hoch "u", Stopp "x", runter "n". Nach dem Einrichten der Fahrzeit misst Hochfahren
-    ''' bis Stopp die Fahrzeit, die mit "r" + Sekunden (zwei Hex-Ziffern) ans Gerät geht.
+    ''' Shutter: up "u", stop "x", down "n". Once the run-time calibration is armed, Up to Stopp is
+    ''' timed and the seconds go to the device as "r" + two hex digits.
     ''' </summary>
     Private Sub Up_Click(sender As Object, e As EventArgs) Handles Up.Click
         If isDevicealive() Then
@@ -372,7 +373,7 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Helligkeit Kanal 1 "c0", Kanal 2 "c1", dann der Wert (1-16) als zwei Hex-Ziffern.
+    ''' Brightness of channel 1 "c0", channel 2 "c1", then the value (1-16) as two hex digits.
     ''' </summary>
     Private Sub SendTrackBarValue1_Tick(sender As Object, e As EventArgs) Handles SendTrackBarValue1.Tick
         SendTrackBarValue1.Stop()
@@ -389,7 +390,7 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Liest den Status einmal gleich nach der Verbindung, GetStates danach im Takt.
+    ''' Reads the status once right after connecting; GetStates keeps polling it after that.
     ''' </summary>
     Private Sub TimerGetIntern_Tick(sender As Object, e As EventArgs) Handles TimerGetIntern.Tick
         TimerGetIntern.Stop()
@@ -402,8 +403,8 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Sucht das gewählte Gerät ohne IP: "Y" an alle, bis es antwortet (UDP_RECEIVE_HANDLER), höchstens
-    ''' 30 Mal.
+    ''' Searches the chosen device that has no IP: "Y" to all devices until it answers
+    ''' (UDP_RECEIVE_HANDLER), at most 30 times.
     ''' </summary>
     Private Sub TimerGetIP_Tick(sender As Object, e As EventArgs) Handles TimerGetIP.Tick
         TimerGetIP.Interval = 350
@@ -440,8 +441,9 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' UDP-Antworten: "#PING{ip|id|name}" auf die Suche (neue Geräte in Liste und Datei, das gewählte
-    ''' Gerät ohne IP wird damit über TCP verbunden), sonst die Antwort auf den Befehl in ReceiveSwitch.
+    ''' UDP replies: "#PING{ip|id|name}" answers the search (new devices go into the list and the file,
+    ''' the chosen device without IP is then reached over TCP); any other reply answers the command
+    ''' marked in ReceiveSwitch.
     ''' </summary>
     Private Sub UDP_RECEIVE_HANDLER_Tick(sender As Object, e As EventArgs) Handles UDP_RECEIVE_HANDLER.Tick
         Dim _data As String = Form1.UDP_Receive(False, False).Replace(vbCr, "").Replace(vbLf, "")
@@ -508,7 +510,7 @@ Partial Public Class MDHouseBasic
         Try
             WEBCAM_AVAILABLE = capGetDriverDescriptionA(0, Space(80), 80, Space(80), 80)
         Catch ex As Exception
-            ' Ohne avicap32 (nicht Windows) zählen die Videoeingänge von AForge.
+            ' Without avicap32 (not Windows) AForge's video inputs count.
             WEBCAM_AVAILABLE = New FilterInfoCollection(FilterCategory.VideoInputDevice).Count > 0
         End Try
         NotifyIcon1.Visible = True
@@ -557,7 +559,7 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Strg+Alt+Umschalt+D: zeigt oder verbirgt die versteckten Einträge.
+    ''' Ctrl+Alt+Shift+D: shows or hides the hidden items.
     ''' </summary>
     Private Sub DebugModeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DebugModeToolStripMenuItem.Click
         Dim show As Boolean = Not GerätInListeAufnehmenToolStripMenuItem.Available
@@ -567,8 +569,8 @@ Partial Public Class MDHouseBasic
     End Sub
 
     ''' <summary>
-    ''' Meldet das Gerät im Heimnetz an: "&amp;", Länge von IP_RouterLevel, IP_RouterLevel, SSID, "~",
-    ''' Passwort.
+    ''' Registers the device in the home network: "&amp;", length of IP_RouterLevel, IP_RouterLevel,
+    ''' SSID, "~", password.
     ''' </summary>
     Private Sub NetzwerkregistrationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NetzwerkregistrationToolStripMenuItem.Click
         NetworkRegistration.ShowDialog()
