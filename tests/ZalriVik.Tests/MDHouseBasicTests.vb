@@ -173,6 +173,15 @@ Public Class MDHouseBasicTests
             Assert.True(OpenConnected())
             WithTimes("06:30", "22:00", Sub() Form.ZeitenÄndernToolStripMenuItem2.PerformClick())
             Assert.Equal("6,30,22,0", Device()("ts"))
+            Dim d = ZalriVik.My.MyProject.Forms.TimeControlManagment
+            WhileOpen(d, Sub()
+                             d.ComboBoxUP.SelectedIndex = 2
+                             d.ComboBoxDOWN.SelectedIndex = 6
+                             d.btn_setTime.PerformClick()
+                         End Sub, Sub() Form.HelligkeitsschwelleSetzenToolStripMenuItem.PerformClick())
+            Assert.Equal("3,7", Device()("la"))
+            Form.BewegungsComboBox.SelectedIndex = 1
+            Assert.Equal("1", Device()("pc"))
             Form.TimeCntrl_SENS_Act.PerformClick()
             Assert.Equal("deaktivieren", Form.TimeCntrl_SENS_Act.Text)
             Assert.Equal("1", Device()("as"))
@@ -181,7 +190,6 @@ Public Class MDHouseBasicTests
             Assert.Equal("Bewegungsmelderzeit einstellen (akt.: 45 sek.)", Form.BewegungsmelderzeitEinstellenToolStripMenuItem.Text)
             WaitFor(Function() False, 2.6)
             Dim shownOn As String = Nothing
-            Dim d = ZalriVik.My.MyProject.Forms.TimeControlManagment
             WhileOpen(d, Sub()
                              shownOn = d.TimeBoxUP.Text & "-" & d.TimeBoxDOWN.Text
                              d.Close()
