@@ -206,7 +206,7 @@ Public Class DMSA
             If (SerialPort1.IsOpen() = True) Then
               NotifyIcon1.ShowBalloonTip(1500, "DMSA", "Verbindung hergestellt", ToolTipIcon.Info)
               Dim readInput1 As String
-              readInput1 = SerialPort1.ReadExisting()
+              If SerialPort1.BytesToRead > 0 Then readInput1 = SerialPort1.ReadExisting()
               Dim DMSA_VERSION_INFO() As String
               Dim tmp_version_string As String
               Dim current_version As Integer = 0
@@ -261,6 +261,7 @@ Public Class DMSA
               ' The settings read chain starts whether or not the handshake and version check
               ' succeeded.
               READ_MATH.Enabled = True
+              Exit For
             End If
           Catch
             NotifyIcon1.ShowBalloonTip(1500, "DMSA", "Verbinden fehlgeschlagen. Versuche erneut zu verbinden", ToolTipIcon.Error)
@@ -327,7 +328,7 @@ Public Class DMSA
       Try
         ' At an interval of 1 ms this runs as fast as the WinForms timer allows. A read may end in
         ' the middle of a line.
-        readInput = SerialPort1.ReadExisting()
+        readInput = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
         If (readInput = "") Then
           ' Only empty reads count. A non-empty chunk without "DMSA" leaves the counter unchanged.
           cntError += 1
@@ -459,7 +460,7 @@ Public Class DMSA
       SerialPort1.Write(vbLf)
       ' Discards whatever is buffered so that ReadLine below returns the reply to the query just
       ' sent.
-      getData = SerialPort1.ReadExisting()
+      If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
       Try
         ' Blocks the UI thread for up to ReadTimeout (1850 ms). All timers tick on the UI thread,
         ' so ReadDRO cannot read from the port during this call.
@@ -468,8 +469,7 @@ Public Class DMSA
           Dim split_string As String() = getData.Split(",")
           ' The flags are set before the indices change, so the SelectedIndexChanged handlers can
           ' tell a value read from the device from a user choice. No event fires if an index
-          ' already equals the read value, and the flag then stays set until the next change on
-          ' that box.
+          ' already equals the read value, so the flags left set are cleared after the read.
           read_math_bool(0) = True
           read_math_bool(1) = True
           read_math_bool(2) = True
@@ -481,6 +481,7 @@ Public Class DMSA
         End If
       Catch
       End Try
+      Array.Clear(read_math_bool, 0, 4)
       SerialPort1.Write("G1")
       SerialPort1.Write(vbLf)
       READ_PROTOCOLL.Enabled = True
@@ -496,7 +497,7 @@ Public Class DMSA
       System.Threading.Thread.Sleep(50)
       SerialPort1.Write("H")
       SerialPort1.Write(vbLf)
-      getData = SerialPort1.ReadExisting()
+      If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
       Try
         getData = SerialPort1.ReadLine()
         If (InStr(1, getData, "Font:") > 0) Then
@@ -510,6 +511,7 @@ Public Class DMSA
         End If
       Catch
       End Try
+      lock_font = False
       SerialPort1.Write("G1")
       SerialPort1.Write(vbLf)
       READ_UNIT.Enabled = True
@@ -592,7 +594,7 @@ Public Class DMSA
       System.Threading.Thread.Sleep(50)
       SerialPort1.Write("S")
       SerialPort1.Write(vbLf)
-      getData = SerialPort1.ReadExisting()
+      If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
       Try
         getData = SerialPort1.ReadLine()
         If (InStr(1, getData, "Protocoll:") > 0) Then
@@ -608,6 +610,7 @@ Public Class DMSA
         End If
       Catch
       End Try
+      Array.Clear(read_protocoll_bool, 0, 4)
       SerialPort1.Write("G1")
       SerialPort1.Write(vbLf)
       READ_FONT.Enabled = True
@@ -672,22 +675,23 @@ Public Class DMSA
       System.Threading.Thread.Sleep(50)
       SerialPort1.Write("Y")
       SerialPort1.Write(vbLf)
-      getData = SerialPort1.ReadExisting()
+      If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
       Try
         getData = SerialPort1.ReadLine()
         If (InStr(1, getData, "Protocoll:") > 0) Then
           Dim split_string As String() = getData.Split(",")
-          Einheit1.SelectedIndex = CInt(split_string(1))
-          Einheit2.SelectedIndex = CInt(split_string(2))
-          Einheit3.SelectedIndex = CInt(split_string(3))
-          Einheit4.SelectedIndex = CInt(split_string(4))
           read_unit_bool(0) = True
           read_unit_bool(1) = True
           read_unit_bool(2) = True
           read_unit_bool(3) = True
+          Einheit1.SelectedIndex = CInt(split_string(1))
+          Einheit2.SelectedIndex = CInt(split_string(2))
+          Einheit3.SelectedIndex = CInt(split_string(3))
+          Einheit4.SelectedIndex = CInt(split_string(4))
         End If
       Catch
       End Try
+      Array.Clear(read_unit_bool, 0, 4)
 
       SerialPort1.Write("G1")
       SerialPort1.Write(vbLf)
