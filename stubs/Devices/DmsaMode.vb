@@ -1,9 +1,10 @@
 ' Stand-in for the DMSA measuring display box (a host, not part of the program) on its USB serial
 ' wire: four scales whose positions move, the box's settings and the commands DMSA.vb sends.
 ' Commands end with LF; replies and stream lines end with CR LF.
-'   mono Devices.exe Dmsa [version] [memory file]
-'     version      firmware it reports, default 1.0.4
-'     memory file  the box's settings memory (key=value lines): read at start, written after each change
+'   mono Devices.exe Dmsa [version] [state file]
+'     version     firmware it reports, default 1.0.4
+'     state file  the box's settings and stream state (key=value lines): read at start, written after
+'                 each command that changes them
 ' Commands:
 '   z               -> "DMSA.<version>"
 '   G1 / G0         start / stop the live stream: every 50 ms "DMSAn:<value>,<sign>,<unit>" for n = 1..4,
@@ -21,17 +22,16 @@ Module DmsaMode
     Private ReadOnly Position As Double() = {12345, 67890, 2500, 0}
     Private ReadOnly Speed As Double() = {20, 50, -10, 5}
     Private ReadOnly Setting As New Dictionary(Of String, String) From {
-        {"Math", "0,0,0,0"}, {"Protocoll", "0,0,0,0"}, {"Unit", "0,0,0,0"}, {"Font", "0"}, {"Pin", "1234"}, {"Name", "A"}}
-    Private Streaming As Boolean = False
+        {"Math", "0,0,0,0"}, {"Protocoll", "0,0,0,0"}, {"Unit", "0,0,0,0"}, {"Font", "0"}, {"Pin", "1234"}, {"Name", "A"}, {"Stream", "0"}}
     Private Version As String = "1.0.4"
-    Private Memory As String = Nothing
+    Private StateFile As String = Nothing
     Private ReadOnly Gate As New Object()
 
     Sub Run(args As String())
         If args.Length > 1 Then Version = args(1)
-        If args.Length > 2 Then Memory = args(2)
-        If Memory IsNot Nothing AndAlso File.Exists(Memory) Then
-            For Each stored In File.ReadAllLines(Memory)
+        If args.Length > 2 Then StateFile = args(2)
+        If StateFile IsNot Nothing AndAlso File.Exists(StateFile) Then
+            For Each stored In File.ReadAllLines(StateFile)
                 Dim kv = stored.Split(New Char() {"="c}, 2)
                 If kv.Length = 2 Then Setting(kv(0)) = kv(1)
             Next
@@ -59,7 +59,7 @@ Module DmsaMode
         Dim arg = c.Substring(1)
         Select Case c(0)
             Case "z"c : SerialWrite("DMSA." & Version & vbCrLf)
-            Case "G"c : Streaming = (arg = "1")
+            Case "G"c : Store("Stream", arg)
             Case "R"c : Position(CInt(arg) - 1) = 0
             Case "K"c : SetAxis("Math", arg)
             Case "U"c : SetAxis("Protocoll", arg)
@@ -83,7 +83,7 @@ Module DmsaMode
 
     Private Sub Store(key As String, value As String)
         Setting(key) = value
-        If Memory IsNot Nothing Then File.WriteAllLines(Memory, Setting.Select(Function(kv) kv.Key & "=" & kv.Value))
+        If StateFile IsNot Nothing Then File.WriteAllLines(StateFile, Setting.Select(Function(kv) kv.Key & "=" & kv.Value))
     End Sub
 
     ''' <summary>Moves the scales and, while streaming, sends what the box shows for each axis.</summary>
@@ -102,7 +102,7 @@ Module DmsaMode
                     Dim value = If(inch, mm / 25.4 * 1000, mm * 100)
                     frame.Append("DMSA" & (n + 1) & ":" & CLng(Math.Abs(value)) & "," & If(value < 0, "1", "0") & "," & If(inch, "0", "1") & vbCrLf)
                 Next
-                If Streaming Then SerialWrite(frame.ToString())
+                If Setting("Stream") = "1" Then SerialWrite(frame.ToString())
             End SyncLock
         Loop
     End Sub

@@ -23,4 +23,22 @@ Public Class HubTests
             hub.Hide()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ButtonDMSAOpensDMSAAndRemembersIt()
+        ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
+        Dim hub = ZalriVik.My.MyProject.Forms.Form1
+        hub.Show()
+        Application.DoEvents()
+        Try
+            hub.ButtonDMSA.PerformClick()
+            Assert.True(ZalriVik.My.MyProject.Forms.DMSA.Visible)
+            Assert.False(hub.Visible)
+            Assert.Equal("DMSA", ZalriVik.My.Settings.FORM_START_DEF)
+        Finally
+            ZalriVik.My.MyProject.Forms.DMSA.Close()
+            ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
+            ZalriVik.My.MyProject.Forms.Form1.Hide()
+        End Try
+    End Sub
 End Class
