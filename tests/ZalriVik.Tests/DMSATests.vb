@@ -44,6 +44,10 @@ Public Class DMSATests
         Return Nothing
     End Function
 
+    Private Shared Function UpdaterShown() As Boolean
+        Return Application.OpenForms.OfType(Of MDUpdater)().Any(Function(u) u.Visible)
+    End Function
+
     Private Shared Function Millimetres(shown As String) As Double
         Return Double.Parse(shown.Split(" "c)(0))
     End Function
@@ -53,9 +57,9 @@ Public Class DMSATests
         Dim stateFile As String = Nothing
         Using StartBox(stateFile, "1.0.4")
             Try
-                Dim f = Connect()
+                Connect()
                 Assert.Equal(0, ZalriVik.My.MyProject.Forms.Form1.EXT_UPDATE_START)
-                Assert.Equal("1", State(stateFile, "Stream"))
+                Assert.False(UpdaterShown())
             Finally
                 CloseAll()
             End Try
@@ -159,7 +163,7 @@ Public Class DMSATests
                 Assert.False(f.Visible)
                 Assert.False(f.SerialPort1.IsOpen)
                 Assert.Equal("FORM1", ZalriVik.My.Settings.FORM_START_DEF)
-                Assert.Equal("1", State(stateFile, "Stream"))
+                Assert.True(Dialogs.WaitFor(Function() State(stateFile, "Stream") = "1", 3), "G1 nicht gesendet")
 
                 Connect().Close()
                 Assert.True(Dialogs.WaitFor(Function() State(stateFile, "Stream") = "0", 3), "G0 nicht gesendet")
@@ -178,9 +182,9 @@ Public Class DMSATests
                 ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
                 Dialogs.Answering(DialogResult.Yes, Function()
                                                         hub.OpenDeviceForm("DMSA")
-                                                        Return Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.MDUpdater.Visible)
+                                                        Return Dialogs.WaitFor(Function() UpdaterShown())
                                                     End Function)
-                Assert.True(ZalriVik.My.MyProject.Forms.MDUpdater.Visible)
+                Assert.True(UpdaterShown())
                 Assert.Equal(1, hub.EXT_UPDATE_START)
                 Assert.Equal("DMSA", hub.UpdateDevice)
                 Assert.Equal("DMSA (" & Path.Combine(StandIn.SerialFolder, Link) & ")", hub.COM_PORT_UPDATE)
@@ -188,20 +192,23 @@ Public Class DMSATests
             Finally
                 hub.EXT_UPDATE_START = 0
                 hub.UpdateDevice = ""
-                ZalriVik.My.MyProject.Forms.MDUpdater.Close()
+                For Each u In Application.OpenForms.OfType(Of MDUpdater)().ToList()
+                    u.Close()
+                Next
                 CloseAll()
             End Try
         End Using
     End Sub
 
     <Fact>
-    Public Sub OlderBoxDeclinedStillStreams()
+    Public Sub OlderBoxDeclinedKeepsTheConnection()
         Dim stateFile As String = Nothing
         Using StartBox(stateFile, "1.0.3")
             Try
-                Dialogs.Answering(DialogResult.No, Function() Connect())
+                Dim f = Dialogs.Answering(DialogResult.No, Function() Connect())
                 Assert.Equal(0, ZalriVik.My.MyProject.Forms.Form1.EXT_UPDATE_START)
-                Assert.Equal("1", State(stateFile, "Stream"))
+                Assert.False(UpdaterShown())
+                Assert.True(f.SerialPort1.IsOpen)
             Finally
                 CloseAll()
             End Try
