@@ -282,8 +282,8 @@ Partial Class HouseControl
             ' The device texts must match as written, for example "Licht Terasse". Any other
             ' spelling falls through and nothing is stored.
             If Objekt = "Licht Weg" Then
-                Aussenlicht.LDRVerbraucher1 = LDRUP
-                Aussenlicht.LDRVerbraucher1 = LDRDOWN
+                Aussenlicht.LDRVerbraucher1_UP = LDRUP
+                Aussenlicht.LDRVerbraucher1_DOWN = LDRDOWN
             ElseIf Objekt = "Licht Dach" Then
                 ' For the outdoor lights, roof, balcony and terrace take slots 2, 3 and 4 in that
                 ' order. A new outdoor light needs its own branch and its own slot.

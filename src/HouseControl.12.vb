@@ -51,6 +51,8 @@ Partial Public Class HouseControl
                         ' changes.
                         KlingelIvent = 1 : KlingelAction = 0
                         KlingelPopUp.Show()
+                        ' Timer5 acts on the popup's answer.
+                        Timer5.Start()
                     End If
                 End If
 

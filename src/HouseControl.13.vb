@@ -237,14 +237,14 @@ Partial Class HouseControl
             BoxLDRDown.SelectedIndex = GetVarStructNmbr(LDRDOWN)
             BoxLDRUP.SelectedIndex = GetVarStructNmbr(LDRUP)
         Else
-            ' Zusatz reads module-level outdoor values instead of stored keys, and only for
-            ' Aussenanlage. Other Zusatz objects keep the boxes' previous contents.
+            ' Zusatz reads its outdoor values instead of stored keys, and only for Aussenanlage.
+            ' Other Zusatz objects keep the boxes' previous contents.
             If ZimmerNamen(ValueChmbr) = "Zusatz" Then
                 If ObjektZusatzNamen(ValueObjkt) = "Aussenanlage" Then
-                    TimeBoxDOWN.Text = TimDownOutdoor
-                    TimeBoxUP.Text = TimUpOutdoor
-                    BoxLDRDown.SelectedIndex = LDRDownOutdoor
-                    BoxLDRUP.SelectedIndex = LDRUpOutdoor
+                    TimeBoxDOWN.Text = Zusatz.TimDownOutdoor
+                    TimeBoxUP.Text = Zusatz.TimUpOutdoor
+                    BoxLDRDown.SelectedIndex = Zusatz.LDRDownOutdoor
+                    BoxLDRUP.SelectedIndex = Zusatz.LDRUpOutdoor
                 End If
             Else
                 If ZimmerNamen(ValueChmbr) = "Aussenbeleuchtung" Then

@@ -90,6 +90,16 @@ Partial Public Class HouseControl
 
     Private Sub KontrastZurücksetzenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KontrastZurücksetzenToolStripMenuItem.Click
         SendWLAN_STRING("?9g", True)
+        Thread.Sleep(ReceiveWaitDelay)
+        Try
+            If GetWLAN_DATA() = "Y-KON" Then
+                NotifyIcon1.ShowBalloonTip(1500, "HouseControl", "Kontrast zurückgesetzt", ToolTipIcon.Info)
+            Else
+                NotifyIcon1.ShowBalloonTip(1500, "HouseControl", "Fehler beim Schreiben der Werte", ToolTipIcon.Error)
+            End If
+        Catch ex As Exception
+            NotifyIcon1.ShowBalloonTip(1500, "HouseControl", "Fehler beim Schreiben der Werte", ToolTipIcon.Error)
+        End Try
     End Sub
 
     Private Sub LeuchtmittelEinstellenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LeuchtmittelEinstellenToolStripMenuItem.Click
@@ -158,10 +168,10 @@ Partial Public Class HouseControl
             Dim Konvertier As String = "&" + (Form1.IP_RouterLevel.Length).ToString() + Form1.IP_RouterLevel +
                 Form1.NetWorkSSID.ToString() + "~" + Form1.NetWorkPasswort.ToString()
             Try
-                ' Registration uses this hard-coded address, not the usual device connection.
-                ' Connect or write failures are swallowed, and the balloons and timer restart
-                ' still follow.
-                ConnectToIP("192.168.4.232")
+                ' Registration uses the device's access-point address (setting IP_HouseControl),
+                ' not the usual device connection. Connect or write failures are swallowed, and
+                ' the balloons and timer restart still follow.
+                ConnectToIP(My.Settings.IP_HouseControl)
                 If Client.Connected = True Then
                     wifi_write.WriteLine(Konvertier.ToString())
                     wifi_write.Flush()

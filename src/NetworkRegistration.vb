@@ -7,9 +7,6 @@ Public Class NetworkRegistration
 
     Private WithEvents RunningMode As SystemEvents
 
-    ''' <summary>
-    ''' Closing with the window button skips this, leaving NetWorkRegistartation as it was.
-    ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Form1.NetWorkRegistartation = False
         Me.Close()
@@ -32,6 +29,14 @@ Public Class NetworkRegistration
 
     Private Sub NetworkRegistration_Load(sender As Object, e As EventArgs) Handles Me.Load
 
+    End Sub
+
+    ''' <summary>
+    ''' Every opening starts unregistered, so closing with the window button sends nothing; only
+    ''' btngrun sets NetWorkRegistartation.
+    ''' </summary>
+    Private Sub NetworkRegistration_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then Form1.NetWorkRegistartation = False
     End Sub
 
     Private Sub PowerChanged(ByVal sender As Object,
