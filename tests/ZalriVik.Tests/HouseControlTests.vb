@@ -12,6 +12,7 @@ Public Class HouseControlTests
         ZalriVik.My.Settings.IP_HouseControl = Adresse
         ZalriVik.My.Settings.IPKamera_activ = False
         ZalriVik.My.MyProject.Forms.Form1.IP_HouseControl = Adresse
+        ZalriVik.My.MyProject.Forms.Form1.Version_HouseControl = 100   ' the stand-in's: no update offer
         ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("HouseControl")
         Dim hc = ZalriVik.My.MyProject.Forms.HouseControl
         Application.DoEvents()
@@ -158,6 +159,78 @@ Public Class HouseControlTests
                 Assert.Equal(250, hc.KlingelAction)
                 Assert.True(WaitFor(Function() hc.KlingelAction = 0 And Not hc.Timer5.Enabled, 3))
             Finally
+                Schliessen()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProgrammedTimesAndThresholdsAreKeptPerObject()
+        Using StandIn.Network("HouseControl", Adresse)
+            Dim hc = Oeffnen()
+            Try
+                Schieben(hc.SliderZimmer, 15)         ' Zusatz, Aussenanlage
+                hc.TimeBoxUP.Text = "07:30" : hc.TimeBoxDOWN.Text = "20:15"
+                hc.btn_setTime.PerformClick()
+                Schieben(hc.SliderZimmer, 0) : Schieben(hc.SliderZimmer, 15)
+                Assert.Equal("07:30", hc.TimeBoxUP.Text)
+                Assert.Equal("20:15", hc.TimeBoxDOWN.Text)
+                Schieben(hc.SliderZimmer, 13)         ' Aussenbeleuchtung, Licht Weg
+                hc.BoxLDRUP.SelectedIndex = 5 : hc.BoxLDRDown.SelectedIndex = 2
+                hc.btnLDRSet.PerformClick()
+                Schieben(hc.SliderObjekt, 1) : Schieben(hc.SliderObjekt, 0)
+                Assert.Equal(5, hc.BoxLDRUP.SelectedIndex)
+                Assert.Equal(2, hc.BoxLDRDown.SelectedIndex)
+                Schieben(hc.SliderZimmer, 3) : Schieben(hc.SliderObjekt, 3)   ' Küche, Licht Decke 2
+                Ausloesen(hc.CheckBoxTIME, "OnClick")
+                Assert.True(hc.CheckBoxTIME.Checked)
+                Schieben(hc.SliderObjekt, 2)
+                Assert.False(hc.CheckBoxTIME.Checked)
+                Schieben(hc.SliderObjekt, 3)
+                Assert.True(hc.CheckBoxTIME.Checked)
+            Finally
+                Schliessen()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeviceErrorBlinksUntilItsMessageIsRead()
+        Using StandIn.Network("HouseControl", Adresse, "error")
+            Dim hc = Oeffnen()
+            Try
+                Assert.True(hc.ZeigerFarbe.Visible)
+                Assert.True(hc.Timer4.Enabled)
+                hc.ErrorwarnungEntgegennehmenToolStripMenuItem.PerformClick()
+                Assert.False(hc.ZeigerFarbe.Visible)
+                Assert.False(hc.Timer4.Enabled)
+                Assert.Equal("0"c, Geraet("?5p")(3))
+            Finally
+                Schliessen()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdateOfferHandsTheChosenCardToTheUpdater()
+        Using StandIn.Network("HouseControl", Adresse)
+            Dim hc = Oeffnen()
+            Dim hub = ZalriVik.My.MyProject.Forms.Form1
+            Try
+                hub.Version_HouseControl = 101
+                SobaldOffen(Of HouseBasic_Updatetyp)(Sub(f) f.Button1.PerformClick())   ' display card
+                Answering(DialogResult.Yes, Function()
+                                                hc.VersionAuslesenToolStripMenuItem1.PerformClick()
+                                                Return True
+                                            End Function)
+                Assert.Equal(2, hub.HouseControlTyp)
+                Assert.Equal(1, hub.EXT_UPDATE_START)
+                Assert.Equal("HouseControlDisplay", hub.UpdateDevice)
+                Assert.Equal(Adresse, hub.MyUsedIPUpdate)
+                Assert.True(ZalriVik.My.MyProject.Forms.MDUpdater.Visible)
+                Assert.False(hc.Visible)
+            Finally
+                hub.EXT_UPDATE_START = 0 : hub.UpdateDevice = "" : hub.MyUsedIPUpdate = "" : hub.HouseControlTyp = 0
                 Schliessen()
             End Try
         End Using
