@@ -217,7 +217,7 @@ Partial Public Class HouseControl
                     ' The button is only updated when the current selection is
                     ' Zusatz/Aussenanlage. Otherwise it shows another object's text, which must be
                     ' left alone.
-                    If ZimmerNamen(ValueChmbr) = "Zusatz" And ObjektZusatzNamen(ValueObjkt) = "Aussenanlage" Then
+                    If ZimmerNamen(ValueChmbr) = "Zusatz" AndAlso ObjektZusatzNamen(ValueObjkt) = "Aussenanlage" Then
                         button_upORswitch.Text = Zusatz.ButtonSwitchText(0)
                         Me.Refresh()
                     End If

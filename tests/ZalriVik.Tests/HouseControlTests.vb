@@ -24,7 +24,8 @@ Public Class HouseControlTests
             If f IsNot ZalriVik.My.MyProject.Forms.Form1 Then f.Dispose()
         Next
         ZalriVik.My.MyProject.Forms.HouseControl.Dispose()
-        ZalriVik.My.MyProject.Forms.Form1.Hide()
+        ' A hub shown by the back link has had its one Shown event: a fresh one replaces it.
+        If ZalriVik.My.MyProject.Forms.Form1.Visible Then ZalriVik.My.MyProject.Forms.Form1.Dispose()
         ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
     End Sub
 
@@ -98,6 +99,10 @@ Public Class HouseControlTests
                 Assert.Equal("AL2ON", hc.WichReceiveText(1))
                 Schieben(hc.SliderZimmer, 15) : Schieben(hc.SliderObjekt, 2)
                 Assert.Equal("ONKabuff", hc.WichReceiveText(1))
+                ' "?9h" appends the room: Küche's lamp types go out as "?9h11" and four type codes.
+                Schieben(hc.SliderZimmer, 3)
+                hc.LampTypeDecke1.SelectedIndex = 1
+                hc.LeuchtmittelEinstellenToolStripMenuItem.PerformClick()
             Finally
                 Schliessen()
             End Try
@@ -201,6 +206,10 @@ Public Class HouseControlTests
             Try
                 Assert.True(hc.ZeigerFarbe.Visible)
                 Assert.True(hc.Timer4.Enabled)
+                ' The poll's error branch with an object past the four Zusatz names selected.
+                Schieben(hc.SliderObjekt, 5)
+                hc.TimeBox1.Text = ""
+                Assert.True(WaitFor(Function() hc.TimeBox1.Text = "30", 8))
                 hc.ErrorwarnungEntgegennehmenToolStripMenuItem.PerformClick()
                 Assert.False(hc.ZeigerFarbe.Visible)
                 Assert.False(hc.Timer4.Enabled)
@@ -231,6 +240,34 @@ Public Class HouseControlTests
                 Assert.False(hc.Visible)
             Finally
                 hub.EXT_UPDATE_START = 0 : hub.UpdateDevice = "" : hub.MyUsedIPUpdate = "" : hub.HouseControlTyp = 0
+                Schliessen()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CameraSettingsHelpAndBackToTheHub()
+        Using StandIn.Network("HouseControl", Adresse)
+            Dim hc = Oeffnen()
+            Try
+                SobaldOffen(Of IPCamera_Inputs)(Sub(f)
+                                                    f.BOX_IP.Text = "http://127.0.0.5:8080/" : f.BOX_NAME.Text = "gast" : f.BOX_PW.Text = "pw"
+                                                    f.btn_ok.PerformClick()
+                                                End Sub)
+                Ausloesen(hc.IPKamera, "OnClick")
+                Assert.Equal("IP-Kamera aktiviert", hc.IPKamera.Text)
+                Assert.True(ZalriVik.My.Settings.IPKamera_activ)
+                Assert.Equal("http://127.0.0.5:8080/", ZalriVik.My.Settings.IPKamera_IP)
+                Ausloesen(hc.IPKamera, "OnClick")
+                Assert.False(ZalriVik.My.Settings.IPKamera_activ)
+                Assert.Equal("", ZalriVik.My.Settings.IPKamera_IP)
+                Ausloesen(hc.linkhelp, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(hc.linkhelp.Links(0)))
+                Assert.True(ZalriVik.My.MyProject.Forms.HouseControl_Hilfedatei.Visible)
+                Ausloesen(hc.LinkLabel2, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(hc.LinkLabel2.Links(0)))
+                Assert.True(ZalriVik.My.MyProject.Forms.Form1.Visible)
+                Assert.False(hc.Visible)
+                Assert.Equal("FORM1", ZalriVik.My.Settings.FORM_START_DEF)
+            Finally
                 Schliessen()
             End Try
         End Using
