@@ -134,7 +134,7 @@ Public Class HouseControlTests
     End Sub
 
     <Fact>
-    Public Sub ToggleAnswersAndShowsInTheNextStatusPoll()
+    Public Sub TogglesAnswerShowInTheNextPollAndFactoryResetClearsThem()
         Using StandIn.Network("HouseControl", Adresse)
             Dim hc = Oeffnen()
             Try
@@ -146,6 +146,16 @@ Public Class HouseControlTests
                 hc.MechanischerGongAktiviertToolStripMenuItem.Text = ""
                 Assert.True(WaitFor(Function() hc.UrlaubsmodusAktivierenToolStripMenuItem.Text = "Urlaubsmodus deaktivieren" And
                                         hc.MechanischerGongAktiviertToolStripMenuItem.Text = "Mechanischer-Gong aktiviert", 8))
+                hc.RegensensorMenu.PerformClick()
+                Assert.Equal("Regensensor deaktivieren", hc.RegensensorMenu.Text)
+                ' The factory reset puts every toggle back, as the next poll shows.
+                Answering(DialogResult.Yes, Function()
+                                                hc.WerkseinstellungenToolStripMenuItem.PerformClick()
+                                                Return True
+                                            End Function)
+                Assert.True(WaitFor(Function() hc.UrlaubsmodusAktivierenToolStripMenuItem.Text = "Urlaubsmodus aktivieren" And
+                                        hc.MechanischerGongAktiviertToolStripMenuItem.Text = "Melodischer-Gong aktiviert" And
+                                        hc.RegensensorMenu.Text = "Regensensor aktivieren", 8))
             Finally
                 Schliessen()
             End Try
