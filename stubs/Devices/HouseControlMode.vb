@@ -2,6 +2,7 @@
 ' "mono Devices.exe HouseControl [address] [ring] [error]" listens on TCP <address>:2020 (default
 ' 127.0.0.5), one line per connection, and answers from the state it keeps. "ring" means the
 ' doorbell was pressed before the start, "error" that the device has an error to report.
+' Lines are read and written in Encoding.Default, as the program's StreamReader/StreamWriter do.
 '
 ' Commands (room = the program's GiveChambreValue, 0 Esszimmer .. 15 Aussenbeleuchtung,
 ' 16 Zusatz, 17 Torsysteme; o = object index, one digit; s = state 1 on/up/open, 0 off/down/close):
