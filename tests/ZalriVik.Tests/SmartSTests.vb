@@ -129,6 +129,18 @@ Public Class SmartSTests
     End Sub
 
     <Fact>
+    Public Sub TooMuchSoundIsNotWrittenAndANameGetsSound()
+        Pick(Form.Button44, Wav("lang.wav", 22050, 8, 1, 528 * 8191 + 1))
+        Assert.True(Free() < 0)
+        Choosing(Form.SaveFileDialog1, Function(proposed) Path.Combine(Folder, proposed), AddressOf Form.CreateSoundFile.PerformClick)
+        Assert.Empty(Directory.GetFiles(Folder, "*.mds"))
+
+        Pick(Form.Button44, Wav("kurz.wav", 22050, 8, 1, 300))
+        Choosing(Form.SaveFileDialog1, Function(proposed) Path.Combine(Folder, "Lok.mds"), AddressOf Form.CreateSoundFile.PerformClick)
+        Assert.Equal({"Lok Sound.mds"}, Directory.GetFiles(Folder, "*.mds").Select(Function(f) Path.GetFileName(f)))
+    End Sub
+
+    <Fact>
     Public Sub ReturningGoesBackToTheHub()
         ClickLink(Form.LinkLabel2)
         Assert.False(Form.Visible)
