@@ -19,12 +19,15 @@ Public Class SmartSTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Form.Visible Then ClickLink(Form.LinkLabel2)
-        ZalriVik.My.MyProject.Forms.SMART_S = Nothing
-        ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
-        ' Shown kommt nur beim ersten Zeigen: ein neues Form1, wie es vor dem Test war.
-        ZalriVik.My.MyProject.Forms.Form1 = Nothing
-        Directory.Delete(Folder, True)
+        Try
+            If Form.Visible Then ClickLink(Form.LinkLabel2)
+        Finally
+            ZalriVik.My.MyProject.Forms.SMART_S = Nothing
+            ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
+            ' Shown kommt nur beim ersten Zeigen: ein neues Form1, wie es vor dem Test war.
+            ZalriVik.My.MyProject.Forms.Form1 = Nothing
+            Directory.Delete(Folder, True)
+        End Try
     End Sub
 
     ''' <summary>Eine WAV-Datei (PCM) mit n Abtastwerten 128..177 je Kanal.</summary>
@@ -138,6 +141,18 @@ Public Class SmartSTests
         Pick(Form.Button44, Wav("kurz.wav", 22050, 8, 1, 300))
         Choosing(Form.SaveFileDialog1, Function(proposed) Path.Combine(Folder, "Lok.mds"), AddressOf Form.CreateSoundFile.PerformClick)
         Assert.Equal({"Lok Sound.mds"}, Directory.GetFiles(Folder, "*.mds").Select(Function(f) Path.GetFileName(f)))
+    End Sub
+
+    <Fact>
+    Public Sub TheQuestionMarkOpensTheSoundHelp()
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form.Label3, {EventArgs.Empty})
+        Dim help = ZalriVik.My.MyProject.Forms.MDUpdater_Hilfedatei
+        Try
+            Assert.True(help.Visible)
+            Assert.Contains("Sounddateien", help.Textboxx.Text)
+        Finally
+            help.Close()
+        End Try
     End Sub
 
     <Fact>
