@@ -13,7 +13,7 @@ Partial Public Class SmartController
     Private Current_Prog_max As Integer = WaitReadOutTime
     Private hw_version As Integer = 0
     Private CurrentLimitSetter As Integer = 500
-    Private Sys_Connected As Boolean = True
+    Private Sys_Connected As Boolean = False
     Private DriveDirForward As Boolean = True
     Private UpdateIsInProgress As Boolean = False
     Private ListeSchreibenLesenInProgress As Boolean = False

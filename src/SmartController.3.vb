@@ -73,7 +73,7 @@ Partial Public Class SmartController
                         SerialPort1.PortName = Form1.GetCOM_ID_PORTonly(myPort(i))
 
                         SerialPort1.BaudRate = 9600
-                        SerialPort1.Encoding = System.Text.Encoding.Default
+                        SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
 
                         SerialPort1.ReadTimeout = 8000
                         SerialPort1.WriteTimeout = WaitReadOutTime
@@ -97,7 +97,7 @@ Partial Public Class SmartController
                                 SerialPort1.Write(Packet255)
                                 Threading.Thread.Sleep(20)
                                 Dim myRes As String = ""
-                                myRes = SerialPort1.ReadExisting()
+                                myRes = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                                 If InStr(1, myRes, "MDTERM") > 0 Then
                                     Exit For
                                 End If
@@ -113,7 +113,7 @@ Partial Public Class SmartController
 
 
                             SerialPort1.BaudRate = 57600
-                            SerialPort1.Encoding = System.Text.Encoding.Default
+                            SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
 
                             SerialPort1.ReadTimeout = 8000
                             SerialPort1.WriteTimeout = WaitReadOutTime
@@ -127,7 +127,7 @@ Partial Public Class SmartController
                                 For j = 0 To BREAK
                                     SerialPort1.Write(Packet255)
                                     Threading.Thread.Sleep(20)
-                                    myRes_2 = SerialPort1.ReadExisting()
+                                    myRes_2 = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                                     If InStr(1, myRes_2, "MDTERM") > 0 Then
                                         Exit For
                                     End If
@@ -145,7 +145,7 @@ Partial Public Class SmartController
                                 Threading.Thread.Sleep(80)
                                 ' Discards whatever the probes left in the buffer, so the ReadLine
                                 ' below gets the reply to "z".
-                                ReadBuffer = SerialPort1.ReadExisting()
+                                ReadBuffer = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                                 Dim OldGen As Integer = 0
 
                                 Threading.Thread.Sleep(WaitTime)
@@ -192,7 +192,7 @@ Partial Public Class SmartController
 
                                         '_________ CHK overload ____________
 
-                                        ReadBuffer = SerialPort1.ReadExisting()
+                                        ReadBuffer = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                                         SerialPort1.Write("U")
                                         SerialPort1.Write(vbLf)
                                         Threading.Thread.Sleep(WaitTime)
@@ -258,6 +258,9 @@ Partial Public Class SmartController
 
                     End Try
 
+                    ' The first programmer that answers is kept.
+                    If SerialPort1.IsOpen = True Then Exit For
+
                 End If
 
             Next
@@ -287,10 +290,10 @@ Partial Public Class SmartController
 
             Threading.Thread.Sleep(50)
 
-            ReadVStatus = ReadVStatus + SerialPort1.ReadExisting()
-            ReadVStatus = ReadVStatus + SerialPort1.ReadExisting()
-            ReadVStatus = ReadVStatus + SerialPort1.ReadExisting()
-            ReadVStatus = ReadVStatus + SerialPort1.ReadExisting()
+            ReadVStatus = ReadVStatus + If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
+            ReadVStatus = ReadVStatus + If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
+            ReadVStatus = ReadVStatus + If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
+            ReadVStatus = ReadVStatus + If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
 
             If InStr(1, ReadVStatus, "STATUS:") > 0 Then
 
@@ -470,6 +473,8 @@ Partial Public Class SmartController
         SwitchAddr.Text = My.Settings.SwitchAddr
         ProtokollTrack.SelectedIndex = My.Settings.ProtoColl
         ProtokollTrack.Refresh()
+        ' The maximum is set first, so the speed-step choice below can lower it.
+        SpeedStep.Maximum = 128
         DriveSteps.SelectedIndex = My.Settings.SpeedSteps
         DriveSteps.Refresh()
         RocoMode.Checked = My.Settings.RocoMode
@@ -481,7 +486,6 @@ Partial Public Class SmartController
 
         NotifyIcon1.Visible = True
 
-        SpeedStep.Maximum = 128
         DriveLeft.BackColor = Color.YellowGreen
 
         Timer1.Interval = 100
@@ -631,7 +635,7 @@ Partial Public Class SmartController
                         Dim ReadCurrent As String
 
                         ' Clears stale input before the request.
-                        ReadCurrent = SerialPort1.ReadExisting()
+                        ReadCurrent = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
 
                         Dim Read_Value As Integer = 0
                         Dim CvResult As Integer = 0

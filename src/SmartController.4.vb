@@ -22,7 +22,7 @@ naarr:
                     Refresh()
                     ' Discard whatever is already buffered so the ReadLine below sees the reply to
                     ' this command. This runs again on every retry.
-                    LastMessage = SerialPort1.ReadExisting()
+                    LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                     ' CVs are entered from 1 but sent from 0, so the 1..1024 range fits into two
                     ' bytes.
                     Dim mywert As Integer = CInt(cvaddr.Text.Trim) - 1
@@ -104,7 +104,7 @@ workaround:
                     RW_LB.ForeColor = Color.Red
                     Refresh()
                     cvValue.Text = ""
-                    LastMessage = SerialPort1.ReadExisting()
+                    LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                     RegLowValue = 0
                     RegHighValue = 0
                     Dim myreg As Integer = CInt(RegisterRegValue.Text.Trim) - 1
@@ -113,7 +113,7 @@ workaround:
                     Dim cmdtmp As String = "RR" & Chr(myreg) & Chr(ProtokollTrack.SelectedIndex) & Chr(10)
                     SerialPort1.Write(cmdtmp)
 
-                    Threading.Thread.Sleep(510000)
+                    Threading.Thread.Sleep(WaitReadOutTime)
                     Try
                         ' ReadLine drops the line feed it stops at, so one is appended. A value
                         ' byte of 10 is itself a line feed and ends the line early; the appended
@@ -192,7 +192,7 @@ naaarr:
                     RW_LB.ForeColor = Color.Red
                     Refresh()
 
-                    LastMessage = SerialPort1.ReadExisting()
+                    LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                     Dim myreg As Integer = CInt(RegisterRegValue.Text.Trim) - 1
                     ' Telegram "R0", zero-based register, value byte, protocol index, line feed.
                     ' Register 3 with value 12 gives Chr(2) Chr(12).
@@ -346,7 +346,7 @@ naaarr:
             ' reply. A short circuit, a read error, a missing marker or an exception therefore all
             ' skip the later steps.
             Fehlerundvorzeitig = True
-            LastMessage = SerialPort1.ReadExisting()
+            LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
             'Hersteller
             RegLowValue = 0
             RegHighValue = 0
@@ -396,7 +396,7 @@ weiter1:
                 'Version
                 RW_LB.Text = "Decoder Version lesen"
                 Fehlerundvorzeitig = True
-                LastMessage = SerialPort1.ReadExisting()
+                LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                 cvadress = 6
                 Telegram = "CR" & Chr(Fix(cvadress / 256)) & Chr(cvadress) & Chr(ProtokollTrack.SelectedIndex) & Chr(10)
                 SerialPort1.Write(Telegram)
@@ -441,7 +441,7 @@ weiter2:
                     RW_LB.Text = "Decoder Decoder-ID 1 lesen"
 
                     Fehlerundvorzeitig = True
-                    LastMessage = SerialPort1.ReadExisting()
+                    LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                     cvadress = 104
                     Telegram = "CR" & Chr(Fix(cvadress / 256)) & Chr(cvadress) & Chr(ProtokollTrack.SelectedIndex) & Chr(10)
 
@@ -488,7 +488,7 @@ weiter3:
                     RW_LB.Text = "Decoder Decoder-ID 2 lesen"
 
                     Fehlerundvorzeitig = True
-                    LastMessage = SerialPort1.ReadExisting()
+                    LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                     cvadress = 105
                     Telegram = "CR" & Chr(Fix(cvadress / 256)) & Chr(cvadress) & Chr(ProtokollTrack.SelectedIndex) & Chr(10)
                     SerialPort1.Write(Telegram)

@@ -23,7 +23,7 @@ Partial Public Class SmartController
                 Me.Refresh()
                 ' The result is never used. Reading it empties the input buffer, so the ReadLine
                 ' below sees only the reply to this command.
-                Dim ReadString As String = SerialPort1.ReadExisting()
+                Dim ReadString As String = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                 Dim StatusByte As Integer = 0
                 Dim ValueByte As Integer = 0
                 ' The module is sent 16 for CV17 and 17 for CV18, so the number on the wire is one
@@ -268,7 +268,7 @@ Partial Public Class SmartController
     ''' Writes a file listing CV numbers 1 to N, each followed by "," and CRLF. For N = 3 the
     ''' content is "1,\r\n2,\r\n3,\r\n".
     ''' </summary>
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         Const MySpacer As String = "," & vbCrLf
         Dim MaxCVnums As Integer
         Dim MaxCVnumberString As String = InputBox("Max. CV-Anzahl eingeben:").Trim
@@ -311,7 +311,7 @@ Partial Public Class SmartController
         End If
     End Sub
 
-    Private Sub Button8_Click(sender As Object, e As EventArgs)
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         ' Cancelling only clears the flag and shows a notice. Nothing happens if no list run is
         ' active.
         If ListeSchreibenLesenInProgress = True Then
@@ -321,7 +321,7 @@ Partial Public Class SmartController
             End If
         End If
     End Sub
-    Private Sub CheckBox9_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox9_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox9.CheckedChanged
         ' Saved on every change, so the notification choice survives a restart.
         My.Settings.NoNotifySC = CheckBox9.Checked
         My.Settings.Save()
@@ -330,7 +330,7 @@ Partial Public Class SmartController
     ''' <summary>
     ''' Saves the limit to settings on every scroll step. The value is shown in mA.
     ''' </summary>
-    Private Sub CurrentTrackbar_Scroll(sender As Object, e As EventArgs)
+    Private Sub CurrentTrackbar_Scroll(sender As Object, e As EventArgs) Handles CurrentTrackbar.Scroll
         CurrentLimitSetter = CurrentTrackbar.Value
         CurentMaxLabel.Text = "Test-Limit " + CStr(CurrentLimitSetter) + "mA"
         My.Settings.CurrentLimit = CurrentLimitSetter
