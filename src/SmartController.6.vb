@@ -116,6 +116,7 @@ Partial Public Class SmartController
     Private Sub DriveSteps_SelectedIndexChanged(sender As Object, e As EventArgs) Handles DriveSteps.SelectedIndexChanged
         If DriveSteps.SelectedIndex < 0 Then Exit Sub
         SpeedStep.Maximum = {14, 28, 128}(DriveSteps.SelectedIndex)
+        If SpeedStep.Value > SpeedStep.Maximum Then SpeedStep.Value = SpeedStep.Maximum
         mySpeedStep = CByte(SpeedStep.Value)
         Timer2.Start()
     End Sub

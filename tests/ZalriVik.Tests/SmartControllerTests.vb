@@ -9,7 +9,7 @@ Public Class SmartControllerTests
     Private Const Link As String = "usb-FTDI_MD_Programmer_PR01-if00-port0"
 
     ''' <summary>Öffnet das Formular über den Hub und wartet, bis es verbunden ist.</summary>
-    Private Function OpenConnected() As SmartController
+    Private Function OpenConnected(Optional handedOver As Boolean = False) As SmartController
         ZalriVik.My.Settings.NoNotifySC = True
         ZalriVik.My.Settings.LokAddr = "3"
         ZalriVik.My.Settings.SwitchAddr = "1"
@@ -19,7 +19,7 @@ Public Class SmartControllerTests
         ZalriVik.My.Settings.CurrentLimit = 500
         ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("SmartController")
         Dim sc = ZalriVik.My.MyProject.Forms.SmartController
-        Assert.True(Dialogs.WaitFor(Function() sc.Text.Contains("Geräte-Version") AndAlso sc.Connected.Text.StartsWith("Verbunden"), 20), sc.Text & " / " & sc.Connected.Text)
+        Assert.True(Dialogs.WaitFor(Function() sc.Text.Contains("Geräte-Version") AndAlso (handedOver OrElse sc.Connected.Text.StartsWith("Verbunden")), 20), sc.Text & " / " & sc.Connected.Text)
         Return sc
     End Function
 
@@ -28,11 +28,13 @@ Public Class SmartControllerTests
         Try
             GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sc.LinkLabel2, {New LinkLabelLinkClickedEventArgs(sc.LinkLabel2.Links(0))})
             Assert.False(sc.Visible)
+            Assert.True(ZalriVik.My.MyProject.Forms.Form1.Visible)
             Assert.Equal("FORM1", ZalriVik.My.Settings.FORM_START_DEF)
         Finally
             sc.Dispose()
             ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
-            ZalriVik.My.MyProject.Forms.Form1.Hide()
+            ' LinkLabel2 showed the hub; a hub never shown is what the next test finds.
+            ZalriVik.My.MyProject.Forms.Form1.Dispose()
         End Try
     End Sub
 
@@ -54,6 +56,159 @@ Public Class SmartControllerTests
                 Assert.True(sc.CheckBox1.Checked And sc.CheckBox2.Checked And sc.CheckBox5.Checked And Not sc.CheckBox8.Checked)
             Finally
                 Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OffersTheUpdateAndHandsThePortToMDUpdater()
+        Using StandIn.Serial("Programmer", Link, "1.2.6")
+            Dim hub = ZalriVik.My.MyProject.Forms.Form1
+            hub.EXT_UPDATE_START = 0
+            Dim sc = Dialogs.Answering(DialogResult.Yes, Function() OpenConnected(True))
+            Try
+                Assert.True(Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.MDUpdater.Visible, 5))
+                Assert.Contains("1.2.6", sc.Text)
+                Assert.Equal(1, hub.EXT_UPDATE_START)
+                Assert.Equal("GALRARIX Programmer", hub.UpdateDevice)
+                Assert.Equal("MD Programmer (" & Path.Combine(StandIn.SerialFolder, Link) & ")", hub.COM_PORT_UPDATE)
+                Assert.False(sc.SerialPort1.IsOpen)
+            Finally
+                hub.EXT_UPDATE_START = 0
+                hub.UpdateDevice = ""
+                hub.COM_PORT_UPDATE = ""
+                ZalriVik.My.MyProject.Forms.MDUpdater.Hide()
+                Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReadsTheDecoderInfoAndNamesTheMaker()
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Try
+                sc.Button3.PerformClick()
+                Assert.Equal("OK", sc.RW_LB.Text)
+                Assert.Contains("MD-Electronics", sc.Label13.Text)
+                Assert.Equal("Version: 2.3", sc.Label14.Text)
+                Assert.Equal("Decodertyp 1: Typ-ID 5", sc.Label15.Text)
+                Assert.Equal("Decodertyp 2: Typ-ID 1", sc.Label16.Text)
+            Finally
+                Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WritesARegisterThatReadsBackIntoTheBitBoxes()
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Try
+                sc.RegisterRegValue.Text = "5"
+                sc.CheckBox3.Checked = True
+                sc.CheckBox6.Checked = True
+                Assert.Equal("36", sc.RegisterValue.Text)
+                sc.RegisterWrite.PerformClick()
+                Assert.Equal("OK", sc.RW_LB.Text)
+                sc.RegisterValue.Text = ""
+                sc.CheckBox3.Checked = False
+                sc.RegisterRead.PerformClick()
+                Assert.Equal("OK", sc.RW_LB.Text)
+                Assert.Equal("36", sc.RegisterValue.Text)
+                Assert.True(sc.CheckBox3.Checked)
+                ' Register 5 is CV29.
+                sc.cvaddr.Text = "29"
+                sc.cvread.PerformClick()
+                Assert.Equal("36", sc.cvValue.Text)
+            Finally
+                Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WritesTheLongAddressAndReadsItBack()
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Try
+                sc.LangeAdrr.Text = "2000"
+                sc.Button1.PerformClick()
+                Assert.Equal("CV17 = 199", sc.Label8.Text)
+                Assert.Equal("CV18 = 208", sc.Label9.Text)
+                sc.Weichenaddr.Text = "300"
+                sc.Button2.PerformClick()
+                Assert.Equal("CV hoch = 1", sc.Label10.Text)
+                Assert.Equal("CV tief = 44", sc.Label11.Text)
+                sc.WriteLokAddr.PerformClick()
+                Assert.Equal("OK", sc.RW_LB.Text)
+                sc.LangeAdrr.Text = ""
+                sc.Label8.Text = ""
+                sc.Button5.PerformClick()
+                Assert.Equal("2000", sc.LangeAdrr.Text)
+                Assert.Equal("CV17 = 199", sc.Label8.Text)
+                Assert.Equal("2000", sc.LokAdresse.Text)
+            Finally
+                Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DriveSpeedReachesTheProgrammerAndOverloadStopsIt()
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Try
+                Assert.Equal(128, sc.SpeedStep.Maximum)
+                ' 20 mA for the track, 480 mA at full speed: 64 of 128 steps draw 260 mA.
+                sc.SpeedStep.Value = 64
+                Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "FAHREN/TESTEN (260 mA)", 6), sc.RW_LB.Text)
+                ' 28 steps: the speed is held at 28, full speed, 500 mA reaches the 500 mA limit.
+                sc.DriveSteps.SelectedIndex = 1
+                Assert.Equal(28, sc.SpeedStep.Value)
+                Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "ÜBERLAST", 6), sc.RW_LB.Text)
+                sc.StopTest.PerformClick()
+                Assert.Equal(0, sc.SpeedStep.Value)
+                sc.F0.Checked = True
+                Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "FAHREN/TESTEN (20 mA)", 6), sc.RW_LB.Text)
+            Finally
+                Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SwitchesATurnoutAndWritesPomAndPacketCounts()
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Try
+                ' A turnout command powers the track and starts the current monitoring.
+                sc.SwitchAddr.Text = "300"
+                sc.SwitchLeft.PerformClick()
+                Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "FAHREN/TESTEN (20 mA)", 6), sc.RW_LB.Text)
+                sc.POM_SW_ADR.Text = "33"
+                sc.POM_SW_VAL.Text = "4"
+                sc.Button6.PerformClick()
+                ' Locomotive 3 is the decoder on the track: POM writes its CV.
+                sc.POM_LOC_ADDR.Text = "3"
+                sc.POM_LOC_VALUE.Text = "77"
+                sc.Button7.PerformClick()
+                sc.DatenPakets.Text = "20"
+                sc.ResetPakets.Text = "11"
+                sc.ResetDatenPaket.PerformClick()
+                sc.cvaddr.Text = "3"
+                sc.cvread.PerformClick()
+                Assert.Equal("77", sc.cvValue.Text)
+            Finally
+                Leave(sc)
+            End Try
+            ' The packet counts come back at the next connect.
+            Dim again = OpenConnected()
+            Try
+                Assert.Equal("20", again.DatenPakets.Text)
+                Assert.Equal("11", again.ResetPakets.Text)
+            Finally
+                Leave(again)
             End Try
         End Using
     End Sub
