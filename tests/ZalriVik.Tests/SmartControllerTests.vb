@@ -212,4 +212,55 @@ Public Class SmartControllerTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>Beantwortet die nächsten Eingabefelder (InputBox) der Reihe nach mit diesen Texten.</summary>
+    Private Function AnsweringInput(Of TResult)(answers As String(), action As Func(Of TResult)) As TResult
+        Dim pending As New Queue(Of String)(answers)
+        Dim typer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler typer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                       If f.Modal AndAlso box IsNot Nothing AndAlso pending.Count > 0 Then
+                                           box.Text = pending.Dequeue()
+                                           f.DialogResult = DialogResult.OK
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        typer.Start()
+        Try
+            Return action()
+        Finally
+            typer.Stop()
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub MakesAListTemplateWritesTheListAndReadsItBack()
+        ' Mono does not make the desktop folder that Windows always has.
+        Directory.CreateDirectory(ZalriVik.My.MyProject.Forms.Form1.Speicherort_Desktop)
+        Dim listFile = Path.Combine(ZalriVik.My.MyProject.Forms.Form1.Speicherort_Desktop, "sc_cv_liste.txt")
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Try
+                AnsweringInput({"3", "sc_cv_liste"}, Function()
+                                                               sc.Button9.PerformClick()
+                                                               Return True
+                                                           End Function)
+                Assert.Equal(listFile, sc.TextBoxFlash.Text)
+                Assert.Equal("1," & vbCrLf & "2," & vbCrLf & "3," & vbCrLf, File.ReadAllText(listFile))
+                ' Lines without a value are left out.
+                File.WriteAllText(listFile, "2,44" & vbCrLf & "3," & vbCrLf & "4,10" & vbCrLf)
+                sc.Button4.PerformClick()
+                Assert.Equal("OK", sc.RW_LB.Text)
+                File.WriteAllText(listFile, "4," & vbCrLf & "2," & vbCrLf)
+                sc.readLIstCV.PerformClick()
+                Assert.Equal("OK", sc.RW_LB.Text)
+                Assert.Equal("4,10" & vbCrLf & "2,44" & vbCrLf, File.ReadAllText(listFile))
+            Finally
+                Leave(sc)
+                File.Delete(listFile)
+            End Try
+        End Using
+    End Sub
 End Class
