@@ -263,4 +263,103 @@ Public Class SmartControllerTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub LowerLimitStopsTheTrackAndTheHelpOpens()
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Try
+                sc.CurrentTrackbar.Value = 200
+                GetType(TrackBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sc.CurrentTrackbar, {EventArgs.Empty})
+                Assert.Equal("Test-Limit 200mA", sc.CurentMaxLabel.Text)
+                Assert.Equal(200, ZalriVik.My.Settings.CurrentLimit)
+                ' 64 of 128 steps draw 260 mA, above the limit.
+                sc.SpeedStep.Value = 64
+                Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "ÜBERLAST", 6), sc.RW_LB.Text)
+                sc.CheckBox9.Checked = False
+                Assert.False(ZalriVik.My.Settings.NoNotifySC)
+                GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sc.LinkLabel5, {New LinkLabelLinkClickedEventArgs(sc.LinkLabel5.Links(0))})
+                Assert.True(ZalriVik.My.MyProject.Forms.HilfeProgrammer.Visible)
+            Finally
+                ZalriVik.My.MyProject.Forms.HilfeProgrammer.Close()
+                Leave(sc)
+                ZalriVik.My.Settings.CurrentLimit = 500
+                ZalriVik.My.Settings.NoNotifySC = True
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReadErrorsAreRetriedUpToThreeAttempts()
+        ' The decoder misses the next four commands: the write fails all three attempts, the read
+        ' succeeds at its second.
+        Using StandIn.Serial("Programmer", Link, "misses=4")
+            Dim sc = OpenConnected()
+            Try
+                sc.cvaddr.Text = "1"
+                sc.cvValue.Text = "9"
+                sc.cvwrite.PerformClick()
+                Assert.Equal("FEHLER", sc.RW_LB.Text)
+                sc.LokAdresse.Text = ""
+                sc.cvread.PerformClick()
+                Assert.Equal("OK", sc.RW_LB.Text)
+                Assert.Equal("3", sc.cvValue.Text)
+                Assert.Equal("3", sc.LokAdresse.Text)
+            Finally
+                Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ShortCircuitIsReported()
+        Using StandIn.Serial("Programmer", Link, "short")
+            Dim sc = OpenConnected()
+            Try
+                sc.cvaddr.Text = "3"
+                sc.cvValue.Text = "9"
+                sc.cvwrite.PerformClick()
+                Assert.Equal("KURZSCHLUSS", sc.RW_LB.Text)
+                sc.cvread.PerformClick()
+                Assert.Equal("KURZSCHLUSS", sc.RW_LB.Text)
+                sc.RegisterRegValue.Text = "1"
+                sc.RegisterRead.PerformClick()
+                Assert.Equal("KURZSCHLUSS", sc.RW_LB.Text)
+                ' On the powered track the short draws the device's maximum.
+                sc.SwitchRight.PerformClick()
+                Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "ÜBERLAST", 6), sc.RW_LB.Text)
+            Finally
+                Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancelStopsTheListBetweenTwoLines()
+        Dim listFile = Path.GetTempFileName()
+        File.WriteAllText(listFile, "50,7" & vbCrLf & "51,8" & vbCrLf & "52,9" & vbCrLf)
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Dim cancel As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler cancel.Tick, Sub()
+                                        cancel.Stop()
+                                        sc.Button8.PerformClick()
+                                    End Sub
+            Try
+                sc.TextBoxFlash.Text = listFile
+                cancel.Start()
+                sc.Button4.PerformClick()
+                sc.cvaddr.Text = "50"
+                sc.cvread.PerformClick()
+                Assert.Equal("7", sc.cvValue.Text)
+                sc.cvaddr.Text = "52"
+                sc.cvread.PerformClick()
+                Assert.Equal("0", sc.cvValue.Text)
+            Finally
+                cancel.Dispose()
+                Leave(sc)
+                File.Delete(listFile)
+            End Try
+        End Using
+    End Sub
 End Class
