@@ -35,12 +35,6 @@ Partial Public Class MDHouseBasic
     Inherits Form
 
     ''' <summary>
-    ''' Newest HouseBasic firmware (the version's digits joined, 1.0.0 = 100). Belongs with the
-    ''' Version_* values in Form1.
-    ''' </summary>
-    Public Const Version_HouseBasic As Integer = 100
-
-    ''' <summary>
     ''' With method UDP (group, search) the device counts as reachable; with TCP it must answer a
     ''' ping to MyUsedIP within 50 ms.
     ''' </summary>
@@ -184,7 +178,7 @@ Partial Public Class MDHouseBasic
 
     ''' <summary>
     ''' Asks the device for its version ("z", reply "HouseBasic.1.0.0") and offers an update when
-    ''' Version_HouseBasic is higher. START_BOOL = True suppresses the notifications.
+    ''' Form1.Version_HouseBasic is higher. START_BOOL = True suppresses the notifications.
     ''' </summary>
     Public Sub CheckDeviceVersionForUpdate(ByVal START_BOOL As Boolean)
         If isDevicealive() Then
@@ -199,7 +193,7 @@ Partial Public Class MDHouseBasic
             Dim ResultSplitt() As String = stringghjk.Split(".")
             If InStr(1, stringghjk, "HouseBasic") > 0 And ResultSplitt.Length >= 4 Then
                 Dim Versnumber As Integer = CInt(ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3))
-                If Version_HouseBasic > Versnumber Then
+                If Form1.Version_HouseBasic > Versnumber Then
                     Form1.MsgBoxResponse = MsgBox("Neues Update für 'HouseBasic' verfügbar. Möchten Sie auf neue Version updaten?", MsgBoxStyle.YesNo)
                     If Form1.MsgBoxResponse = Form1.MsgBoxYesReturn Then
                         Form1.EXT_UPDATE_START = 1
