@@ -111,6 +111,8 @@ Partial Public Class MDUpdater
         If CheckConnectionWlanCounter >= Wlan_Devices_Fix_IP.Length - 1 Then
             CheckConnectionWlanCounter = 0
         End If
+        ' Ends with the form; otherwise every opened updater keeps pinging after it is closed.
+        If IsDisposed Then Exit Sub
         PingAsyncDevice(CheckConnectionWlanCounter)
     End Sub
     Private Sub linkhelp_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles linkhelp.LinkClicked

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Text
 Imports ZalriVik
 
 ''' <summary>
@@ -15,6 +16,7 @@ Public Class MDUpdaterTests
     Private ReadOnly Files As String = Path.Combine(Work, "Files")
     Private ReadOnly State As String = Path.Combine(Work, "device.state")
     Private ReadOnly States As New List(Of String)
+    Private Opened As MDUpdater
 
     Public Sub New()
         Directory.CreateDirectory(Desktop)
@@ -36,7 +38,7 @@ Public Class MDUpdaterTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim hub = ZalriVik.My.MyProject.Forms.Form1
-        If ZalriVik.My.MyProject.Forms.MDUpdater.Visible Then ZalriVik.My.MyProject.Forms.MDUpdater.Close()
+        If Opened IsNot Nothing AndAlso Not Opened.IsDisposed Then Opened.Close()
         hub.EXT_UPDATE_START = 0
         ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
         hub.Hide()
@@ -53,6 +55,7 @@ Public Class MDUpdaterTests
         ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDUpdater")
         Dim upd = ZalriVik.My.MyProject.Forms.MDUpdater
         AddHandler upd.labelState.TextChanged, Sub() States.Add(upd.labelState.Text)
+        Opened = upd
         Application.DoEvents()
         Return upd
     End Function
@@ -118,6 +121,14 @@ Public Class MDUpdaterTests
         Return Path.Combine(Desktop, name)
     End Function
 
+    ''' <summary>Eine verschlüsselte Firmwaredatei wie sie der Konverter schreibt: Kopfzeile, Programm-, EEPROM-Sätze.</summary>
+    Private Shared Sub Encrypted(file As String, program As IEnumerable(Of String), eeprom As IEnumerable(Of String))
+        Dim key = CStr(GetType(MDUpdater).GetField("key_enctrypt", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing))
+        Dim des As New MDUpdater.Simple3Des(key)
+        Dim head = ":100000000," & Path.GetFileName(file) & "," & program.Count & "," & eeprom.Count & ",1.0.0,C94160235"
+        IO.File.WriteAllLines(file, {head}.Concat(program).Concat(eeprom).Select(Function(l) des.EncryptData(l)))
+    End Sub
+
     Private Function Entry(upd As MDUpdater, start As String) As String
         Dim found As String = Nothing
         Dialogs.WaitFor(Function()
@@ -149,9 +160,12 @@ Public Class MDUpdaterTests
         ' Sätze auf 16 Bytes aufgefüllt (F), Prüfsummen neu; EEPROM-Sätze ebenso
         Assert.Equal(HexRecords(Bytes(40, 1).Concat(Enumerable.Repeat(CByte(255), 8)).ToArray()), row.Skip(3).Take(4).ToList())
         Assert.Equal(HexRecords(Bytes(3, 9).Concat(Enumerable.Repeat(CByte(255), 13)).ToArray()), row.Skip(7).ToList())
-        Dim encrypted = File.ReadAllLines(md)
-        Assert.Equal(7, encrypted.Length)
-        Assert.DoesNotContain(encrypted, Function(l) l.StartsWith(":"))
+        Dim key = CStr(GetType(MDUpdater).GetField("key_enctrypt", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing))
+        Dim des As New MDUpdater.Simple3Des(key)
+        Dim plain = File.ReadAllLines(md).Select(Function(l) des.DecryptData(l)).ToArray()
+        Assert.Equal(":100000000,DMSA_firmware_1.0.4.md,4,2,1.0.4,C94160235", plain(0))
+        Assert.Equal(row.Skip(3).ToArray(), plain.Skip(1).ToArray())
+        upd.Close()
     End Sub
 
     <Fact>
@@ -160,7 +174,8 @@ Public Class MDUpdaterTests
             Dim upd = Open()
             Dim port = Entry(upd, "DMSA (")
             Assert.NotNull(port)
-            Dim md = Converted(upd, "DMSA_firmware.md", Bytes(300, 3), Bytes(20, 5))
+            Dim md = Path.Combine(Files, "DMSA_firmware.md")
+            Encrypted(md, HexRecords(Bytes(300, 3)), HexRecords(Bytes(20, 5)))
             Update(upd, port, md)
             Assert.True(Dialogs.WaitFor(Function() States.Contains("OK!"), 30))
             Assert.Equal({"HEX", "CHECK", "OK!"}, States.Where(Function(s) s <> "").Distinct().ToArray())
@@ -169,6 +184,207 @@ Public Class MDUpdaterTests
             Assert.StartsWith(Hex(Bytes(300, 3)), d("flash"))
             Assert.Equal("", d("eeprom"))
             Assert.Equal("True", d("running"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdateOverTcpWithEepromReachesOk()
+        Using dev = StandIn.Network("Bootloader", "tcp", Address, "HouseControl.2.0.0", State)
+            Dim upd = Open()
+            Dim md = Path.Combine(Files, "HouseControlBase_firmware.md")
+            Encrypted(md, HexRecords(Bytes(200, 7)), HexRecords(Bytes(24, 2)))
+            upd.NoEEProm.Checked = False
+            Update(upd, "HouseControl", md)
+            Assert.True(Dialogs.WaitFor(Function() States.Contains("OK!"), 30))
+            Assert.Equal({"HEX", "EEP", "CHECK", "OK!"}, States.Where(Function(s) s <> "").Distinct().ToArray())
+            Dim d = Device()
+            Assert.StartsWith(Hex(Bytes(200, 7)), d("flash"))
+            Assert.Equal(Hex(Bytes(24, 2).Concat(Enumerable.Repeat(CByte(255), 8))), d("eeprom"))
+            Assert.Equal("B", d("card"))
+            Assert.Equal("True", d("running"))
+        End Using
+    End Sub
+
+    ' ---- J2 ----
+
+    <Fact>
+    Public Sub UpdateOfferFromDmsaDownloadsUpdatesAndDeletes()
+        Using dev = StandIn.Serial("Bootloader", "usb-FTDI_DMSA_SA03-if00-port0", "serial", "DMSA.1.0.5", State)
+            Encrypted(Path.Combine(Work, "Download", "DMSA_firmware.md"), HexRecords(Bytes(64, 4)), HexRecords(Bytes(4, 1)))
+            ' wie DMSA es nach "Neues Update ... verfügbar" mit Ja tut
+            Dim hub = ZalriVik.My.MyProject.Forms.Form1
+            hub.EXT_UPDATE_START = 1
+            hub.UpdateDevice = "DMSA"
+            hub.COM_PORT_UPDATE = "DMSA (" & dev.Link & ")"
+            Dim upd = Open()
+            Dim local = Path.Combine(Desktop, "DMSA_firmware.md")
+            Assert.True(File.Exists(local))
+            Assert.Equal("Trennen", upd.TrennenVerbinden.Text)
+            Assert.True(Dialogs.WaitFor(Function() upd.start_updatebtn.Enabled, 5))
+            upd.start_updatebtn.PerformClick()
+            Assert.True(Dialogs.WaitFor(Function() States.Contains("OK!"), 30))
+            Assert.False(File.Exists(local))
+            Assert.Equal(0, hub.EXT_UPDATE_START)
+            Assert.StartsWith(Hex(Bytes(64, 4)), Device()("flash"))
+        End Using
+    End Sub
+
+    ' ---- J3, J4 ----
+
+    <Fact>
+    Public Sub GarleVexDecoderThroughProgrammer()
+        Using dev = StandIn.Serial("Bootloader", "usb-FTDI_PR01-if00-port0", "garleVex", "1", "atmega328", State)
+            Dim upd = Open()
+            Dim port = Entry(upd, "MD Programmer (")
+            Assert.NotNull(port)
+            Dim md = Path.Combine(Files, "garleVex MFB.md")
+            ' EEPROM-Byte 6: Version der DCC-Firmware
+            Encrypted(md, HexRecords(Bytes(48, 6)), HexRecords({0, 0, 0, 0, 0, 0, 11, 0}.Select(Function(b) CByte(b)).ToArray()))
+            Dialogs.Answering(DialogResult.Yes, Function()
+                                                     Update(upd, port & " garleVex MFB", md)
+                                                     Return True
+                                                 End Function)
+            Assert.True(Dialogs.WaitFor(Function() States.Contains("OK!"), 30))
+            Dim d = Device()
+            Assert.StartsWith(Hex(Bytes(48, 6)), d("flash"))
+            Assert.Equal("11", d("version"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GarleVexZ21OverWlan()
+        Using dev = StandIn.Network("Bootloader", "z21", Address, State)
+            Dim upd = Open()
+            Dim md = Path.Combine(Files, "garleVex MULTI XP-Z21.md")
+            Encrypted(md, HexRecords(Bytes(100, 8)), HexRecords(Bytes(2, 2)))
+            upd.COM_BOX.Text = "garleVex MULTI"
+            Assert.True(upd.IP_TEXTBOX.Visible)
+            Update(upd, "garleVex MULTI", md)
+            Assert.True(Dialogs.WaitFor(Function() States.Contains("CHECK"), 30))
+            Dim d = Device()
+            Assert.StartsWith(Hex(Bytes(100, 8)), d("flash"))
+            Assert.Equal("True", d("running"))
+        End Using
+    End Sub
+
+    ' ---- J5, J6 ----
+
+    Private Shared Function Wav(file As String, data As Byte(), rate As Integer, channels As Integer, bits As Integer) As String
+        Using w As New BinaryWriter(IO.File.Create(file))
+            w.Write(Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + 10 + data.Length) : w.Write(Encoding.ASCII.GetBytes("WAVE"))
+            w.Write(Encoding.ASCII.GetBytes("fmt ")) : w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(channels)) : w.Write(rate)
+            w.Write(rate * channels * bits \ 8) : w.Write(CShort(channels * bits \ 8)) : w.Write(CShort(bits))
+            w.Write(Encoding.ASCII.GetBytes("LIST")) : w.Write(2) : w.Write({CByte(0), CByte(0)})
+            w.Write(Encoding.ASCII.GetBytes("data")) : w.Write(data.Length) : w.Write(data)
+        End Using
+        Return file
+    End Function
+
+    ''' <summary>Tonwerte ohne CR, LF, "E" und 128.</summary>
+    Private Shared Function Samples(count As Integer, seed As Integer) As Byte()
+        Return Enumerable.Range(0, count).Select(Function(i) CByte(&H20 + (i * 3 + seed) Mod &H25)).ToArray()
+    End Function
+
+    Private Shared Function Text(b As IEnumerable(Of Byte)) As String
+        Return New String(b.Select(Function(x) ChrW(x)).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub SoundFileFromThreeWavs()
+        Dim upd = Open()
+        Dim wavs = {Wav(Path.Combine(Files, "a.wav"), Samples(600, 1), 8000, 1, 8), Wav(Path.Combine(Files, "b.wav"), Samples(300, 2), 8000, 1, 8), Wav(Path.Combine(Files, "c.wav"), Samples(528, 3), 8000, 1, 8)}
+        Choosing(upd.OpenFileDialog1, wavs, Sub() upd.SoundFileCreate.PerformClick())
+        Dim mds = File.ReadAllLines(Path.Combine(Desktop, "smartlight Sounddateien.mds"), Encoding.UTF8)
+        ' Pakete und Länge je Datei, Timer (Vorteiler 8 -> 4, 250 Takte -> 249) je Datei, 8 Bit
+        Dim timer = ChrW(4) & ChrW(249)
+        Assert.Equal("0002" & "00000258" & "0001" & "0000012C" & "0001" & "00000210" & timer & timer & timer & ChrW(0) & ChrW(0) & ChrW(0), mds(0))
+        Assert.Equal(Text(Samples(600, 1).Take(264)), mds(1))
+        Assert.Equal(Text(Samples(600, 1).Skip(528)) & "EOF", mds(3))
+        Assert.Equal(Text(Samples(300, 2).Skip(264)) & "EOF", mds(5))
+        Assert.Equal(Text(Samples(528, 3).Skip(264)) & "EOF", mds(7))
+        Assert.Equal(8, mds.Length)
+        upd.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SoundUploadToSmartlight()
+        Using dev = StandIn.Network("Bootloader", "sound", Address, State)
+            Dim upd = Open()
+            Dim mds = Path.Combine(Files, "smartlight Sounddateien.mds")
+            ' Datei 1: 3 Zeilen (2 Pakete), Datei 2 und 3: 2 Zeilen (1 Paket)
+            File.WriteAllLines(mds, {"000200000218000100000142000100000120" & ChrW(4) & ChrW(249) & ChrW(4) & ChrW(249) & ChrW(4) & ChrW(249) & ChrW(0) & ChrW(0) & ChrW(0),
+                                     Text(Samples(264, 1)), Text(Samples(264, 2)), Text(Samples(8, 3)) & "EOF",
+                                     Text(Samples(264, 4)), Text(Samples(58, 5)) & "EOF", Text(Samples(264, 6)), Text(Samples(24, 7)) & "EOF"}, Encoding.UTF8)
+            Update(upd, "smartlight (unbenannt) Sound", mds)
+            Assert.True(Dialogs.WaitFor(Function() Device().ContainsKey("sound") AndAlso Device()("sound") = "4/4", 20))
+            Assert.True(Dialogs.WaitFor(Function() upd.labelState.Text = "", 5))
+            Assert.Contains("SND 3", States)
+        End Using
+    End Sub
+
+    ' ---- J9 ----
+
+    <Fact>
+    Public Sub DiscoveryFindsPortsAndHouseControl()
+        Dim upd = Open()
+        Using dev = StandIn.Serial("Bootloader", "usb-FTDI_DMSA_SA04-if00-port0", "serial", "DMSA.1.0.4", State)
+            Assert.NotNull(Entry(upd, "DMSA ("))
+            Assert.NotNull(Entry(upd, "HouseControl"))
+        End Using
+        Assert.True(Dialogs.WaitFor(Function() Not upd.COM_BOX.Items.Cast(Of Object).Any(Function(i) CStr(i).StartsWith("DMSA (")), 10))
+        upd.Close()
+    End Sub
+
+    ' ---- Regeln ----
+
+    Private Shared Function WithSum(line As String) As String
+        Dim sum = Enumerable.Range(0, (line.Length - 1) \ 2).Sum(Function(i) Convert.ToInt32(line.Substring(1 + 2 * i, 2), 16))
+        Return line & ((256 - sum Mod 256) Mod 256).ToString("X2")
+    End Function
+
+    <Fact>
+    Public Sub HexRecordsAreNormalisedTo16Bytes()
+        Dim upd = Open()
+        ' 10 + 16 + 7 Bytes ab 0100 -> drei volle Sätze ab 0100, der letzte mit FF aufgefüllt
+        Dim data = Bytes(33, 5)
+        Dim lines = {WithSum(":0A010000" & Hex(data.Take(10))), WithSum(":10010A00" & Hex(data.Skip(10).Take(16))), WithSum(":07011A00" & Hex(data.Skip(26))), ":00000001FF"}
+        Dim result = upd.ParseHEX_Line(lines, lines.Length)
+        Dim padded = data.Concat(Enumerable.Repeat(CByte(255), 15)).ToArray()
+        For i = 0 To 2
+            Assert.Equal(WithSum(":10" & (256 + 16 * i).ToString("X4") & "00" & Hex(padded.Skip(16 * i).Take(16))), result(i))
+        Next
+        Assert.Equal(":00000001FF", result(3))
+        ' EEPROM-Satz: kurz wird aufgefüllt, voll bleibt, Endsatz bleibt
+        Assert.Equal(WithSum(":10000000" & Hex(Bytes(3, 9)) & New String("F"c, 26)), upd.ParseEEP_Line(HexRecords(Bytes(3, 9))(0)))
+        Assert.Equal(HexRecords(data)(0), upd.ParseEEP_Line(HexRecords(data)(0)))
+        Assert.Equal(":00000001FF", upd.ParseEEP_Line(":00000001FF"))
+        upd.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CorruptedLinesStopTheUpdate()
+        Using dev = StandIn.Network("Bootloader", "tcp", Address, "HouseControl.2.0.0", State)
+            Dim upd = Open()
+            ' ein Zeichen, das keine Hex-Ziffer ist: Parsen schlägt fehl, nichts wird gesendet
+            Dim bad = HexRecords(Bytes(32, 1))
+            bad(1) = bad(1).Substring(0, 12) & "G" & bad(1).Substring(13)
+            Dim md = Path.Combine(Files, "HouseControlBase_firmware.md")
+            Encrypted(md, bad, HexRecords(Bytes(2, 1)))
+            Update(upd, "HouseControl", md)
+            Assert.Equal("Verbinden", upd.TrennenVerbinden.Text)
+            Assert.False(Device().ContainsKey("running"))
+            ' ein voller EEPROM-Satz mit falscher Prüfsumme: das Gerät weist ihn zurück, die Aktualisierung endet
+            Dim eep = HexRecords(Bytes(32, 2))
+            eep(1) = eep(1).Substring(0, eep(1).Length - 2) & "00"
+            Encrypted(md, HexRecords(Bytes(32, 1)), eep)
+            upd.NoEEProm.Checked = False
+            Update(upd, "HouseControl", md)
+            Assert.Contains("EEP", States)
+            Assert.DoesNotContain("OK!", States)
+            Assert.Equal("Verbinden", upd.TrennenVerbinden.Text)
+            Dim d = Device()
+            Assert.Equal(Hex(Bytes(16, 2)), d("eeprom"))
+            Assert.Equal("False", d("running"))
         End Using
     End Sub
 End Class
