@@ -9,7 +9,7 @@ Partial Public Class MDUpdater
 
     Public Function ParseHEX_Line(Lines() As String, SizeOF As Integer) As String()
         Dim CopyArray((SizeOF * 2)) As String
-        Dim WriteArray((SizeOF * 2)) As String
+        Dim WriteArray(Math.Max(SizeOF * 2, Lines.Length - 1)) As String
         Dim i As Integer
         Dim EndNotReached As Integer
         Dim DeleteLine As Integer
@@ -351,7 +351,7 @@ Partial Public Class MDUpdater
         Loop
     End Sub
 
-    Private Sub COM_BOXClick(sender As Object, e As EventArgs)
+    Private Sub COM_BOXClick(sender As Object, e As EventArgs) Handles COM_BOX.Click
         My.Settings.UpdaterCOM = COM_BOX.Text.ToString
         My.Settings.Save()
     End Sub
@@ -366,7 +366,7 @@ Partial Public Class MDUpdater
         My.Settings.UpdaterCOM = COM_BOX.Text.ToString
         My.Settings.Save()
     End Sub
-    Private Sub COM_BOX_LostFocus(sender As Object, e As EventArgs)
+    Private Sub COM_BOX_LostFocus(sender As Object, e As EventArgs) Handles COM_BOX.LostFocus
         My.Settings.UpdaterCOM = COM_BOX.Text.ToString
         My.Settings.Save()
     End Sub

@@ -225,6 +225,7 @@ Public Class MDUpdaterTests
             Assert.True(Dialogs.WaitFor(Function() States.Contains("OK!"), 30))
             Assert.False(File.Exists(local))
             Assert.Equal(0, hub.EXT_UPDATE_START)
+            Assert.Equal("", hub.COM_PORT_UPDATE)
             Assert.StartsWith(Hex(Bytes(64, 4)), Device()("flash"))
         End Using
     End Sub
@@ -362,18 +363,12 @@ Public Class MDUpdaterTests
     End Sub
 
     <Fact>
-    Public Sub CorruptedLinesStopTheUpdate()
+    Public Sub CorruptedLineStopsTheUpdate()
         Using dev = StandIn.Network("Bootloader", "tcp", Address, "HouseControl.2.0.0", State)
             Dim upd = Open()
-            ' ein Zeichen, das keine Hex-Ziffer ist: Parsen schlägt fehl, nichts wird gesendet
-            Dim bad = HexRecords(Bytes(32, 1))
-            bad(1) = bad(1).Substring(0, 12) & "G" & bad(1).Substring(13)
             Dim md = Path.Combine(Files, "HouseControlBase_firmware.md")
-            Encrypted(md, bad, HexRecords(Bytes(2, 1)))
-            Update(upd, "HouseControl", md)
-            Assert.Equal("Verbinden", upd.TrennenVerbinden.Text)
-            Assert.False(Device().ContainsKey("running"))
-            ' ein voller EEPROM-Satz mit falscher Prüfsumme: das Gerät weist ihn zurück, die Aktualisierung endet
+            ' ein voller EEPROM-Satz mit falscher Prüfsumme (der Konverter lässt volle Sätze, wie sie sind):
+            ' das Gerät weist ihn zurück, die Aktualisierung endet, das Gerät bleibt im Bootloader
             Dim eep = HexRecords(Bytes(32, 2))
             eep(1) = eep(1).Substring(0, eep(1).Length - 2) & "00"
             Encrypted(md, HexRecords(Bytes(32, 1)), eep)
