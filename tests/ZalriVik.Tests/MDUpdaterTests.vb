@@ -170,16 +170,16 @@ Public Class MDUpdaterTests
 
     <Fact>
     Public Sub UpdateOverSerialReachesOk()
-        Using dev = StandIn.Serial("Bootloader", "usb-FTDI_DMSA_SA02-if00-port0", "serial", "DMSA.1.0.4", State)
+        Using dev = StandIn.Serial("Bootloader", "usb-FTDI_MX01-if00-port0", "serial", "EEPromMatix.1.0.2", State)
             Dim upd = Open()
-            Dim port = Entry(upd, "DMSA (")
+            Dim port = Entry(upd, "E²PromMatix (")
             Assert.NotNull(port)
-            Dim md = Path.Combine(Files, "DMSA_firmware.md")
+            Dim md = Path.Combine(Files, "EEPromMatix_firmware.md")
             Encrypted(md, HexRecords(Bytes(300, 3)), HexRecords(Bytes(20, 5)))
             Update(upd, port, md)
             Assert.True(Dialogs.WaitFor(Function() States.Contains("OK!"), 30))
             Assert.Equal({"HEX", "CHECK", "OK!"}, States.Where(Function(s) s <> "").Distinct().ToArray())
-            Assert.Equal(115200, upd.SerialPort1.BaudRate)
+            Assert.Equal(38400, upd.SerialPort1.BaudRate)
             Dim d = Device()
             Assert.StartsWith(Hex(Bytes(300, 3)), d("flash"))
             Assert.Equal("", d("eeprom"))
@@ -226,6 +226,7 @@ Public Class MDUpdaterTests
             Assert.False(File.Exists(local))
             Assert.Equal(0, hub.EXT_UPDATE_START)
             Assert.Equal("", hub.COM_PORT_UPDATE)
+            Assert.Equal(115200, upd.SerialPort1.BaudRate)
             Assert.StartsWith(Hex(Bytes(64, 4)), Device()("flash"))
         End Using
     End Sub
