@@ -44,8 +44,8 @@ Public Class Form1
     Public Version_HouseControl As Integer = 100
     Public Version_HouseBasic As Integer = 100
 
-    'Desktop, endet mit dem Trennzeichen
-    Public Speicherort_Desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory, Environment.SpecialFolderOption.Create) & Path.DirectorySeparatorChar
+    'Desktop (wird angelegt, wenn er fehlt), endet mit dem Trennzeichen
+    Public Speicherort_Desktop As String = Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)).FullName & Path.DirectorySeparatorChar
 
     Public udpClient As New UdpClient()
 
