@@ -68,9 +68,13 @@ Public Class SmartControllerTests
             ' The updater fetches no firmware from the maker's server in a test.
             Dim download = ZalriVik.My.Settings.FirmwareDownload
             ZalriVik.My.Settings.FirmwareDownload = "file:///tmp/zalrivik-sc-no-firmware/"
-            Dim sc = Dialogs.Answering(DialogResult.Yes, Function() OpenConnected(True))
+            Dim sc = Dialogs.Answering(DialogResult.Yes, Function()
+                                                             Dim f = OpenConnected(True)
+                                                             Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.MDUpdater.Visible, 5)
+                                                             Return f
+                                                         End Function)
             Try
-                Assert.True(Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.MDUpdater.Visible, 5))
+                Assert.True(ZalriVik.My.MyProject.Forms.MDUpdater.Visible)
                 Assert.Contains("1.2.6", sc.Text)
                 Assert.Equal(1, hub.EXT_UPDATE_START)
                 Assert.Equal("GALRARIX Programmer", hub.UpdateDevice)
