@@ -7,6 +7,8 @@
 ' Start:
 '   Bootloader serial <name> <state file>            device on stdin/stdout (behind socat)
 '   Bootloader tcp <address> <name> <state file>     device on TCP 2020 (application) and 2010 (bootloader)
+'   Bootloader udp <address> <name> <state file>     device on UDP 4040 / 3030 (application, answers while it
+'                                                    runs) and 4030 / 3020 (bootloader, answers while it is active)
 '   Bootloader garleVex <type> <mcu> <state file>    programmer (stdin/stdout) with a DCC decoder of this type id
 '   Bootloader z21 <address> <state file>            garleVex Z21 WLAN on UDP 21105
 '   Bootloader sound <address> <state file>          smartlight sound chip on TCP 2020
@@ -55,6 +57,15 @@ Module BootloaderMode
                 Dim app As New Thread(Sub() Tcp(args(2), 2020, AddressOf Device)) With {.IsBackground = True}
                 app.Start()
                 Tcp(args(2), 2010, AddressOf Device)
+            Case "udp"
+                Name = args(3) : StateFile = args(4)
+                For Each port In {4040, 3030, 4030, 3020}
+                    Dim boot = port = 4030 OrElse port = 3020
+                    Dim p = port
+                    Dim t As New Thread(Sub() Udp(args(2), p, boot)) With {.IsBackground = True}
+                    t.Start()
+                Next
+                Thread.Sleep(Timeout.Infinite)
             Case "sound"
                 StateFile = args(3)
                 Tcp(args(2), 2020, AddressOf Sound)
@@ -111,6 +122,21 @@ Module BootloaderMode
                                     End Using
                                 End Sub) With {.IsBackground = True}
             t.Start()
+        Loop
+    End Sub
+
+    Private Sub Udp(address As String, port As Integer, boot As Boolean)
+        Dim udp As New UdpClient(New IPEndPoint(IPAddress.Parse(address), port))
+        Do
+            Dim sender As New IPEndPoint(IPAddress.Any, 0)
+            Dim text = Encoding.ASCII.GetString(udp.Receive(sender)).TrimEnd(ChrW(13), ChrW(10))
+            Dim answer As String = Nothing
+            SyncLock Gate
+                If InBootloader = boot Then answer = Device(text)
+            End SyncLock
+            If answer Is Nothing Then Continue Do
+            Dim reply = Encoding.ASCII.GetBytes(answer)
+            udp.Send(reply, reply.Length, sender)
         Loop
     End Sub
 

@@ -205,6 +205,20 @@ Public Class MDUpdaterTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UpdateOverUdpReachesOk()
+        Using dev = StandIn.Network("Bootloader", "udp", Address, "aerolight.1.0.1", State)
+            Dim upd = Open()
+            Dim md = Path.Combine(Files, "aerolight_firmware.md")
+            Encrypted(md, HexRecords(Bytes(64, 9)), HexRecords(Bytes(2, 1)))
+            Update(upd, "aerolight (unbenannt)", md)
+            Assert.True(Dialogs.WaitFor(Function() States.Contains("OK!"), 30))
+            Dim d = Device()
+            Assert.StartsWith(Hex(Bytes(64, 9)), d("flash"))
+            Assert.Equal("True", d("running"))
+        End Using
+    End Sub
+
     ' ---- J2 ----
 
     <Fact>
