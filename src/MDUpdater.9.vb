@@ -170,10 +170,17 @@ Partial Public Class MDUpdater
 #Region "Sounddateien"
 
     ''' <summary>
-    ''' Liest eine RIFF/WAVE-Datei in FileHeader, FileFormatSubChunk und FileDataSubChunk; andere
-    ''' Blöcke werden übersprungen.
+    ''' Liest eine RIFF/WAVE-Datei in FileHeader, FileFormatSubChunk und FileDataSubChunk.
     ''' </summary>
     Public Sub LoadFromFile(ByVal FilePath As String)
+        LoadFromFile(FilePath, FileHeader, FileFormatSubChunk, FileDataSubChunk)
+    End Sub
+
+    ''' <summary>
+    ''' Liest eine RIFF/WAVE-Datei in die übergebenen Strukturen (auch für die Soundslots von
+    ''' SMART_S); andere Blöcke werden übersprungen.
+    ''' </summary>
+    Public Shared Sub LoadFromFile(ByVal FilePath As String, ByRef FileHeader As Header, ByRef FileFormatSubChunk As FormatSubChunk, ByRef FileDataSubChunk As DataSubChunk)
         Using Reader As New BinaryReader(File.OpenRead(FilePath))
             FileHeader.ChunkID = Reader.ReadBytes(_dword)
             FileHeader.ChunkSize = Reader.ReadUInt32()
@@ -213,7 +220,7 @@ Partial Public Class MDUpdater
     ''' Vorteiler (TC_DIV1 .. TC_DIV1024), sonst die Periode (Takte je Abtastwert - 1), die in ein
     ''' Byte passen muss.
     ''' </summary>
-    Public Function GetBytesForTC_CONTROL(ByVal SampleRate As UInt32, ByVal Selector As Boolean) As Integer
+    Public Shared Function GetBytesForTC_CONTROL(ByVal SampleRate As UInt32, ByVal Selector As Boolean) As Integer
         Dim Teiler() As Integer = {1, 2, 4, 8, 64, 256, 1024}
         Dim Auswahl() As Integer = {TC_DIV1, TC_DIV2, TC_DIV4, TC_DIV8, TC_DIV64, TC_DIV256, TC_DIV1024}
         For i As Integer = 0 To Teiler.Length - 1

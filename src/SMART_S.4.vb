@@ -40,7 +40,7 @@ Partial Public Class SMART_S
 
         Dim Passend As Boolean = False
         Try
-            LoadFromFile(OpenFileDialog1.FileName, Slot)
+            MDUpdater.LoadFromFile(OpenFileDialog1.FileName, FileHeader, FileFormatSubChunk(Slot), FileDataSubChunk(Slot))
             Passend = FileFormatSubChunk(Slot).NumChannels = 1 And FileFormatSubChunk(Slot).SampleRate = ABTASTRATE And
                       FileFormatSubChunk(Slot).BitsPerSample = RESOLUTION And FileDataSubChunk(Slot).Data.Length >= 3
         Catch ex As Exception
@@ -61,35 +61,6 @@ Partial Public Class SMART_S
     End Sub
 
     ''' <summary>
-    ''' Liest eine RIFF/WAVE-Datei in FileHeader, FileFormatSubChunk(Slot) und
-    ''' FileDataSubChunk(Slot); andere Blöcke werden übersprungen (wie MDUpdater.LoadFromFile).
-    ''' </summary>
-    Private Sub LoadFromFile(ByVal FilePath As String, ByVal Slot As Integer)
-        Using Reader As New BinaryReader(File.OpenRead(FilePath))
-            FileHeader.ChunkID = Reader.ReadBytes(_dword)
-            FileHeader.ChunkSize = Reader.ReadUInt32()
-            FileHeader.Format = Reader.ReadBytes(_dword)
-            FileFormatSubChunk(Slot) = New FormatSubChunk
-            FileDataSubChunk(Slot) = New DataSubChunk With {.Data = New Byte() {}}
-
-            While Reader.BaseStream.Length - Reader.BaseStream.Position >= 2 * _dword
-                Dim ID As Byte() = Reader.ReadBytes(_dword)
-                Dim Size As UInt32 = Reader.ReadUInt32()
-                Dim Weiter As Long = Reader.BaseStream.Position + Size + (Size Mod 2)
-                Select Case System.Text.Encoding.ASCII.GetString(ID)
-                    Case "fmt "
-                        FileFormatSubChunk(Slot) = New FormatSubChunk With {.Subchunk1ID = ID, .Subchunk1Size = Size,
-                            .AudioFormat = Reader.ReadUInt16(), .NumChannels = Reader.ReadUInt16(), .SampleRate = Reader.ReadUInt32(),
-                            .ByteRate = Reader.ReadUInt32(), .BlockAlign = Reader.ReadUInt16(), .BitsPerSample = Reader.ReadUInt16()}
-                    Case "data"
-                        FileDataSubChunk(Slot) = New DataSubChunk With {.Subchunk2ID = ID, .Subchunk2Size = Size, .Data = Reader.ReadBytes(CInt(Size))}
-                End Select
-                Reader.BaseStream.Position = Math.Min(Reader.BaseStream.Length, Weiter)
-            End While
-        End Using
-    End Sub
-
-    ''' <summary>
     ''' Freier Speicher: MaxBytes weniger der belegten Slots, jeder auf ganze Pages gerundet.
     ''' </summary>
     Private Sub CalcFreeTimeTimer_Tick(sender As Object, e As EventArgs) Handles CalcFreeTimeTimer.Tick
@@ -104,24 +75,6 @@ Partial Public Class SMART_S
 #End Region
 
 #Region "Sounddatei erstellen"
-
-    ''' <summary>
-    ''' Timereinstellung des Soundchips (16 MHz) für eine Abtastrate, wie MDUpdater sie schreibt:
-    ''' mit Selector True der Vorteiler (TC_DIV1 .. TC_DIV1024), sonst die Periode - 1.
-    ''' </summary>
-    Private Function GetBytesForTC_CONTROL(ByVal SampleRate As UInt32, ByVal Selector As Boolean) As Integer
-        Dim Teiler() As Integer = {1, 2, 4, 8, 64, 256, 1024}
-        Dim Auswahl() As Integer = {TC_DIV1, TC_DIV2, TC_DIV4, TC_DIV8, TC_DIV64, TC_DIV256, TC_DIV1024}
-        For i As Integer = 0 To Teiler.Length - 1
-            Dim Takte As Integer = CInt(Math.Round(16000000.0 / Teiler(i) / SampleRate))
-            If Takte <= 256 Then
-                If Selector Then Return Auswahl(i)
-                Return Takte - 1
-            End If
-        Next
-        If Selector Then Return TC_DIV1024
-        Return 255
-    End Function
 
     ''' <summary>
     ''' Schreibt die belegten Slots in Slotreihenfolge als .mds-Datei, wie MDUpdater sie schreibt
@@ -158,7 +111,7 @@ Partial Public Class SMART_S
         Dim pack_data_sum As String = ""
         For Each Slot In Slots
             packcmd &= CInt(Math.Ceiling(MyLenghtsFiles(Slot) / NumberPerRow)).ToString("X4") & MyLenghtsFiles(Slot).ToString("X8")
-            mds_file_header_sum &= Chr(GetBytesForTC_CONTROL(FileFormatSubChunk(Slot).SampleRate, True)) & Chr(GetBytesForTC_CONTROL(FileFormatSubChunk(Slot).SampleRate, False))
+            mds_file_header_sum &= Chr(MDUpdater.GetBytesForTC_CONTROL(FileFormatSubChunk(Slot).SampleRate, True)) & Chr(MDUpdater.GetBytesForTC_CONTROL(FileFormatSubChunk(Slot).SampleRate, False))
             pack_data_sum &= If(MyLenghtsResolution(Slot) = 16, Chr(1), Chr(0))
         Next
 

@@ -36,3 +36,19 @@ Public Module Dialogs
         Return False
     End Function
 End Module
+
+''' <summary>
+''' After each test every form the test left behind is disposed, so its timers and ports stop as if
+''' the program had ended; the next test starts with new forms.
+''' </summary>
+<AttributeUsage(AttributeTargets.Assembly Or AttributeTargets.Class Or AttributeTargets.Method)>
+Public NotInheritable Class DisposeFormsAfterTestAttribute
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+
+    Public Overrides Sub After(methodUnderTest As System.Reflection.MethodInfo)
+        Dim forms = ZalriVik.My.MyProject.Forms
+        For Each p In forms.GetType().GetProperties()
+            If GetType(Form).IsAssignableFrom(p.PropertyType) AndAlso p.CanWrite Then p.SetValue(forms, Nothing)
+        Next
+    End Sub
+End Class

@@ -264,7 +264,7 @@ Public Class MDLightPilotTests
     End Sub
 
     ''' <summary>The port listing offers the light on USB; connected, commands and status go over the serial link.</summary>
-    <Fact(Skip:="128000 Baud braucht TIOCGSERIAL/TIOCSSERIAL auf dem pty: stubs/ptyioctl beantwortet sie noch nicht")>
+    <Fact>
     Public Sub UsbConnectionCarriesCommandsAndStatus()
         Prepare("aerolightPro (unbenannt)|" & Light)
         Using net = StandIn.Network("Light", "net"), usb = StandIn.Serial("Light", "usb-FTDI_aerolightPro_V201-if00-port0", "usb")
