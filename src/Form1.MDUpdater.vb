@@ -26,13 +26,13 @@ Partial Public Class MDUpdater
 
                 Dim c, d As Integer
 
-                ' A page is built from two lines of zeile. Every call needs an element at
-                ' steadyLine + 1, even when the current line already holds the EOF marker.
-                If InStr(1, zeile(steadyLine), "EOF") <= 0 And InStr(1, zeile(steadyLine + 1), "EOF") <= 0 Then
+                ' A page is built from two lines of zeile; a line that holds the EOF marker ends
+                ' its file's page, so the next line is only read when the current one does not.
+                If InStr(1, zeile(steadyLine), "EOF") <= 0 AndAlso InStr(1, zeile(steadyLine + 1), "EOF") <= 0 Then
                     BytesForPage = zeile(steadyLine) & zeile(steadyLine + 1)
                     steadyLine += 2
                 Else
-                    If InStr(1, zeile(steadyLine + 1), "EOF") > 0 Then
+                    If InStr(1, zeile(steadyLine), "EOF") <= 0 Then
                         ' Split("E") cuts at every "E". Only the text before the first "E" in the
                         ' line is kept, so the EOF marker must be the first "E" in it.
                         Dim Substring() As String = zeile(steadyLine + 1).Split("E")

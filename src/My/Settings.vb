@@ -13,5 +13,17 @@ Namespace My
                 If v IsNot Nothing Then Me(p.Name) = Convert.ChangeType(v, p.PropertyType) Else Me(p.Name) = Me(p.Name)
             Next
         End Sub
+
+        Private Shared ReadOnly SaveLock As New Object
+
+        ''' <summary>
+        ''' Die Portsuche speichert aus ihrem eigenen Thread; unter Mono zerstören zwei gleichzeitige
+        ''' Speichervorgänge die Datei, daher speichert immer nur einer.
+        ''' </summary>
+        Public Overrides Sub Save()
+            SyncLock SaveLock
+                MyBase.Save()
+            End SyncLock
+        End Sub
     End Class
 End Namespace

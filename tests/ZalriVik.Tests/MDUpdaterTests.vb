@@ -34,6 +34,8 @@ Public Class MDUpdaterTests
         hub.IP_smartlight = Address
         hub.Speicherort_Desktop = Desktop & "/"
         hub.EXT_UPDATE_START = 0
+        ' ohne Geräteliste des LightPilot bietet der Updater seine festen Einträge an
+        File.Delete(ZalriVik.My.MyProject.Forms.MDLightPilot.pathLP_DEVICES)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -327,10 +329,11 @@ Public Class MDUpdaterTests
         Using dev = StandIn.Network("Bootloader", "sound", Address, State)
             Dim upd = Open()
             Dim mds = Path.Combine(Files, "smartlight Sounddateien.mds")
-            ' Datei 1: 3 Zeilen (2 Pakete), Datei 2 und 3: 2 Zeilen (1 Paket)
-            File.WriteAllLines(mds, {"000200000218000100000142000100000120" & ChrW(4) & ChrW(249) & ChrW(4) & ChrW(249) & ChrW(4) & ChrW(249) & ChrW(0) & ChrW(0) & ChrW(0),
+            ' Datei 1: 3 Zeilen (2 Pakete), Datei 2 und 3: je 1 Zeile (1 Paket); die EOF-Zeile von
+            ' Datei 3 folgt auf die von Datei 2 und ist die letzte der Datei
+            File.WriteAllLines(mds, {"00020000021800010000003A000100000018" & ChrW(4) & ChrW(249) & ChrW(4) & ChrW(249) & ChrW(4) & ChrW(249) & ChrW(0) & ChrW(0) & ChrW(0),
                                      Text(Samples(264, 1)), Text(Samples(264, 2)), Text(Samples(8, 3)) & "EOF",
-                                     Text(Samples(264, 4)), Text(Samples(58, 5)) & "EOF", Text(Samples(264, 6)), Text(Samples(24, 7)) & "EOF"}, Encoding.UTF8)
+                                     Text(Samples(58, 5)) & "EOF", Text(Samples(24, 7)) & "EOF"}, Encoding.UTF8)
             Update(upd, "smartlight (unbenannt) Sound", mds)
             Assert.True(Dialogs.WaitFor(Function() Device().ContainsKey("sound") AndAlso Device()("sound") = "4/4", 20))
             Assert.True(Dialogs.WaitFor(Function() upd.labelState.Text = "", 5))
