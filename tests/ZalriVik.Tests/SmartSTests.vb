@@ -129,6 +129,20 @@ Public Class SmartSTests
             Assert.Equal(lengths(f), files(f).Length)
             Assert.Equal(Enumerable.Range(0, lengths(f)).Select(Function(i) Chr(128 + i Mod 50)), files(f).ToCharArray())
         Next
+
+        ' MDUpdater lädt sie auf das smartlight hoch: alle 5 Pakete kommen an.
+        Dim state = Path.Combine(Folder, "sound.state")
+        Using chip = StandIn.Network("Bootloader", "sound", "127.0.0.6", state)
+            Hub.IP_smartlight = "127.0.0.6"
+            Hub.OpenDeviceForm("MDUpdater")
+            Dim upd = ZalriVik.My.MyProject.Forms.MDUpdater
+            upd.COM_BOX.Text = "smartlight (unbenannt) Sound"
+            upd.TrennenVerbinden.PerformClick()
+            Choosing(upd.OpenFileDialog1, Function(proposed) Path.Combine(Folder, "SMART Sound Dampf.mds"), AddressOf upd.flashbutton.PerformClick)
+            Assert.True(Dialogs.WaitFor(Function() upd.start_updatebtn.Enabled, 5))
+            upd.start_updatebtn.PerformClick()
+            Assert.True(Dialogs.WaitFor(Function() IO.File.Exists(state) AndAlso IO.File.ReadAllText(state).Contains("sound=5/5"), 30))
+        End Using
     End Sub
 
     <Fact>
