@@ -792,7 +792,7 @@ Partial Public Class MDLightPilot
         GetDevices.Stop()
         GetStates.Stop()
         CloseConnectivity()
-        GetComs.Abort()
+        GetComs?.Abort()
         TrennenVerbinden.Text = "Verbinden USB"
         notifyIcon1.Visible = False
         EndColorMirroring()
