@@ -105,7 +105,7 @@ Partial Public Class SmartController
         SetSwitchProcess(Chr(0))
     End Sub
 
-    Private Sub SpeedStep_ValueChanged(sender As Object, e As EventArgs) Handles SpeedStep.ValueChanged
+    Private Sub SpeedStep_Scroll(sender As Object, e As EventArgs) Handles SpeedStep.Scroll
         mySpeedStep = CByte(SpeedStep.Value)
         Timer2.Start()
     End Sub
@@ -128,6 +128,7 @@ Partial Public Class SmartController
     Private Sub StopTest_Click(sender As Object, e As EventArgs) Handles StopTest.Click
         If SerialPort1.IsOpen = True Then
             SerialPort1.Write("S" + vbLf)
+            TimerCheckCurrent.Stop()
             SpeedStep.Value = 0
             mySpeedStep = 0
             RW_LB.Text = "STOP"

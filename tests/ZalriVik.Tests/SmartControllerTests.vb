@@ -38,6 +38,12 @@ Public Class SmartControllerTests
         End Try
     End Sub
 
+    ''' <summary>Moves the speed slider as the user does: new value, then its Scroll event.</summary>
+    Private Shared Sub Drive(sc As SmartController, speed As Integer)
+        sc.SpeedStep.Value = speed
+        GetType(TrackBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sc.SpeedStep, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub ConnectsAndWritesACvThatReadsBack()
         Using StandIn.Serial("Programmer", Link)
@@ -169,7 +175,7 @@ Public Class SmartControllerTests
             Try
                 Assert.Equal(128, sc.SpeedStep.Maximum)
                 ' 20 mA for the track, 480 mA at full speed: 64 of 128 steps draw 260 mA.
-                sc.SpeedStep.Value = 64
+                Drive(sc, 64)
                 Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "FAHREN/TESTEN (260 mA)", 6), sc.RW_LB.Text)
                 ' 28 steps: the speed is held at 28, full speed, 500 mA reaches the 500 mA limit.
                 sc.DriveSteps.SelectedIndex = 1
@@ -179,6 +185,28 @@ Public Class SmartControllerTests
                 Assert.Equal(0, sc.SpeedStep.Value)
                 sc.F0.Checked = True
                 Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "FAHREN/TESTEN (20 mA)", 6), sc.RW_LB.Text)
+            Finally
+                Leave(sc)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StopTestpultKeepsTheTrackOffUntilTheUserDrives()
+        Using StandIn.Serial("Programmer", Link)
+            Dim sc = OpenConnected()
+            Try
+                Drive(sc, 64)
+                Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "FAHREN/TESTEN (260 mA)", 6), sc.RW_LB.Text)
+                sc.StopTest.PerformClick()
+                Assert.False(Dialogs.WaitFor(Function() sc.RW_LB.Text <> "STOP", 3.2), sc.RW_LB.Text)
+                ' The stand-in's status: no current, the track is off.
+                sc.SerialPort1.Write("V" & vbLf)
+                Assert.True(Dialogs.WaitFor(Function() sc.SerialPort1.BytesToRead >= 13, 2))
+                Assert.StartsWith("STATUS:0," & Chr(0) & "," & Chr(0) & ",", sc.SerialPort1.ReadExisting())
+                ' 10 of 128 steps: 20 + 37 mA.
+                Drive(sc, 10)
+                Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "FAHREN/TESTEN (57 mA)", 6), sc.RW_LB.Text)
             Finally
                 Leave(sc)
             End Try
@@ -282,7 +310,7 @@ Public Class SmartControllerTests
                 Assert.Equal("Test-Limit 200mA", sc.CurentMaxLabel.Text)
                 Assert.Equal(200, ZalriVik.My.Settings.CurrentLimit)
                 ' 64 of 128 steps draw 260 mA, above the limit.
-                sc.SpeedStep.Value = 64
+                Drive(sc, 64)
                 Assert.True(Dialogs.WaitFor(Function() sc.RW_LB.Text = "ÜBERLAST", 6), sc.RW_LB.Text)
                 sc.CheckBox9.Checked = False
                 Assert.False(ZalriVik.My.Settings.NoNotifySC)
