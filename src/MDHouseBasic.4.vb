@@ -228,6 +228,9 @@ Partial Public Class MDHouseBasic
             If InStr(1, kv, "=") > 0 Then st(kv.Split(CChar("="))(0)) = kv.Split(CChar("="))(1)
         Next
         If Not st.ContainsKey("c1") Then Exit Sub
+        ' The boxed version has a second dimming channel: its form is tall enough to show channel 2.
+        BOXED_VERSION = (st("box") = "1")
+        Size = If(BOXED_VERSION, MaximumSize, MinimumSize)
         POWER_1.Text = If(st("c1") = "1", "AUSSCHALTEN", "EINSCHALTEN")
         POWER_2.Text = If(st("c2") = "1", "AUSSCHALTEN", "EINSCHALTEN")
         ShowDimming(False, st("k0") = "1")

@@ -1,12 +1,14 @@
 ' Stand-in for the HouseBasic WLAN switch/shutter box (a host, not part of the program).
-' "mono Devices.exe HouseBasic [address] [name] [version]" listens on address (default 127.0.0.1):
+' "mono Devices.exe HouseBasic [address] [name] [version] [boxed]" listens on address (default 127.0.0.1):
 ' TCP 2020 (one line in, at most one line back per connection) and UDP 3030 (the program's group
 ' and search messages, the reply goes back to the sender). It keeps the box's state from the
 ' commands it gets and answers from it. name defaults to "HouseBasic (unbenannt)", version to 1.0.0.
+' boxed: the boxed version, which has a second dimming channel (status box=1); without it the box
+' has one dimming channel and does not answer k1 or c1XX (status box=0).
 ' Commands (a reply "ON"/"OFF" is the new state):
 '   00, 01        switch channel 1 / 2              -> ON/OFF
-'   k0, k1        dimming channel 1 / 2 on/off       -> ON/OFF
-'   c0XX, c1XX    brightness channel 1 / 2 (1-16, XX hex)
+'   k0, k1        dimming channel 1 / 2 on/off       -> ON/OFF (k1 boxed only)
+'   c0XX, c1XX    brightness channel 1 / 2 (1-16, XX hex; c1XX boxed only)
 '   d             barrier mode on/off                -> ON/OFF
 '   i             shutter mode on/off                -> ON/OFF
 '   2 / 2n        light sensor on/off -> ON/OFF / its channel n (0-3)
@@ -22,7 +24,7 @@
 '   Mname         the box's name;  &<n><ip>ssid~password  network registration
 '   z             -> "HouseBasic.<version>"
 '   s             -> status "key=value;..." (c1 c2 k0 k1 v1 v2 d i l lc la p pc pt m h0 h1 t1 t2 ts
-'                    a1 a2 as sun rt pos tmp hum name ssid)
+'                    a1 a2 as sun rt pos tmp hum name ssid box)
 '   Y             -> "#PING{address|1|name}"
 Module HouseBasicMode
     Private ReadOnly Gate As New Object()
@@ -39,11 +41,14 @@ Module HouseBasicMode
     End Function
 
     Sub Run(args As String())
+        Dim boxed = args.Contains("boxed")
+        args = args.Where(Function(a) a <> "boxed").ToArray()
         address = If(args.Length > 1, args(1), "127.0.0.1")
         st = Defaults()
         st("name") = If(args.Length > 2, args(2), "HouseBasic (unbenannt)")
         st("version") = If(args.Length > 3, args(3), "1.0.0")
         st("ssid") = ""
+        st("box") = If(boxed, "1", "0")
         Dim udp As New UdpClient(New IPEndPoint(IPAddress.Parse(address), 3030))
         Dim t As New Thread(Sub()
                                 Do
@@ -99,8 +104,8 @@ Module HouseBasicMode
                 Case cmd = "00" : Return Toggle("c1")
                 Case cmd = "01" : Return Toggle("c2")
                 Case cmd = "k0" : Return Toggle("k0")
-                Case cmd = "k1" : Return Toggle("k1")
-                Case cmd.Length = 4 AndAlso (cmd.StartsWith("c0") Or cmd.StartsWith("c1")) : st("v" & (CInt(cmd.Substring(1, 1)) + 1)) = Hex2(cmd, 2)
+                Case cmd = "k1" AndAlso st("box") = "1" : Return Toggle("k1")
+                Case cmd.Length = 4 AndAlso (cmd.StartsWith("c0") Or (cmd.StartsWith("c1") And st("box") = "1")) : st("v" & (CInt(cmd.Substring(1, 1)) + 1)) = Hex2(cmd, 2)
                 Case cmd = "d" : Return Toggle("d")
                 Case cmd = "i" : Return Toggle("i")
                 Case cmd = "2" : Return Toggle("l")
@@ -127,7 +132,7 @@ Module HouseBasicMode
                 Case cmd = "j"
                     Dim keep = st
                     st = Defaults()
-                    For Each k In {"name", "version", "ssid"}
+                    For Each k In {"name", "version", "ssid", "box"}
                         st(k) = keep(k)
                     Next
                 Case cmd.StartsWith("M") : st("name") = cmd.Substring(1)

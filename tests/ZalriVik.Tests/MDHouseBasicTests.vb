@@ -141,6 +141,7 @@ Public Class MDHouseBasicTests
     Public Sub ChannelSwitchesAndShutterDrives()
         Using StandIn.Network("HouseBasic", Addr)
             Assert.True(OpenConnected())
+            Assert.Equal(Form.MinimumSize, Form.Size)
             Form.POWER_1.PerformClick()
             Assert.Equal("AUSSCHALTEN", Form.POWER_1.Text)
             Assert.Equal("1", Device()("c1"))
@@ -164,6 +165,23 @@ Public Class MDHouseBasicTests
             Form.Stopp.PerformClick()
             Assert.Equal("Rollladenfahrzeit einstellen (akt.: 1 sek.)", Form.RollladenfahrzeitKonfigurierenToolStripMenuItem.Text)
             Assert.Equal("1", Device()("rt"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BoxedBoxShowsChannel2()
+        Using StandIn.Network("HouseBasic", Addr, "boxed")
+            Assert.True(OpenConnected())
+            Assert.True(Form.ClientRectangle.Contains(Form.TrackBar2.Bounds))
+            Form.POWER_2.PerformClick()
+            Assert.Equal("1", Device()("c2"))
+            Form.DimmingKanal2AktivierenToolStripMenuItem.PerformClick()
+            Assert.True(Form.TrackBar2.Visible)
+            Form.TrackBar2.Value = 5
+            GetType(TrackBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form.TrackBar2, {EventArgs.Empty})
+            Assert.True(WaitFor(Function() Device()("v2") = "5", 2))
+            WaitFor(Function() False, 2.6)
+            Assert.Equal({"AUSSCHALTEN", "5"}, {Form.POWER_2.Text, Form.TrackBar2.Value.ToString()})
         End Using
     End Sub
 
