@@ -199,7 +199,7 @@ Public Class DMSA
           Try
             SerialPort1.PortName = Form1.GetCOM_ID_PORTonly(CStr(myPort(i)))
             SerialPort1.BaudRate = 115200
-            SerialPort1.Encoding = System.Text.Encoding.Default
+            SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
             SerialPort1.ReadTimeout = 1850
             SerialPort1.WriteTimeout = 1250
             SerialPort1.Open()

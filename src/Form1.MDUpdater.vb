@@ -364,7 +364,7 @@ Partial Public Class MDUpdater
                                                         Threading.Thread.Sleep(200)
                                                         SerialPort1.Close()
                                                         SerialPort1.BaudRate = 57600
-                                                        SerialPort1.Encoding = System.Text.Encoding.Default
+                                                        SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
                                                         SerialPort1.ReadTimeout = 8000
                                                         SerialPort1.WriteTimeout = 2000
                                                         SerialPort1.Open()

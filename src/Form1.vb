@@ -112,7 +112,7 @@ Public Class Form1
     Public Function UDP_Receive(ByVal a As Boolean, ByVal b As Boolean) As String
         Try
             If udpClient.Available > 0 Then
-                Return Encoding.Default.GetString(udpClient.Receive(New IPEndPoint(IPAddress.Any, 0)))
+                Return Encoding.GetEncoding(1252).GetString(udpClient.Receive(New IPEndPoint(IPAddress.Any, 0)))
             End If
         Catch
         End Try

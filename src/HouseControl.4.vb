@@ -36,10 +36,10 @@ Partial Public Class HouseControl
 
                 wifi = Client.GetStream
 
-                ' Reader and writer both use the system ANSI code page, so the unit's text must
+                ' Reader and writer both use Windows-1252, so the unit's text must
                 ' match it.
-                wifi_write = New StreamWriter(wifi, System.Text.Encoding.Default)
-                wifi_read = New StreamReader(wifi, System.Text.Encoding.Default)
+                wifi_write = New StreamWriter(wifi, System.Text.Encoding.GetEncoding(1252))
+                wifi_read = New StreamReader(wifi, System.Text.Encoding.GetEncoding(1252))
 
 
             End If

@@ -81,8 +81,8 @@ Partial Public Class MDHouseBasic
                 tcpClient.ReceiveTimeout = 250
                 tcpClient.SendTimeout = 350
                 wifi = tcpClient.GetStream
-                wifi_write = New StreamWriter(wifi, Encoding.Default)
-                wifi_read = New StreamReader(wifi, Encoding.Default)
+                wifi_write = New StreamWriter(wifi, Encoding.GetEncoding(1252))
+                wifi_read = New StreamReader(wifi, Encoding.GetEncoding(1252))
                 wifi_write.WriteLine(value)
                 wifi_write.Flush()
                 If _ReceiveSTH = NOReceiveData Then tcpClient.Close()

@@ -46,8 +46,8 @@ Partial Public Class MDLightPilot
                 If tcpClient.Connected Then
 
                     wifi = tcpClient.GetStream
-                    wifi_write = New StreamWriter(wifi, System.Text.Encoding.Default)
-                    wifi_read = New StreamReader(wifi, System.Text.Encoding.Default)
+                    wifi_write = New StreamWriter(wifi, System.Text.Encoding.GetEncoding(1252))
+                    wifi_read = New StreamReader(wifi, System.Text.Encoding.GetEncoding(1252))
                 End If
             End If
         Catch ex As Exception
@@ -77,7 +77,7 @@ Partial Public Class MDLightPilot
 
 
                 Dim bytes As Byte() = New Byte() {}
-                bytes = Encoding.ASCII.GetBytes(value & vbCrLf)
+                bytes = Encoding.GetEncoding(1252).GetBytes(value & vbCrLf)
 
                 Form1.udpClient.Send(bytes, bytes.Length)
 

@@ -417,7 +417,7 @@ Partial Public Class MDLightPilot
             Try
                 SerialPort1.PortName = Form1.GetCOM_ID_PORTonly(toolboxcom.Text)
                 SerialPort1.BaudRate = 128000
-                SerialPort1.Encoding = System.Text.Encoding.Default
+                SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
                 SerialPort1.ReadTimeout = 5500
                 SerialPort1.WriteTimeout = 1550
                 SerialPort1.Open()

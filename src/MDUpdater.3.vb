@@ -525,10 +525,10 @@ Partial Public Class MDUpdater
 
                 If TcpCLIENT.Connected = True Then
                     wifi = TcpCLIENT.GetStream()
-                    ' Encoding.Default is the system ANSI code page, so each character maps to a
+                    ' Windows-1252 maps each character to a
                     ' single byte.
-                    wifi_write = New StreamWriter(wifi, System.Text.Encoding.Default)
-                    wifi_read = New StreamReader(wifi, System.Text.Encoding.Default)
+                    wifi_write = New StreamWriter(wifi, System.Text.Encoding.GetEncoding(1252))
+                    wifi_read = New StreamReader(wifi, System.Text.Encoding.GetEncoding(1252))
                 End If
 
 

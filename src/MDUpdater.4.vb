@@ -199,9 +199,9 @@ Partial Public Class MDUpdater
                 ' because Open throws if it is already open.
                 Dim SendString As String = Chr(255) & Chr(255) & vbNullChar & Chr(171) & vbLf
                 SerialPort1.BaudRate = 9600
-                ' Encoding.Default is set before writing so the characters above 127 are not
+                ' Windows-1252 is set before writing so the characters above 127 are not
                 ' turned into "?", which SerialPort's default ASCII encoding would do.
-                SerialPort1.Encoding = System.Text.Encoding.Default
+                SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
                 SerialPort1.ReadTimeout = 5500
                 SerialPort1.WriteTimeout = 1550
                 SerialPort1.Open()

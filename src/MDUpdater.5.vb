@@ -275,7 +275,7 @@ Partial Public Class MDUpdater
                 Thread.Sleep(80) 'Stabilize
                 SerialPort1.Close() 'Shift COM Parameterd to high speed reconfigure Comport for garleVex Special start sequence
                 SerialPort1.BaudRate = 57600
-                SerialPort1.Encoding = Encoding.Default
+                SerialPort1.Encoding = Encoding.GetEncoding(1252)
                 SerialPort1.ReadTimeout = 8000
                 SerialPort1.WriteTimeout = 2000
                 SerialPort1.Open()

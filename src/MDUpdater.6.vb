@@ -330,7 +330,7 @@ Partial Public Class MDUpdater
                 If Not RealWLAN_UPDATE Then
                     SerialPort1.PortName = Form1.GetCOM_ID_PORTonly(COM_BOX.Text)
                     ConfigSerialSpeed()
-                    SerialPort1.Encoding = System.Text.Encoding.Default
+                    SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
                     SerialPort1.ReadTimeout = 5500
                     SerialPort1.WriteTimeout = 1550
                     SerialPort1.Open()

@@ -392,7 +392,7 @@ Partial Public Class MDUpdater
 
                     SerialPort1.PortName = Form1.GetCOM_ID_PORTonly(COM_BOX.Text)
                     ConfigSerialSpeed()
-                    SerialPort1.Encoding = System.Text.Encoding.Default
+                    SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
                     SerialPort1.ReadTimeout = 1650 ' Timeouts dürfen kein Vielfaches von der alten max. Paketgröße von 0x0F sein, weil dann einfach nur das letzte Delimiter- Byte in den Tank kommt und dieses dann bei der readtypeln() als valides Objekt erkannt wird.
                     SerialPort1.WriteTimeout = 1250
                     SerialPort1.Open()

@@ -141,7 +141,7 @@ Partial Public Class MDUpdater
                 Else
                     SerialPort1.PortName = Form1.GetCOM_ID_PORTonly(COM_BOX.Text)
                     ConfigSerialSpeed()
-                    SerialPort1.Encoding = System.Text.Encoding.Default
+                    SerialPort1.Encoding = System.Text.Encoding.GetEncoding(1252)
                     SerialPort1.ReadTimeout = 5500
                     SerialPort1.WriteTimeout = 1550
                     If Not SerialPort1.IsOpen Then SerialPort1.Open()
