@@ -2,7 +2,7 @@
 ' with application and bootloader, a garleVex decoder behind the programmer, the garleVex Z21 WLAN
 ' and the smartlight sound chip. It keeps the flashed image and answers from its state; after each
 ' change it writes that state to <state file> (lines "flash=", "eeprom=" (hex bytes from address 0),
-' "running=", "card=", "sound=" (pages received), "version=").
+' "running=", "card=", "sound=" (pages received), "version=", "pages=" (the sound pages' bytes in hex)).
 '
 ' Start:
 '   Bootloader serial <name> <state file>            device on stdin/stdout (behind socat)
@@ -14,6 +14,7 @@
 '   Bootloader sound <address> <state file>          smartlight sound chip on TCP 2020
 ' <name> is what the device answers to identify, e.g. "DMSA.1.0.4".
 '
+' Lines are read as raw Windows-1252 bytes (no byte-order mark is skipped).
 ' Commands (one line each, LF; TCP: one line per connection is enough; Chr(3) before a line is a break):
 '   device:   E -> G (bootloader); B / C -> B+G / C+G (card); pf -> pf+G (flash erased);
 '             :LLAAAATT..CC -> H.G, H.*G when a 128-byte page is full, - on a wrong checksum or record;
@@ -23,8 +24,8 @@
 '             HEX lines -> G or ERROR_CHECKSUM; end record -> G, FINISHED_FLASH; E -> G (EEPROM lines);
 '             EEPROM end record -> G, FINISHED_EEPROM; e\0\x06<v> stores the version; l\0, /, -, M0 no answer
 '   z21:      E -> G; pf -> pf+G; ::<record> -> as device; :XXXXX repeats the last answer; pe -> pe+G; g -> g+
-'   sound:    $<header> -> G or FILE_TO_BIG (more than 4096 pages); DATA;<528 chars> -> G, PRG_FNSHD after the
-'             last page the header announces
+'   sound:    $<header> -> G or FILE_TO_BIG (more than 4096 pages); DATA;<528 bytes> -> G, PRG_FNSHD after the
+'             last page the header announces; a page of another length is refused (no answer)
 Module BootloaderMode
     Private StateFile As String
     Private Name As String = ""
@@ -38,6 +39,7 @@ Module BootloaderMode
     Private Version As Integer = 0
     Private SoundPages As Integer = 0
     Private SoundPagesExpected As Integer = 0
+    Private ReadOnly SoundData As New List(Of Byte)
     Private garleVexType As String = "1"
     Private garleVexMcu As String = ""
     Private garleVexEeprom As Boolean = False
@@ -105,8 +107,8 @@ Module BootloaderMode
             Dim t As New Thread(Sub()
                                     Using client
                                         Dim stream = client.GetStream()
-                                        Dim reader As New StreamReader(stream, Encoding.UTF8)
-                                        Dim writer As New StreamWriter(stream, Encoding.UTF8) With {.AutoFlush = True, .NewLine = vbLf}
+                                        Dim reader As New StreamReader(stream, Wire, False)
+                                        Dim writer As New StreamWriter(stream, Wire) With {.AutoFlush = True, .NewLine = vbLf}
                                         Try
                                             Do
                                                 Dim text = reader.ReadLine()
@@ -129,7 +131,7 @@ Module BootloaderMode
         Dim udp As New UdpClient(New IPEndPoint(IPAddress.Parse(address), port))
         Do
             Dim sender As New IPEndPoint(IPAddress.Any, 0)
-            Dim text = Encoding.ASCII.GetString(udp.Receive(sender)).TrimEnd(ChrW(13), ChrW(10))
+            Dim text = Wire.GetString(udp.Receive(sender)).TrimEnd(ChrW(13), ChrW(10))
             Dim answer As String = Nothing
             SyncLock Gate
                 If InBootloader = boot Then answer = Device(text)
@@ -145,7 +147,7 @@ Module BootloaderMode
         Do
             Dim sender As New IPEndPoint(IPAddress.Any, 0)
             Dim data = udp.Receive(sender)
-            Dim text = Encoding.ASCII.GetString(data).TrimEnd(ChrW(13), ChrW(10))
+            Dim text = Wire.GetString(data).TrimEnd(ChrW(13), ChrW(10))
             Dim answer As String
             If text = ":XXXXX" Then
                 answer = LastAnswer
@@ -236,7 +238,7 @@ Module BootloaderMode
     ' ---- garleVex decoder behind the programmer ----
 
     Private Function GarleVex(text As String) As String
-        If text.Contains(ChrW(171)) Then Return "MDTERM" & vbLf
+        If text = ChrW(255) & ChrW(255) & ChrW(0) & ChrW(171) Then Return "MDTERM" & vbLf
         If text = "e" & ChrW(1) & "h" Then Return garleVexType & vbLf
         If text = "e" & ChrW(1) & "i" Then Return "0" & vbLf
         If text.StartsWith("e" & ChrW(0) & ChrW(6)) AndAlso text.Length > 3 Then
@@ -269,7 +271,7 @@ Module BootloaderMode
     Private Function Sound(text As String) As String
         If text.StartsWith("$") Then
             ' header: per file packet count (4 hex) and length (8 hex)
-            SoundPages = 0 : SoundPagesExpected = 0
+            SoundPages = 0 : SoundPagesExpected = 0 : SoundData.Clear()
             For i = 0 To 2
                 SoundPagesExpected += Convert.ToInt32(text.Substring(1 + 12 * i, 4), 16)
             Next
@@ -278,6 +280,8 @@ Module BootloaderMode
             Return "G" & vbLf
         End If
         If text.StartsWith("DATA;") Then
+            If text.Length <> 5 + 528 Then Return Nothing
+            SoundData.AddRange(Wire.GetBytes(text.Substring(5)))
             SoundPages += 1 : Save()
             If SoundPages >= SoundPagesExpected Then Return "PRG_FNSHD" & vbLf
             Return "G" & vbLf
@@ -288,6 +292,7 @@ Module BootloaderMode
     Private Sub Save()
         Dim hex = Function(m As SortedDictionary(Of Integer, Byte)) String.Concat(m.Values.Select(Function(b) b.ToString("X2")))
         File.WriteAllLines(StateFile, {"flash=" & hex(Flash), "eeprom=" & hex(Eeprom), "running=" & (Not InBootloader).ToString(),
-                                       "card=" & Card, "sound=" & SoundPages & "/" & SoundPagesExpected, "version=" & Version})
+                                       "card=" & Card, "sound=" & SoundPages & "/" & SoundPagesExpected, "version=" & Version,
+                                       "pages=" & String.Concat(SoundData.Select(Function(b) b.ToString("X2")))})
     End Sub
 End Module

@@ -48,7 +48,7 @@ Module HouseBasicMode
         Dim t As New Thread(Sub()
                                 Do
                                     Dim from As New IPEndPoint(IPAddress.Any, 0)
-                                    Dim text = Encoding.ASCII.GetString(udp.Receive(from))
+                                    Dim text = Wire.GetString(udp.Receive(from))
                                     For Each line In text.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
                                         Dim reply = Handle(line)
                                         If reply IsNot Nothing Then
@@ -66,10 +66,10 @@ Module HouseBasicMode
                 Try
                     c.ReceiveTimeout = 2000
                     Dim s = c.GetStream()
-                    Dim line = New StreamReader(s, Encoding.Default).ReadLine()
+                    Dim line = New StreamReader(s, Wire, False).ReadLine()
                     Dim reply = If(line Is Nothing, Nothing, Handle(line))
                     If reply IsNot Nothing Then
-                        Dim w As New StreamWriter(s, Encoding.Default)
+                        Dim w As New StreamWriter(s, Wire)
                         w.Write(reply & vbCrLf)
                         w.Flush()
                     End If

@@ -2,7 +2,7 @@
 ' "mono Devices.exe HouseControl [address] [ring] [error]" listens on TCP <address>:2020 (default
 ' 127.0.0.5), one line per connection, and answers from the state it keeps. "ring" means the
 ' doorbell was pressed before the start, "error" that the device has an error to report.
-' Lines are read and written in Encoding.Default, as the program's StreamReader/StreamWriter do.
+' Lines are read and written as raw Windows-1252 bytes (no byte-order mark is skipped).
 '
 ' Commands (room = the program's GiveChambreValue, 0 Esszimmer .. 15 Aussenbeleuchtung,
 ' 16 Zusatz, 17 Torsysteme; o = object index, one digit; s = state 1 on/up/open, 0 off/down/close):
@@ -68,12 +68,12 @@ Module HouseControlMode
                 Try
                     Verbindung.ReceiveTimeout = 2000
                     Dim Strom = Verbindung.GetStream()
-                    Dim Zeile = New StreamReader(Strom, Encoding.Default).ReadLine()
+                    Dim Zeile = New StreamReader(Strom, Wire, False).ReadLine()
                     If Zeile IsNot Nothing Then
                         Dim Antwort = Befehl(Zeile)
                         Console.Error.WriteLine("HouseControl: " & Zeile & " -> " & Antwort)
                         If Antwort IsNot Nothing Then
-                            Dim Bytes = Encoding.Default.GetBytes(Antwort & vbLf)
+                            Dim Bytes = Wire.GetBytes(Antwort & vbLf)
                             Strom.Write(Bytes, 0, Bytes.Length)
                         End If
                     End If

@@ -12,7 +12,7 @@
 '                timeMode,sleepMin,bonus1,bonus2,bonus3,smoothStep" (colour "C"+RRGGBB after the picker)
 '   z            version: aerolightPro.1.0.0
 '   X<name>      rename
-'   <code><mask> colour 0-9, a-h, n, o, F/G/H (bonus colours), mask = Chr(channel bits); "0" is off
+'   <code><mask> colour 0-9, a-h, n, o, F/G/H (bonus colours), mask = one byte of channel bits; "0" is off
 '   E<n> / T<n>  brightness 1-51 / volume 0-127
 ' Commands chosen for the menus that had none (not used by the device's other commands):
 '   A<6 x Chr(48+h)><6 colour codes>  time phases       B<n><RRGGBB>   save bonus colour n (1-3)
@@ -70,12 +70,12 @@ Module LightMode
             Using client = listener.AcceptTcpClient()
                 Try
                     Dim stream = client.GetStream()
-                    Dim reader As New StreamReader(stream, Encoding.Default, True)
+                    Dim reader As New StreamReader(stream, Wire, False)
                     Dim line = reader.ReadLine()
                     Do While line IsNot Nothing
                         Dim reply = Handle(line.TrimEnd(ChrW(13)))
                         If reply IsNot Nothing Then
-                            Dim b = Encoding.Default.GetBytes(reply & vbCrLf)
+                            Dim b = Wire.GetBytes(reply & vbCrLf)
                             stream.Write(b, 0, b.Length)
                         End If
                         line = reader.ReadLine()
@@ -91,7 +91,7 @@ Module LightMode
         Dim udp As New UdpClient(New IPEndPoint(IPAddress.Parse(Address), UdpPort))
         Do
             Dim from As New IPEndPoint(IPAddress.Any, 0)
-            Dim text = Encoding.ASCII.GetString(udp.Receive(from)).TrimEnd(ChrW(13), ChrW(10))
+            Dim text = Wire.GetString(udp.Receive(from)).TrimEnd(ChrW(13), ChrW(10))
             Dim reply As String
             If text = "Y" Then
                 reply = "#PING{" & Address & "|" & Id & "|aerolightPro (" & Ascii(Name) & ")}" & vbCrLf
@@ -106,7 +106,7 @@ Module LightMode
 
     ''' <summary>The ESP module's frames on the wire: +IPD,user,length:command CR LF.</summary>
     Sub RunSerial()
-        Dim reader As New StreamReader(SerialIn(), Encoding.Default)
+        Dim reader As New StreamReader(SerialIn(), Wire, False)
         Dim header As New StringBuilder
         Do
             Dim c = reader.Read()
@@ -225,7 +225,7 @@ Module LightMode
         Colour = code
         If code <> "0" Then LastColour = code
         LightOn = If(code = "0", 0, 1)
-        If maskChar <> "" Then Mask = AscW(maskChar(0))
+        If maskChar <> "" Then Mask = Wire.GetBytes(maskChar)(0)
         Pattern = 0
         TimeMode = 0
     End Sub
