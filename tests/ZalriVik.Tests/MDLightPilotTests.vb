@@ -101,17 +101,17 @@ Public Class MDLightPilotTests
     <Fact>
     Public Sub ColourButtonSendsColourWithTheChosenChannels()
         Prepare("aerolightPro (unbenannt)|" & Light)
-        ZalriVik.My.Settings.ChannelsLightPilot = 254
+        ZalriVik.My.Settings.ChannelsLightPilot = 134
         Using StandIn.Network("Light", "net")
             Try
                 Open()
                 Assert.False(Lp.CheckBox1.Checked)
-                Lp.CheckBox2.Checked = False
+                Lp.CheckBox3.Checked = False
                 Lp.btnblau.PerformClick()
                 Dim state = LightState()
                 Assert.Equal("3", state(11))
-                Assert.Equal("252", state(12))
-                Assert.Equal(252, CInt(ZalriVik.My.Settings.ChannelsLightPilot))
+                Assert.Equal("130", state(12))
+                Assert.Equal(130, CInt(ZalriVik.My.Settings.ChannelsLightPilot))
                 Lp.GerätAusschaltenToolStripMenuItem.PerformClick()
                 Assert.Equal("0", LightState()(11))
             Finally
@@ -267,6 +267,7 @@ Public Class MDLightPilotTests
     <Fact>
     Public Sub UsbConnectionCarriesCommandsAndStatus()
         Prepare("aerolightPro (unbenannt)|" & Light)
+        ZalriVik.My.Settings.ChannelsLightPilot = 130
         Using net = StandIn.Network("Light", "net"), usb = StandIn.Serial("Light", "usb-FTDI_aerolightPro_V201-if00-port0", "usb")
             Try
                 Open()
@@ -282,8 +283,17 @@ Public Class MDLightPilotTests
                 Lp.Muster_Wellen.PerformClick()
                 Assert.Equal("Lichtmuster (aktiv: Wellen)", Lp.LichtMusterStrip.Text)
                 Assert.Equal("0", LightState()(0)(4))
+                Lp.btnblau.PerformClick()
                 Lp.TrennenVerbinden.PerformClick()
                 Assert.Equal("Verbinden USB", Lp.TrennenVerbinden.Text)
+                ' Kanäle 2 und 8 kommen als ein Byte an
+                Using p As New IO.Ports.SerialPort(usb.Link, 128000) With {.ReadTimeout = 5000}
+                    p.Open()
+                    p.DiscardInBuffer()
+                    p.Write("+IPD,0,1:Z" & vbCrLf)
+                    p.ReadLine()
+                    Assert.Equal("130", p.ReadLine().Split(","c)(12))
+                End Using
             Finally
                 CloseAll()
             End Try

@@ -30,12 +30,17 @@ Public Class SmartSTests
         End Try
     End Sub
 
-    ''' <summary>Eine WAV-Datei (PCM) mit n Abtastwerten 128..177 je Kanal.</summary>
+    ''' <summary>Abtastwert i eines Tons von 440 Hz bei 22050 Hz (78..178).</summary>
+    Private Shared Function Tone(i As Integer) As Byte
+        Return CByte(128 + Math.Round(50 * Math.Sin(2 * Math.PI * 440 * i / 22050)))
+    End Function
+
+    ''' <summary>Eine WAV-Datei (PCM) mit n Abtastwerten des Tons je Kanal.</summary>
     Private Function Wav(name As String, rate As Integer, bits As Short, channels As Short, n As Integer) As String
         Dim file = Path.Combine(Folder, name)
         Dim data(n * channels * bits \ 8 - 1) As Byte
         For i = 0 To data.Length - 1
-            data(i) = CByte(128 + i Mod 50)
+            data(i) = Tone(i)
         Next
         Using w As New BinaryWriter(IO.File.Create(file))
             w.Write("RIFF".ToCharArray()) : w.Write(36 + data.Length) : w.Write("WAVE".ToCharArray())
@@ -127,10 +132,11 @@ Public Class SmartSTests
         Assert.All(lines.Skip(1), Sub(l) Assert.True(l.Length = 264 Or l.EndsWith("EOF")))
         For f = 0 To 2
             Assert.Equal(lengths(f), files(f).Length)
-            Assert.Equal(Enumerable.Range(0, lengths(f)).Select(Function(i) Chr(128 + i Mod 50)), files(f).ToCharArray())
+            Assert.Equal(Enumerable.Range(0, lengths(f)).Select(Function(i) Chr(Tone(i))), files(f).ToCharArray())
         Next
 
-        ' MDUpdater lädt sie auf das smartlight hoch: alle 5 Pakete kommen an.
+        ' MDUpdater lädt sie auf das smartlight hoch: alle 5 Pakete kommen an, je Datei ihre
+        ' Abtastwerte, mit FF auf ganze Pakete zu 528 Bytes aufgefüllt.
         Dim state = Path.Combine(Folder, "sound.state")
         Using chip = StandIn.Network("Bootloader", "sound", "127.0.0.6", state)
             Hub.IP_smartlight = "127.0.0.6"
@@ -142,6 +148,8 @@ Public Class SmartSTests
             Assert.True(Dialogs.WaitFor(Function() upd.start_updatebtn.Enabled, 5))
             upd.start_updatebtn.PerformClick()
             Assert.True(Dialogs.WaitFor(Function() IO.File.Exists(state) AndAlso IO.File.ReadAllText(state).Contains("sound=5/5"), 30))
+            Dim pages = lengths.SelectMany(Function(n) Enumerable.Range(0, ((n + 527) \ 528) * 528).Select(Function(i) If(i < n, Tone(i), CByte(255))))
+            Assert.Contains("pages=" & String.Concat(pages.Select(Function(b) b.ToString("X2"))), IO.File.ReadAllLines(state))
         End Using
     End Sub
 
