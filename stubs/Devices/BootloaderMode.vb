@@ -12,7 +12,9 @@
 '   Bootloader garleVex <type> <mcu> <state file>    programmer (stdin/stdout) with a DCC decoder of this type id
 '   Bootloader z21 <address> <state file>            garleVex Z21 WLAN on UDP 21105
 '   Bootloader sound <address> <state file>          smartlight sound chip on TCP 2020
-' <name> is what the device answers to identify, e.g. "DMSA.1.0.4".
+' <name> is what the device answers to identify, e.g. "DMSA.1.0.4". An aerolightPro on USB ("serial" with a name
+' starting "aerolightPro") takes each line as its WLAN module's frame +IPD,<user>,<length>:<line> (a frame whose
+' length does not match is dropped) and answers with AT+CIPSEND=0,<length> CR LF, the answer, LF.
 '
 ' Commands (one line each, LF; TCP: one line per connection is enough; Chr(3) before a line is a break):
 '   device:   E -> G (bootloader); B / C -> B+G / C+G (card); pf -> pf+G (flash erased);
@@ -86,10 +88,16 @@ Module BootloaderMode
             If b = 10 Then
                 Dim text = Wire.GetString(line.ToArray()).TrimEnd(ChrW(13)).TrimStart(ChrW(3))
                 line.Clear()
+                Dim framed = Name.StartsWith("aerolightPro")
+                If framed Then
+                    Dim frame = System.Text.RegularExpressions.Regex.Match(text, "^\+IPD,\d+,(\d+):(.*)$")
+                    text = If(frame.Success AndAlso CInt(frame.Groups(1).Value) = frame.Groups(2).Length, frame.Groups(2).Value, "")
+                End If
                 Dim answer As String
                 SyncLock Gate
                     answer = handler(text)
                 End SyncLock
+                If answer IsNot Nothing AndAlso framed Then answer = "AT+CIPSEND=0," & answer.Length & vbCrLf & answer & vbLf
                 If answer IsNot Nothing Then SerialWrite(answer)
             Else
                 line.Add(CByte(b))

@@ -1,9 +1,17 @@
 /* Stand-in for a USB serial adapter's modem lines (a host, not part of the program). Loaded with
    LD_PRELOAD, it lets the modem-line ioctls (TIOCMGET/TIOCMSET/TIOCMBIS/TIOCMBIC) and the serial
    line settings (TIOCGSERIAL/TIOCSSERIAL, used for a baud rate such as 128000) that Mono's
-   SerialPort.Open sends succeed on a pty, which has neither and answers ENOTTY. */
+   SerialPort.Open sends succeed on a pty, which has neither and answers ENOTTY. It also gives the
+   adapter its Windows port name: open("COM<n>") (Mono's open_serial calls open) opens the link in
+   ZALRIVIK_SERIAL_BY_ID or /dev/serial/by-id whose target ends in the number n - 1, as the WMI
+   stand-in (stubs/Wmi) names it. */
 #define _GNU_SOURCE
+#include <ctype.h>
+#include <dirent.h>
 #include <dlfcn.h>
+#include <fcntl.h>
+#include <stdio.h>
+#include <stdlib.h>
 #include <linux/serial.h>
 #include <string.h>
 #include <errno.h>
@@ -35,4 +43,37 @@ int ioctl(int fd, unsigned long request, ...)
         return 0;
     }
     return r;
+}
+
+int open(const char *path, int flags, ...)
+{
+    static int (*real_open)(const char *, int, ...);
+    char link[4096], target[256], *end;
+    mode_t mode = 0;
+    if (flags & (O_CREAT | O_TMPFILE)) {
+        va_list ap;
+        va_start(ap, flags);
+        mode = va_arg(ap, mode_t);
+        va_end(ap);
+    }
+    if (!real_open)
+        real_open = (int (*)(const char *, int, ...))dlsym(RTLD_NEXT, "open");
+    long n = strncmp(path, "COM", 3) ? 0 : strtol(path + 3, &end, 10);
+    const char *dir = getenv("ZALRIVIK_SERIAL_BY_ID") ? getenv("ZALRIVIK_SERIAL_BY_ID") : "/dev/serial/by-id";
+    DIR *d = n > 0 && !*end ? opendir(dir) : NULL;
+    for (struct dirent *e; d && (e = readdir(d));) {
+        snprintf(link, sizeof link, "%s/%s", dir, e->d_name);
+        ssize_t len = readlink(link, target, sizeof target - 1);
+        char *digits = target + (len > 0 ? len : 0);
+        *digits = 0;
+        while (digits > target && isdigit((unsigned char)digits[-1]))
+            digits--;
+        if (*digits && strtol(digits, NULL, 10) + 1 == n) {
+            path = link;
+            break;
+        }
+    }
+    if (d)
+        closedir(d);
+    return real_open(path, flags, mode);
 }

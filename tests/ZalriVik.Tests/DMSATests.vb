@@ -177,7 +177,7 @@ Public Class DMSATests
     Public Sub OlderBoxOffersTheUpdateAndHandsItToMDUpdater()
         Dim stateFile As String = Nothing
         Dim hub = ZalriVik.My.MyProject.Forms.Form1
-        Using StartBox(stateFile, "1.0.3")
+        Using dev = StartBox(stateFile, "1.0.3")
             Try
                 ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
                 Dialogs.Answering(DialogResult.Yes, Function()
@@ -187,7 +187,7 @@ Public Class DMSATests
                 Assert.True(UpdaterShown())
                 Assert.Equal(1, hub.EXT_UPDATE_START)
                 Assert.Equal("DMSA", hub.UpdateDevice)
-                Assert.Equal("DMSA (" & Path.Combine(StandIn.SerialFolder, Link) & ")", hub.COM_PORT_UPDATE)
+                Assert.Equal("DMSA (" & dev.Port & ")", hub.COM_PORT_UPDATE)
                 Assert.False(Box.SerialPort1.IsOpen)
             Finally
                 hub.EXT_UPDATE_START = 0

@@ -272,7 +272,7 @@ Public Class MDLightPilotTests
                 Open()
                 Dim port As String = Nothing
                 Assert.True(Dialogs.WaitFor(Function()
-                                                port = Lp.toolboxcom.Items.Cast(Of String).FirstOrDefault(Function(i) i.Contains("usb-FTDI_aerolightPro_V201"))
+                                                port = Lp.toolboxcom.Items.Cast(Of String).FirstOrDefault(Function(i) i = "aerolightPro (" & usb.Port & ")")
                                                 Return port IsNot Nothing
                                             End Function, 5))
                 Assert.StartsWith("aerolightPro (", port)

@@ -174,7 +174,7 @@ Public Class MDUpdaterTests
     Public Sub UpdateOverSerialReachesOk()
         Using dev = StandIn.Serial("Bootloader", "usb-FTDI_MX01-if00-port0", "serial", "EEPromMatix.1.0.2", State)
             Dim upd = Open()
-            Dim port = Entry(upd, "E²PromMatix (")
+            Dim port = Entry(upd, "E²PromMatix (" & dev.Port & ")")
             Assert.NotNull(port)
             Dim md = Path.Combine(Files, "EEPromMatix_firmware.md")
             Encrypted(md, HexRecords(Bytes(300, 3)), HexRecords(Bytes(20, 5)))
@@ -185,6 +185,30 @@ Public Class MDUpdaterTests
             Dim d = Device()
             Assert.StartsWith(Hex(Bytes(300, 3)), d("flash"))
             Assert.Equal("", d("eeprom"))
+            Assert.Equal("True", d("running"))
+            ' die Wahl bleibt nach Schließen und Öffnen, auch über die nächste Portsuche
+            upd.Close()
+            upd = Open()
+            Dialogs.WaitFor(Function() False, 2.5)
+            Assert.Equal(port, upd.COM_BOX.Text)
+            Assert.Equal(port, ZalriVik.My.Settings.UpdaterCOM)
+            upd.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AerolightProOverUsbReachesOk()
+        Using dev = StandIn.Serial("Bootloader", "usb-FTDI_aerolightPro_V201-if00-port0", "serial", "aerolightPro.1.0.0", State)
+            Dim upd = Open()
+            Dim port = Entry(upd, "aerolightPro (" & dev.Port & ")")
+            Assert.NotNull(port)
+            Dim md = Path.Combine(Files, "aerolightPro_firmware.md")
+            Encrypted(md, HexRecords(Bytes(160, 4)), HexRecords(Bytes(2, 1)))
+            Update(upd, port, md)
+            Assert.True(Dialogs.WaitFor(Function() States.Contains("OK!"), 30))
+            Assert.Equal(128000, upd.SerialPort1.BaudRate)
+            Dim d = Device()
+            Assert.StartsWith(Hex(Bytes(160, 4)), d("flash"))
             Assert.Equal("True", d("running"))
         End Using
     End Sub
@@ -231,7 +255,7 @@ Public Class MDUpdaterTests
             Dim hub = ZalriVik.My.MyProject.Forms.Form1
             hub.EXT_UPDATE_START = 1
             hub.UpdateDevice = "DMSA"
-            hub.COM_PORT_UPDATE = "DMSA (" & dev.Link & ")"
+            hub.COM_PORT_UPDATE = "DMSA (" & dev.Port & ")"
             Dim upd = Open()
             Dim local = Path.Combine(Desktop, "DMSA_firmware.md")
             Assert.True(File.Exists(local))
@@ -253,7 +277,7 @@ Public Class MDUpdaterTests
     Public Sub GarleVexDecoderThroughProgrammer()
         Using dev = StandIn.Serial("Bootloader", "usb-FTDI_PR01-if00-port0", "garleVex", "1", "atmega328", State)
             Dim upd = Open()
-            Dim port = Entry(upd, "MD Programmer (")
+            Dim port = Entry(upd, "MD Programmer (" & dev.Port & ")")
             Assert.NotNull(port)
             Dim md = Path.Combine(Files, "garleVex MFB.md")
             ' EEPROM-Byte 6: Version der DCC-Firmware
@@ -347,7 +371,7 @@ Public Class MDUpdaterTests
     Public Sub DiscoveryFindsPortsAndHouseControl()
         Dim upd = Open()
         Using dev = StandIn.Serial("Bootloader", "usb-FTDI_DMSA_SA04-if00-port0", "serial", "DMSA.1.0.4", State)
-            Assert.NotNull(Entry(upd, "DMSA ("))
+            Assert.NotNull(Entry(upd, "DMSA (" & dev.Port & ")"))
             Assert.NotNull(Entry(upd, "HouseControl"))
         End Using
         Assert.True(Dialogs.WaitFor(Function() Not upd.COM_BOX.Items.Cast(Of Object).Any(Function(i) CStr(i).StartsWith("DMSA (")), 10))

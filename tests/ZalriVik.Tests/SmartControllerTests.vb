@@ -62,7 +62,7 @@ Public Class SmartControllerTests
 
     <Fact>
     Public Sub OffersTheUpdateAndHandsThePortToMDUpdater()
-        Using StandIn.Serial("Programmer", Link, "1.2.6")
+        Using dev = StandIn.Serial("Programmer", Link, "1.2.6")
             Dim hub = ZalriVik.My.MyProject.Forms.Form1
             hub.EXT_UPDATE_START = 0
             ' The updater fetches no firmware from the maker's server in a test.
@@ -78,7 +78,7 @@ Public Class SmartControllerTests
                 Assert.Contains("1.2.6", sc.Text)
                 Assert.Equal(1, hub.EXT_UPDATE_START)
                 Assert.Equal("GALRARIX Programmer", hub.UpdateDevice)
-                Assert.Equal("MD Programmer (" & Path.Combine(StandIn.SerialFolder, Link) & ")", hub.COM_PORT_UPDATE)
+                Assert.Equal("MD Programmer (" & dev.Port & ")", hub.COM_PORT_UPDATE)
                 Assert.False(sc.SerialPort1.IsOpen)
             Finally
                 hub.EXT_UPDATE_START = 0

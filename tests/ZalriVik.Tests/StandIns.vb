@@ -44,6 +44,12 @@ Public NotInheritable Class StandIn
         Return New StandIn(p, Nothing)
     End Function
 
+    ''' <summary>The Windows port name the program lists for the link: COM and the number its pty ends in, plus one.</summary>
+    Public Function Port() As String
+        Dim p = Process.Start(New ProcessStartInfo("readlink", Link) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Return "COM" & (CInt(p.StandardOutput.ReadToEnd().Trim().Split("/"c).Last()) + 1)
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             Process.Start("pkill", "-P " & proc.Id).WaitForExit()
