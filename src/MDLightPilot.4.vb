@@ -345,12 +345,12 @@ Partial Public Class MDLightPilot
                             Dim txt As String = ""
                             Dim value1 As Integer = values(4)
                             Dim value2 As Integer = values(5)
-                            ' Shifts the received alarm time before display. Hour 6 with
-                            ' minute 30 shows "07:15". Hour 6 with minute 0 shows "06:30".
-                            If value2 = 30 Then
-                                value2 = 15
+                            ' The light keeps the start of its wake-up light, 30 minutes
+                            ' before the alarm time shown: hour 6 with minute 40 shows "07:10".
+                            If value2 >= 30 Then
+                                value2 -= 30
                                 If value1 >= 0 Then
-                                    value1 += 1
+                                    value1 = (value1 + 1) Mod 24
                                 Else
                                     value2 = 0
                                 End If

@@ -72,7 +72,7 @@ Partial Public Class MDLightPilot
     ''' <summary>
     ''' Das Tray-Symbol folgt der Sichtbarkeit; versteckt fragt die Form weder Ports noch Zustände ab.
     ''' </summary>
-    Private Sub MDLightPilot_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+    Private Sub MDLightPilot_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged, LinkLabel2.VisibleChanged
         notifyIcon1.Visible = Me.Visible
         If Me.Visible Then
             GetDevices.Start()
@@ -262,7 +262,7 @@ Partial Public Class MDLightPilot
     Private Sub WeckerAusToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WeckerAusToolStripMenuItem.Click
         If CheckIfDeviceIsExisting() Then
             If WeckerAusToolStripMenuItem.Text = "Wecker aktivieren" Then
-                SendLikeWLAN_STRING("W1" & GetColorCharacter(Weckfarbe.Text) & WeckzeitStrip.Text.Replace(":", ""), NormalUserID, NOReceiveData, method)
+                SendLikeWLAN_STRING("W1" & GetColorCharacter(Weckfarbe.Text) & Date.Today.Add(TimeSpan.Parse(WeckzeitStrip.Text)).AddMinutes(-30).ToString("HHmm"), NormalUserID, NOReceiveData, method)
             Else
                 SendLikeWLAN_STRING("W0", NormalUserID, NOReceiveData, method)
             End If
@@ -331,6 +331,14 @@ Partial Public Class MDLightPilot
             ChangeTimeModeValues = True
             SetValuesFromDevice()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Strg+Umschalt+Alt+D: zeigt oder verbirgt RGB_LABEL, die Werte der Farbe unter dem Zeiger.
+    ''' </summary>
+    Private Sub DebugModeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DebugModeToolStripMenuItem.Click
+        DEBUG = Not DEBUG
+        RGB_LABEL.Visible = DEBUG
     End Sub
 
     ''' <summary>

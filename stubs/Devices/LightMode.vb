@@ -22,7 +22,8 @@
 '   M1 / M0      strobe / fade                          N              skip to the next smooth colour
 '   O<n>         pattern 1-3                            P              light on (last colour)
 '   Q1<colour><HHMM><HHMM> / Q0  on/off timer           V<min>         smooth time
-'   W1<colour><HHMM> / W0  alarm                        &<n><ip><ssid>~<password>  network registration
+'   W1<colour><HHMM> / W0  alarm (HHMM: start of the wake-up light, 30 minutes before the alarm time)
+'   &<n><ip><ssid>~<password>  network registration
 Module LightMode
     Const Address As String = "127.0.0.3"
     Const TcpPort As Integer = 2020

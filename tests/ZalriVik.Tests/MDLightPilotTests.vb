@@ -197,6 +197,47 @@ Public Class MDLightPilotTests
         End Using
     End Sub
 
+    ''' <summary>The light keeps the start of the wake-up light, 30 minutes early; the next status shows the time as typed.</summary>
+    <Fact>
+    Public Sub AlarmTimeIsShownAsTyped()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Lp.Weckfarbe.Text = "blau"
+                For Each alarm In {({"07:45", "7", "15"}), ({"06:10", "5", "40"})}
+                    Lp.WeckzeitStrip.Text = alarm(0)
+                    Lp.WeckerAusToolStripMenuItem.PerformClick()
+                    Assert.Equal(alarm.Skip(1), LightState().Skip(4).Take(2))
+                    Lp.WeckzeitStrip.Text = ""
+                    Assert.True(Dialogs.WaitFor(Function() Lp.WeckzeitStrip.Text = alarm(0), 5))
+                    Lp.WeckerAusToolStripMenuItem.PerformClick()
+                Next
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Ctrl+Shift+Alt+D shows the hidden RGB values of the colour picker, and hides them again.</summary>
+    <Fact>
+    Public Sub DebugShortcutShowsAndHidesTheRgbValues()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Dim keys = Windows.Forms.Keys.Control Or Windows.Forms.Keys.Shift Or Windows.Forms.Keys.Alt Or Windows.Forms.Keys.D
+                Dim press = Sub() GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Lp, {Message.Create(Lp.Handle, &H100, CType(Windows.Forms.Keys.D, IntPtr), IntPtr.Zero), keys})
+                press()
+                Assert.True(Lp.RGB_LABEL.Visible)
+                press()
+                Assert.False(Lp.RGB_LABEL.Visible)
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Hours and colours of the time phases reach the light and are read back (eisblau is "h").</summary>
     <Fact>
     Public Sub TimePhasesAreSentAndReadBack()
