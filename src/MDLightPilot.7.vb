@@ -442,10 +442,12 @@ Partial Public Class MDLightPilot
     End Sub
 
     ''' <summary>
-    ''' Ein Port, der ohne Trennen zu ist (Gerät abgezogen), setzt die Schaltfläche zurück.
+    ''' Ein Port, der zu ist oder nicht mehr in der Portliste steht (Gerät abgezogen), wird
+    ''' geschlossen und setzt die Schaltfläche zurück.
     ''' </summary>
     Private Sub CheckConnection_Tick(sender As Object, e As EventArgs) Handles CheckConnection.Tick
-        If TrennenVerbinden.Text = "Trennen USB" And SerialPort1.IsOpen = False Then
+        If TrennenVerbinden.Text = "Trennen USB" And (SerialPort1.IsOpen = False OrElse Not Form1.GetPortAndIDNames().Any(Function(p) Form1.GetCOM_ID_PORTonly(p) = SerialPort1.PortName)) Then
+            CloseConnectivity()
             TrennenVerbinden.Text = "Verbinden USB"
             MakeFormForDevice()
         End If
@@ -467,6 +469,7 @@ Partial Public Class MDLightPilot
     '########################## Zeitgeber ##########################
 
     Private Sub GetStates_Tick(sender As Object, e As EventArgs) Handles GetStates.Tick
+        CheckConnection_Tick(sender, e)
         SetValuesFromDevice()
     End Sub
 
