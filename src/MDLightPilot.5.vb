@@ -785,14 +785,14 @@ Partial Public Class MDLightPilot
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         ' Stores "FORM1" as the start form setting and saves it before switching. Timers and the
-        ' serial port are shut down, and GetComs is aborted, before Form1 is shown and this form
-        ' is hidden.
+        ' serial port are shut down, and the port scan GetComs ends, before Form1 is shown and this
+        ' form is hidden.
         My.Settings.FORM_START_DEF = "FORM1"
         My.Settings.Save()
         GetDevices.Stop()
         GetStates.Stop()
         CloseConnectivity()
-        GetComs?.Abort()
+        GetComs?.Join()
         TrennenVerbinden.Text = "Verbinden USB"
         notifyIcon1.Visible = False
         EndColorMirroring()

@@ -63,7 +63,7 @@ Partial Public Class MDLightPilot
         TimerSearchOver.Stop()
         ColorMirroring.Stop()
         CloseConnectivity()
-        If GetComs IsNot Nothing Then GetComs.Abort()
+        If GetComs IsNot Nothing Then GetComs.Join()
         notifyIcon1.Visible = False
         My.Settings.Save()
         Form1.Close()
