@@ -4,6 +4,7 @@
 ' where the program reads one). "mono Devices.exe Light usb [name]" talks on standard input and
 ' output (the pty socat makes): it reads "+IPD,<user>,<length>:<command>" and answers a line after
 ' "AT+CIPSEND=0,<length>". The light keeps its state from what it is sent and answers from it.
+' "Light net|usb <name> <version>": the firmware version it reports instead of 1.0.0 (0.9.0 is older).
 ' Commands as the program's code shows them:
 '   Y            search (UDP): #PING{127.0.0.3|<id>|aerolightPro (<name>)}, umlauts as ae/oe/ue
 '   Z            status: 7 flags (alarm, strobe, sensors, light on, pattern 0-3, timer, sleep mode),
@@ -32,6 +33,7 @@ Module LightMode
 
     Private ReadOnly Gate As New Object
     Private Name As String = "unbenannt"
+    Private Version As String = "1.0.0"
     Private Alarm, Strobe, Sensors, TimerOn, SleepMode, Pattern, TimeMode As Integer
     Private LightOn As Integer = 1
     Private Hours() As Integer = {6, 9, 12, 17, 20, 23}
@@ -54,6 +56,7 @@ Module LightMode
 
     Sub Run(args As String())
         If args.Length > 2 Then Name = args(2)
+        If args.Length > 3 Then Version = args(3)
         If args.Length > 1 AndAlso args(1) = "usb" Then
             RunSerial()
         Else
@@ -160,7 +163,7 @@ Module LightMode
                 Case "Z"c
                     Return Status()
                 Case "z"c
-                    Return "aerolightPro.1.0.0"
+                    Return "aerolightPro." & Version
                 Case "X"c
                     Name = rest
                 Case "E"c

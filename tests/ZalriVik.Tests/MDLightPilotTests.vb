@@ -262,14 +262,13 @@ Public Class MDLightPilotTests
         End Using
     End Sub
 
-    ''' <summary>A newer firmware is offered; Yes hands the light to the MD-Updater.</summary>
+    ''' <summary>A light with older firmware is offered the newer one; Yes hands the light to the MD-Updater.</summary>
     <Fact>
     Public Sub NewerFirmwareIsOfferedAndYesOpensTheUpdater()
         Prepare("aerolightPro (unbenannt)|" & Light)
         Dim hub = ZalriVik.My.MyProject.Forms.Form1
-        Using StandIn.Network("Light", "net")
+        Using StandIn.Network("Light", "net", "unbenannt", "0.9.0")
             Try
-                hub.Version_aerolightPro = 101
                 Assert.True(Dialogs.Answering(DialogResult.Yes, Function()
                                                                     Open()
                                                                     Return Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.MDUpdater.Visible, 5)
@@ -279,7 +278,6 @@ Public Class MDLightPilotTests
                 Assert.Equal(Light, hub.MyUsedIPUpdate)
                 Assert.False(Lp.Visible)
             Finally
-                hub.Version_aerolightPro = 100
                 hub.EXT_UPDATE_START = 0
                 ZalriVik.My.MyProject.Forms.MDUpdater.Close()
                 CloseAll()
