@@ -63,7 +63,7 @@ Partial Public Class MDLightPilot
         TimerSearchOver.Stop()
         ColorMirroring.Stop()
         CloseConnectivity()
-        If GetComs IsNot Nothing Then GetComs.Abort()
+        If GetComs IsNot Nothing Then GetComs.Join()
         notifyIcon1.Visible = False
         My.Settings.Save()
         Form1.Close()
@@ -72,7 +72,7 @@ Partial Public Class MDLightPilot
     ''' <summary>
     ''' Das Tray-Symbol folgt der Sichtbarkeit; versteckt fragt die Form weder Ports noch Zustände ab.
     ''' </summary>
-    Private Sub MDLightPilot_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+    Private Sub MDLightPilot_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged, LinkLabel2.VisibleChanged
         notifyIcon1.Visible = Me.Visible
         If Me.Visible Then
             GetDevices.Start()
@@ -262,7 +262,7 @@ Partial Public Class MDLightPilot
     Private Sub WeckerAusToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WeckerAusToolStripMenuItem.Click
         If CheckIfDeviceIsExisting() Then
             If WeckerAusToolStripMenuItem.Text = "Wecker aktivieren" Then
-                SendLikeWLAN_STRING("W1" & GetColorCharacter(Weckfarbe.Text) & WeckzeitStrip.Text.Replace(":", ""), NormalUserID, NOReceiveData, method)
+                SendLikeWLAN_STRING("W1" & GetColorCharacter(Weckfarbe.Text) & Date.Today.Add(TimeSpan.Parse(WeckzeitStrip.Text)).AddMinutes(-30).ToString("HHmm"), NormalUserID, NOReceiveData, method)
             Else
                 SendLikeWLAN_STRING("W0", NormalUserID, NOReceiveData, method)
             End If
@@ -331,6 +331,14 @@ Partial Public Class MDLightPilot
             ChangeTimeModeValues = True
             SetValuesFromDevice()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Strg+Umschalt+Alt+D: zeigt oder verbirgt RGB_LABEL, die Werte der Farbe unter dem Zeiger.
+    ''' </summary>
+    Private Sub DebugModeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DebugModeToolStripMenuItem.Click
+        DEBUG = Not DEBUG
+        RGB_LABEL.Visible = DEBUG
     End Sub
 
     ''' <summary>
@@ -434,10 +442,12 @@ Partial Public Class MDLightPilot
     End Sub
 
     ''' <summary>
-    ''' Ein Port, der ohne Trennen zu ist (Gerät abgezogen), setzt die Schaltfläche zurück.
+    ''' Ein Port, der zu ist oder nicht mehr in der Portliste steht (Gerät abgezogen), wird
+    ''' geschlossen und setzt die Schaltfläche zurück.
     ''' </summary>
     Private Sub CheckConnection_Tick(sender As Object, e As EventArgs) Handles CheckConnection.Tick
-        If TrennenVerbinden.Text = "Trennen USB" And SerialPort1.IsOpen = False Then
+        If TrennenVerbinden.Text = "Trennen USB" And (SerialPort1.IsOpen = False OrElse Not Form1.GetPortAndIDNames().Any(Function(p) Form1.GetCOM_ID_PORTonly(p) = SerialPort1.PortName)) Then
+            CloseConnectivity()
             TrennenVerbinden.Text = "Verbinden USB"
             MakeFormForDevice()
         End If
@@ -459,6 +469,7 @@ Partial Public Class MDLightPilot
     '########################## Zeitgeber ##########################
 
     Private Sub GetStates_Tick(sender As Object, e As EventArgs) Handles GetStates.Tick
+        CheckConnection_Tick(sender, e)
         SetValuesFromDevice()
     End Sub
 

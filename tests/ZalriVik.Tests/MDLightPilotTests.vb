@@ -197,6 +197,47 @@ Public Class MDLightPilotTests
         End Using
     End Sub
 
+    ''' <summary>The light keeps the start of the wake-up light, 30 minutes early; the next status shows the time as typed.</summary>
+    <Fact>
+    Public Sub AlarmTimeIsShownAsTyped()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Lp.Weckfarbe.Text = "blau"
+                For Each alarm In {({"07:45", "7", "15"}), ({"06:10", "5", "40"})}
+                    Lp.WeckzeitStrip.Text = alarm(0)
+                    Lp.WeckerAusToolStripMenuItem.PerformClick()
+                    Assert.Equal(alarm.Skip(1), LightState().Skip(4).Take(2))
+                    Lp.WeckzeitStrip.Text = ""
+                    Assert.True(Dialogs.WaitFor(Function() Lp.WeckzeitStrip.Text = alarm(0), 5))
+                    Lp.WeckerAusToolStripMenuItem.PerformClick()
+                Next
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Ctrl+Shift+Alt+D shows the hidden RGB values of the colour picker, and hides them again.</summary>
+    <Fact>
+    Public Sub DebugShortcutShowsAndHidesTheRgbValues()
+        Prepare("aerolightPro (unbenannt)|" & Light)
+        Using StandIn.Network("Light", "net")
+            Try
+                Open()
+                Dim keys = Windows.Forms.Keys.Control Or Windows.Forms.Keys.Shift Or Windows.Forms.Keys.Alt Or Windows.Forms.Keys.D
+                Dim press = Sub() GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Lp, {Message.Create(Lp.Handle, &H100, CType(Windows.Forms.Keys.D, IntPtr), IntPtr.Zero), keys})
+                press()
+                Assert.True(Lp.RGB_LABEL.Visible)
+                press()
+                Assert.False(Lp.RGB_LABEL.Visible)
+            Finally
+                CloseAll()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Hours and colours of the time phases reach the light and are read back (eisblau is "h").</summary>
     <Fact>
     Public Sub TimePhasesAreSentAndReadBack()
@@ -221,14 +262,13 @@ Public Class MDLightPilotTests
         End Using
     End Sub
 
-    ''' <summary>A newer firmware is offered; Yes hands the light to the MD-Updater.</summary>
+    ''' <summary>A light with older firmware is offered the newer one; Yes hands the light to the MD-Updater.</summary>
     <Fact>
     Public Sub NewerFirmwareIsOfferedAndYesOpensTheUpdater()
         Prepare("aerolightPro (unbenannt)|" & Light)
         Dim hub = ZalriVik.My.MyProject.Forms.Form1
-        Using StandIn.Network("Light", "net")
+        Using StandIn.Network("Light", "net", "unbenannt", "0.9.0")
             Try
-                hub.Version_aerolightPro = 101
                 Assert.True(Dialogs.Answering(DialogResult.Yes, Function()
                                                                     Open()
                                                                     Return Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.MDUpdater.Visible, 5)
@@ -238,7 +278,6 @@ Public Class MDLightPilotTests
                 Assert.Equal(Light, hub.MyUsedIPUpdate)
                 Assert.False(Lp.Visible)
             Finally
-                hub.Version_aerolightPro = 100
                 hub.EXT_UPDATE_START = 0
                 ZalriVik.My.MyProject.Forms.MDUpdater.Close()
                 CloseAll()
