@@ -16,7 +16,7 @@ Partial Public Class HouseControl
     ''' </summary>
     Private Sub button_upORswitch_Click(sender As Object, e As EventArgs) Handles button_upORswitch.Click
         If isDevicealive() = False Then Return
-        If ZimmerNamen(ValueChmbr) = "Zusatz" And ObjektZusatzNamen(ValueObjkt) = "Zeit synchronisieren" Then
+        If ZimmerNamen(ValueChmbr) = "Zusatz" AndAlso ObjektZusatzNamen(ValueObjkt) = "Zeit synchronisieren" Then
             pctime = DateTime.Now
             stunde = pctime.Hour : minute = pctime.Minute : sekunde = pctime.Second
             mesz = If(pctime.IsDaylightSavingTime(), 1, 0)

@@ -66,19 +66,22 @@ Public Class HouseControlTests
         Using StandIn.Network("HouseControl", Adresse)
             Dim hc = Oeffnen()
             Try
-                Schieben(hc.SliderZimmer, 3)          ' Küche, device room 11
-                Schieben(hc.SliderObjekt, 2)          ' Licht Decke 1
-                Assert.Equal("Licht Decke 1", hc.LabelObjekt.Text)
+                Schieben(hc.SliderZimmer, 4)          ' Bad 1, device room 7
+                Schieben(hc.SliderObjekt, 4)          ' Licht Wand
+                Assert.Equal("Licht Wand", hc.LabelObjekt.Text)
                 Assert.Equal("einschalten", hc.button_upORswitch.Text)
                 hc.button_upORswitch.PerformClick()
                 Assert.Equal("ausschalten", hc.button_upORswitch.Text)
                 ' The caption is kept per object: away and back shows it again.
-                Schieben(hc.SliderObjekt, 3)
+                Schieben(hc.SliderObjekt, 5)
                 Assert.Equal("einschalten", hc.button_upORswitch.Text)
-                Schieben(hc.SliderObjekt, 2)
+                Schieben(hc.SliderObjekt, 4)
                 Assert.Equal("ausschalten", hc.button_upORswitch.Text)
                 hc.button_upORswitch.PerformClick()
                 Assert.Equal("einschalten", hc.button_upORswitch.Text)
+                Schieben(hc.SliderObjekt, 7)          ' Alle Zimmerrollladen
+                hc.button_upORswitch.PerformClick()
+                Assert.Equal("hochfahren", hc.button_upORswitch.Text)
             Finally
                 Schliessen()
             End Try
