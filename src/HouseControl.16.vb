@@ -76,6 +76,7 @@ Partial Public Class HouseControl
     ''' </summary>
     Public Function CheckDeviceVersionForUpdate(ByVal START_BOOL As Boolean)
         If isDevicealive() Then
+            Dim Pollte As Boolean = PIR_STATE_READ.Enabled
             PIR_STATE_READ.Stop()
             Dim Versionstext As String = ""
             SendWLAN_STRING("?5v", YESReceiveData)
@@ -108,7 +109,7 @@ Partial Public Class HouseControl
             ElseIf START_BOOL = False Then
                 NotifyIcon1.ShowBalloonTip(1500, "HouseControl", "Die Versionsnummer konnte nicht gelesen werden", ToolTipIcon.Error)
             End If
-            PIR_STATE_READ.Start()
+            If Pollte Then PIR_STATE_READ.Start()
         End If
         Return Nothing
     End Function
