@@ -163,6 +163,21 @@ Partial Public Class HouseControl
         End If
     End Sub
 
+    ''' <summary>
+    ''' Every 85 ms while the panel is open, as TimeControlManagment's Timer2: switching times can be
+    ''' entered only with time control on, thresholds only with brightness control on (single or for
+    ''' all); their captions read Hoch/Runter for blinds and gates, An/Aus for the other objects.
+    ''' </summary>
+    Private Sub Timer7_Tick(sender As Object, e As EventArgs) Handles Timer7.Tick
+        Dim Zeit As Boolean = CheckBoxTIME.Checked Or CheckBoxALLTIME.Checked
+        Dim Helligkeit As Boolean = CheckBoxLDR.Checked Or CheckBoxLDRALL.Checked
+        TimeBoxUP.Enabled = Zeit : TimeBoxDOWN.Enabled = Zeit : btn_setTime.Enabled = Zeit
+        BoxLDRUP.Enabled = Helligkeit : BoxLDRDown.Enabled = Helligkeit : btnLDRSet.Enabled = Helligkeit
+        Dim Fahren As Boolean = LabelObjekt.Text = SwitchType1 Or LabelObjekt.Text = SwitchType2 Or LabelObjekt.Text = "Alle Zimmerrollladen" Or LabelZimmer.Text = "Torsysteme"
+        LabelUP.Text = If(Fahren, "Hoch", "An") : LabelLDRUP.Text = LabelUP.Text
+        LabelDOWN.Text = If(Fahren, "Runter", "Aus") : LabelLDRDOWN.Text = LabelDOWN.Text
+    End Sub
+
 #End Region
 
 #Region "Einstellungen"

@@ -213,6 +213,25 @@ Public Class HouseControlTests
     End Sub
 
     <Fact>
+    Public Sub OpenPanelFollowsTheControlModeAndTheObject()
+        Using StandIn.Network("HouseControl", Adresse)
+            Dim hc = Oeffnen()
+            Try
+                Ausloesen(hc.prgLabel, "OnClick")     ' ">>": the panel opens, Timer7 runs
+                Assert.True(hc.Timer7.Enabled)
+                Schieben(hc.SliderZimmer, 4) : Schieben(hc.SliderObjekt, 4)   ' Bad 1, Licht Wand
+                Assert.True(WaitFor(Function() hc.LabelUP.Text = "An" And Not hc.btn_setTime.Enabled And Not hc.btnLDRSet.Enabled, 2))
+                Ausloesen(hc.CheckBoxTIME, "OnClick")
+                Assert.True(WaitFor(Function() hc.btn_setTime.Enabled And hc.TimeBoxUP.Enabled And Not hc.BoxLDRUP.Enabled, 2))
+                Schieben(hc.SliderObjekt, 0)          ' Rolllade 1
+                Assert.True(WaitFor(Function() hc.LabelLDRDOWN.Text = "Runter", 2))
+            Finally
+                Schliessen()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeviceErrorBlinksUntilItsMessageIsRead()
         Using StandIn.Network("HouseControl", Adresse, "error")
             Dim hc = Oeffnen()
