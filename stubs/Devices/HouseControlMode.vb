@@ -1,7 +1,8 @@
 ' Stand-in for the HouseControl house controller on WLAN (a host, not part of the program):
-' "mono Devices.exe HouseControl [address] [ring] [error]" listens on TCP <address>:2020 (default
-' 127.0.0.5), one line per connection, and answers from the state it keeps. "ring" means the
-' doorbell was pressed before the start, "error" that the device has an error to report.
+' "mono Devices.exe HouseControl [address] [version] [ring[=s]] [error]" listens on TCP <address>:2020
+' (default 127.0.0.5), one line per connection, and answers from the state it keeps. "version" is
+' the firmware it reports (a.b.c, default 1.0.0). "ring" means the doorbell was pressed before the
+' start, "ring=s" s seconds after it; "error" that the device has an error to report.
 ' Lines are read and written in Encoding.Default, as the program's StreamReader/StreamWriter do.
 '
 ' Commands (room = the program's GiveChambreValue, 0 Esszimmer .. 15 Aussenbeleuchtung,
@@ -9,7 +10,7 @@
 '   ?5p            status: 34 flags '0'/'1': 1 outdoor unit on, 3 error, 8 doorbell (reported once),
 '                  10-13 PIR 1-4 active, 14 holiday, 15 alarm, 20-23 brightness PIR 1-4,
 '                  24-27 PIR 5-8 active, 28-31 brightness PIR 5-8, 32 rain sensor, 33 melodic gong
-'   ?5e            error text, acknowledges the error     ?5v  version "HouseControl.1.0.0"
+'   ?5e            error text, acknowledges the error     ?5v  version "HouseControl.<version>"
 '   ?5r            restart (clears error and doorbell)    ?5w  factory reset (all state back)
 '   ?5n            the network it was told to join (its display shows it; the program never asks)
 '   ?1s o s room   switch; lights and Zusatz answer <prefix><n>ON|OFF as the program's
@@ -37,6 +38,8 @@ Module HouseControlMode
     Private PIRZeit(8), PIRAktiv(8), PIRHelligkeit(8), PIRSchwelle(8) As Integer
     Private AlleZeit, AlleHelligkeit, AlleTast, Regen, Alarm, Urlaub, Melodisch As Integer
     Private Fehler, Klingel As Boolean
+    Private KlingelAb As Date = Date.MaxValue
+    Private Version As String = "1.0.0"
     Private Uhrzeit, Netzwerk As String
 
     Private Sub Zuruecksetzen()
@@ -58,9 +61,11 @@ Module HouseControlMode
 
     Sub Run(args As String())
         Zuruecksetzen()
-        Klingel = args.Contains("ring")
+        Dim Klingeln = args.FirstOrDefault(Function(a) a = "ring" OrElse a.StartsWith("ring="))
+        If Klingeln IsNot Nothing Then KlingelAb = Date.Now.AddSeconds(Val(Klingeln.Substring(4).TrimStart("="c)))
+        Version = If(args.Skip(1).FirstOrDefault(Function(a) a.Split("."c).Length = 3), Version)
         Fehler = args.Contains("error")
-        Dim Adresse = If(args.Length > 1 AndAlso IPAddress.TryParse(args(1), Nothing), args(1), "127.0.0.5")
+        Dim Adresse = If(args.Length > 1 AndAlso args(1).Split("."c).Length = 4 AndAlso IPAddress.TryParse(args(1), Nothing), args(1), "127.0.0.5")
         Dim Listener As New TcpListener(IPAddress.Parse(Adresse), 2020)
         Listener.Start()
         Do
@@ -98,6 +103,7 @@ Module HouseControlMode
                 Dim f(33) As Char
                 For i = 0 To 33 : f(i) = "0"c : Next
                 Dim B = Function(v As Integer) If(v <> 0, "1"c, "0"c)
+                If Date.Now >= KlingelAb Then Klingel = True : KlingelAb = Date.MaxValue
                 f(1) = B(Schalter(16, 0)) : f(3) = B(If(Fehler, 1, 0)) : f(8) = B(If(Klingel, 1, 0))
                 For n = 1 To 4
                     f(9 + n) = B(PIRAktiv(n)) : f(19 + n) = B(PIRHelligkeit(n))
@@ -110,7 +116,7 @@ Module HouseControlMode
                 Dim t = If(Fehler, "Fehler: Außeneinheit antwortet nicht", "Kein Fehler")
                 Fehler = False
                 Return t
-            Case "?5v" : Return "HouseControl.1.0.0"
+            Case "?5v" : Return "HouseControl." & Version
             Case "?5n" : Return Netzwerk
             Case "?5r" : Fehler = False : Klingel = False
             Case "?5w" : Zuruecksetzen()

@@ -12,7 +12,6 @@ Public Class HouseControlTests
         ZalriVik.My.Settings.IP_HouseControl = Adresse
         ZalriVik.My.Settings.IPKamera_activ = False
         ZalriVik.My.MyProject.Forms.Form1.IP_HouseControl = Adresse
-        ZalriVik.My.MyProject.Forms.Form1.Version_HouseControl = 100   ' the stand-in's: no update offer
         ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("HouseControl")
         Dim hc = ZalriVik.My.MyProject.Forms.HouseControl
         Application.DoEvents()
@@ -254,11 +253,10 @@ Public Class HouseControlTests
 
     <Fact>
     Public Sub UpdateOfferHandsTheChosenCardToTheUpdater()
-        Using StandIn.Network("HouseControl", Adresse)
+        Using StandIn.Network("HouseControl", Adresse, "0.9.9")     ' older than Form1's 1.0.0
             Dim hc = Oeffnen()
             Dim hub = ZalriVik.My.MyProject.Forms.Form1
             Try
-                hub.Version_HouseControl = 101
                 SobaldOffen(Of HouseBasic_Updatetyp)(Sub(f) f.Button1.PerformClick())   ' display card
                 Answering(DialogResult.Yes, Function()
                                                 hc.VersionAuslesenToolStripMenuItem1.PerformClick()
