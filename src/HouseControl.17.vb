@@ -16,7 +16,7 @@ Partial Public Class HouseControl
     ''' </summary>
     Private Sub button_upORswitch_Click(sender As Object, e As EventArgs) Handles button_upORswitch.Click
         If isDevicealive() = False Then Return
-        If ZimmerNamen(ValueChmbr) = "Zusatz" And ObjektZusatzNamen(ValueObjkt) = "Zeit synchronisieren" Then
+        If ZimmerNamen(ValueChmbr) = "Zusatz" AndAlso ObjektZusatzNamen(ValueObjkt) = "Zeit synchronisieren" Then
             pctime = DateTime.Now
             stunde = pctime.Hour : minute = pctime.Minute : sekunde = pctime.Second
             mesz = If(pctime.IsDaylightSavingTime(), 1, 0)
@@ -161,6 +161,21 @@ Partial Public Class HouseControl
         If isDevicealive() Then
             SendWLAN_STRING("?2h" & BoxLDRUP.SelectedIndex.ToString("00") & BoxLDRDown.SelectedIndex.ToString("00") & ValueObjkt & GiveChambreValue(), NOReceiveData)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Every 85 ms while the panel is open, as TimeControlManagment's Timer2: switching times can be
+    ''' entered only with time control on, thresholds only with brightness control on (single or for
+    ''' all); their captions read Hoch/Runter for blinds and gates, An/Aus for the other objects.
+    ''' </summary>
+    Private Sub Timer7_Tick(sender As Object, e As EventArgs) Handles Timer7.Tick
+        Dim Zeit As Boolean = CheckBoxTIME.Checked Or CheckBoxALLTIME.Checked
+        Dim Helligkeit As Boolean = CheckBoxLDR.Checked Or CheckBoxLDRALL.Checked
+        TimeBoxUP.Enabled = Zeit : TimeBoxDOWN.Enabled = Zeit : btn_setTime.Enabled = Zeit
+        BoxLDRUP.Enabled = Helligkeit : BoxLDRDown.Enabled = Helligkeit : btnLDRSet.Enabled = Helligkeit
+        Dim Fahren As Boolean = LabelObjekt.Text = SwitchType1 Or LabelObjekt.Text = SwitchType2 Or LabelObjekt.Text = "Alle Zimmerrollladen" Or LabelZimmer.Text = "Torsysteme"
+        LabelUP.Text = If(Fahren, "Hoch", "An") : LabelLDRUP.Text = LabelUP.Text
+        LabelDOWN.Text = If(Fahren, "Runter", "Aus") : LabelLDRDOWN.Text = LabelDOWN.Text
     End Sub
 
 #End Region

@@ -12,7 +12,6 @@ Public Class HouseControlTests
         ZalriVik.My.Settings.IP_HouseControl = Adresse
         ZalriVik.My.Settings.IPKamera_activ = False
         ZalriVik.My.MyProject.Forms.Form1.IP_HouseControl = Adresse
-        ZalriVik.My.MyProject.Forms.Form1.Version_HouseControl = 100   ' the stand-in's: no update offer
         ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("HouseControl")
         Dim hc = ZalriVik.My.MyProject.Forms.HouseControl
         Application.DoEvents()
@@ -66,19 +65,22 @@ Public Class HouseControlTests
         Using StandIn.Network("HouseControl", Adresse)
             Dim hc = Oeffnen()
             Try
-                Schieben(hc.SliderZimmer, 3)          ' Küche, device room 11
-                Schieben(hc.SliderObjekt, 2)          ' Licht Decke 1
-                Assert.Equal("Licht Decke 1", hc.LabelObjekt.Text)
+                Schieben(hc.SliderZimmer, 4)          ' Bad 1, device room 7
+                Schieben(hc.SliderObjekt, 4)          ' Licht Wand
+                Assert.Equal("Licht Wand", hc.LabelObjekt.Text)
                 Assert.Equal("einschalten", hc.button_upORswitch.Text)
                 hc.button_upORswitch.PerformClick()
                 Assert.Equal("ausschalten", hc.button_upORswitch.Text)
                 ' The caption is kept per object: away and back shows it again.
-                Schieben(hc.SliderObjekt, 3)
+                Schieben(hc.SliderObjekt, 5)
                 Assert.Equal("einschalten", hc.button_upORswitch.Text)
-                Schieben(hc.SliderObjekt, 2)
+                Schieben(hc.SliderObjekt, 4)
                 Assert.Equal("ausschalten", hc.button_upORswitch.Text)
                 hc.button_upORswitch.PerformClick()
                 Assert.Equal("einschalten", hc.button_upORswitch.Text)
+                Schieben(hc.SliderObjekt, 7)          ' Alle Zimmerrollladen
+                hc.button_upORswitch.PerformClick()
+                Assert.Equal("hochfahren", hc.button_upORswitch.Text)
             Finally
                 Schliessen()
             End Try
@@ -210,6 +212,25 @@ Public Class HouseControlTests
     End Sub
 
     <Fact>
+    Public Sub OpenPanelFollowsTheControlModeAndTheObject()
+        Using StandIn.Network("HouseControl", Adresse)
+            Dim hc = Oeffnen()
+            Try
+                Ausloesen(hc.prgLabel, "OnClick")     ' ">>": the panel opens, Timer7 runs
+                Assert.True(hc.Timer7.Enabled)
+                Schieben(hc.SliderZimmer, 4) : Schieben(hc.SliderObjekt, 4)   ' Bad 1, Licht Wand
+                Assert.True(WaitFor(Function() hc.LabelUP.Text = "An" And Not hc.btn_setTime.Enabled And Not hc.btnLDRSet.Enabled, 2))
+                Ausloesen(hc.CheckBoxTIME, "OnClick")
+                Assert.True(WaitFor(Function() hc.btn_setTime.Enabled And hc.TimeBoxUP.Enabled And Not hc.BoxLDRUP.Enabled, 2))
+                Schieben(hc.SliderObjekt, 0)          ' Rolllade 1
+                Assert.True(WaitFor(Function() hc.LabelLDRDOWN.Text = "Runter", 2))
+            Finally
+                Schliessen()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeviceErrorBlinksUntilItsMessageIsRead()
         Using StandIn.Network("HouseControl", Adresse, "error")
             Dim hc = Oeffnen()
@@ -232,11 +253,10 @@ Public Class HouseControlTests
 
     <Fact>
     Public Sub UpdateOfferHandsTheChosenCardToTheUpdater()
-        Using StandIn.Network("HouseControl", Adresse)
+        Using StandIn.Network("HouseControl", Adresse, "0.9.9")     ' older than Form1's 1.0.0
             Dim hc = Oeffnen()
             Dim hub = ZalriVik.My.MyProject.Forms.Form1
             Try
-                hub.Version_HouseControl = 101
                 SobaldOffen(Of HouseBasic_Updatetyp)(Sub(f) f.Button1.PerformClick())   ' display card
                 Answering(DialogResult.Yes, Function()
                                                 hc.VersionAuslesenToolStripMenuItem1.PerformClick()
