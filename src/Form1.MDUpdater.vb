@@ -33,13 +33,12 @@ Partial Public Class MDUpdater
                     steadyLine += 2
                 Else
                     If InStr(1, zeile(steadyLine), "EOF") <= 0 Then
-                        ' Split("E") cuts at every "E". Only the text before the first "E" in the
-                        ' line is kept, so the EOF marker must be the first "E" in it.
-                        Dim Substring() As String = zeile(steadyLine + 1).Split("E")
+                        ' Only the text before the EOF marker is kept; sample bytes may hold "E".
+                        Dim Substring() As String = zeile(steadyLine + 1).Split({"EOF"}, StringSplitOptions.None)
                         BytesForPage = zeile(steadyLine) & Substring(0)
                         steadyLine += 2
                     Else
-                        Dim Substring() As String = zeile(steadyLine).Split("E")
+                        Dim Substring() As String = zeile(steadyLine).Split({"EOF"}, StringSplitOptions.None)
                         BytesForPage = Substring(0)
                         steadyLine += 1
                     End If

@@ -348,20 +348,27 @@ Public Class MDUpdaterTests
         upd.Close()
     End Sub
 
+    ''' <summary>Abtastwert i eines Tons von 440 Hz bei 22050 Hz (28..228, ohne CR und LF).</summary>
+    Private Shared Function Tone(i As Integer) As Byte
+        Return CByte(128 + Math.Round(100 * Math.Sin(2 * Math.PI * 440 * i / 22050)))
+    End Function
+
     <Fact>
     Public Sub SoundUploadToSmartlight()
         Using dev = StandIn.Network("Bootloader", "sound", Address, State)
             Dim upd = Open()
-            Dim mds = Path.Combine(Files, "smartlight Sounddateien.mds")
-            ' Datei 1: 3 Zeilen (2 Pakete), Datei 2 und 3: je 1 Zeile (1 Paket); die EOF-Zeile von
-            ' Datei 3 folgt auf die von Datei 2 und ist die letzte der Datei
-            File.WriteAllLines(mds, {"00020000021800010000003A000100000018" & ChrW(4) & ChrW(249) & ChrW(4) & ChrW(249) & ChrW(4) & ChrW(249) & ChrW(0) & ChrW(0) & ChrW(0),
-                                     Text(Samples(264, 1)), Text(Samples(264, 2)), Text(Samples(8, 3)) & "EOF",
-                                     Text(Samples(58, 5)) & "EOF", Text(Samples(24, 7)) & "EOF"}, Encoding.UTF8)
-            Update(upd, "smartlight (unbenannt) Sound", mds)
+            ' Datei 1: 3 Zeilen (2 Pakete), Datei 2 und 3: je 2 Zeilen (1 Paket); die letzte Zeile
+            ' von Datei 3 hält vor ihrem EOF auch "E" (0x45)
+            Dim lengths = {600, 300, 528}
+            Dim tones = lengths.Select(Function(n) Enumerable.Range(0, n).Select(Function(i) Tone(i)).ToArray()).ToArray()
+            Assert.Contains(CByte(&H45), tones(2).Skip(264))
+            Choosing(upd.OpenFileDialog1, {0, 1, 2}.Select(Function(k) Wav(Path.Combine(Files, k & ".wav"), tones(k), 22050, 1, 8)).ToArray(), Sub() upd.SoundFileCreate.PerformClick())
+            Update(upd, "smartlight (unbenannt) Sound", Path.Combine(Desktop, "smartlight Sounddateien.mds"))
             Assert.True(Dialogs.WaitFor(Function() Device().ContainsKey("sound") AndAlso Device()("sound") = "4/4", 20))
             Assert.True(Dialogs.WaitFor(Function() upd.labelState.Text = "", 5))
             Assert.Contains("SND 3", States)
+            ' je Datei alle Abtastwerte, ihr letztes Paket mit FF auf 528 Bytes aufgefüllt
+            Assert.Equal(Hex(tones.SelectMany(Function(t) t.Concat(Enumerable.Repeat(CByte(255), (528 - t.Length Mod 528) Mod 528)))), Device()("pages"))
         End Using
     End Sub
 
