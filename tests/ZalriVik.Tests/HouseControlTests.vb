@@ -3,10 +3,10 @@ Imports System.Reflection
 Imports ZalriVik
 
 ''' <summary>
-''' HouseControl as Form1 opens it, against the HouseControl stand-in on 127.0.0.5.
+''' HouseControl as Form1 opens it, against the HouseControl stand-in on 127.0.0.1.
 ''' </summary>
 Public Class HouseControlTests
-    Private Const Adresse As String = "127.0.0.5"
+    Private Const Adresse As String = "127.0.0.1"
 
     Private Shared Function Oeffnen() As HouseControl
         ZalriVik.My.Settings.IP_HouseControl = Adresse

@@ -1,7 +1,7 @@
 Imports ZalriVik
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-<Assembly: DisposeFormsAfterTest>
+<Assembly: OnThisMachineWithNewForms>
 
 ''' <summary>
 ''' Form1, das Startformular: seine Tasten öffnen die Geräteformulare, der gespeicherte Schlüssel

@@ -14,7 +14,6 @@ Public Class MDHouseBasicTests
 
     Public Sub New()
         ZalriVik.My.Settings.IP_Multicast = Addr
-        ZalriVik.My.Settings.IP_PingCheck = "127.0.0.1"
         ZalriVik.My.Settings.HouseBasicUsed = "HouseBasic (unbenannt)"
         ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
         Environment.SetEnvironmentVariable("ZALRIVIK_CAMERA_IMAGE", Nothing)

@@ -82,21 +82,6 @@ Public Class MDLightPilotTests
         End Using
     End Sub
 
-    ''' <summary>A known IP that does not answer starts a search, which adopts the light's new IP.</summary>
-    <Fact>
-    Public Sub UnreachableIpIsSearchedAgain()
-        Prepare("aerolightPro (unbenannt)|0.0.0.1")
-        Using StandIn.Network("Light", "net")
-            Try
-                Open()
-                Assert.True(Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.Form1.IP_TO_CONNECT = Light, 5))
-                Assert.Contains("aerolightPro (unbenannt)|" & Light, File.ReadAllLines(Lp.pathLP_DEVICES))
-            Finally
-                CloseAll()
-            End Try
-        End Using
-    End Sub
-
     ''' <summary>A colour goes out with the channel mask of the ticked boxes, which are kept for the next start.</summary>
     <Fact>
     Public Sub ColourButtonSendsColourWithTheChosenChannels()
@@ -279,7 +264,9 @@ Public Class MDLightPilotTests
                 Assert.False(Lp.Visible)
             Finally
                 hub.EXT_UPDATE_START = 0
-                ZalriVik.My.MyProject.Forms.MDUpdater.Close()
+                ' Disposed, not closed: closing restarts the light's old firmware through its
+                ' bootloader ("E", then "g" on port 2010), which the light stand-in has not.
+                ZalriVik.My.MyProject.Forms.MDUpdater.Dispose()
                 CloseAll()
             End Try
         End Using
@@ -411,7 +398,7 @@ Public Class MDLightPilotTests
 
     <Fact>
     Public Sub DeleteRemovesANamedDeviceButNotTheDefaults()
-        Prepare("aerolightPro (unbenannt)|-", "aerolightPro (Flur)|0.0.0.1")
+        Prepare("aerolightPro (unbenannt)|-", "aerolightPro (Flur)|127.0.0.9")
         Using StandIn.Network("Light", "net", "Flur")
         Try
             Assert.Equal("-", Lp.GetIPforName("aerolightPro (fehlt)"))

@@ -5,12 +5,12 @@ Imports ZalriVik
 ''' <summary>
 ''' MD-Updater: Firmware aus .md-Dateien an den Bootloader (seriell, TCP, UDP), automatisches Update
 ''' aus einem Geräteformular, garleVex, Sounddateien, der versteckte Konverter und die Suche nach
-''' Geräten; gegen den Bootloader-Stand-in (stubs/Devices/BootloaderMode.vb) auf 127.0.0.2.
+''' Geräten; gegen den Bootloader-Stand-in (stubs/Devices/BootloaderMode.vb) auf 127.0.0.1.
 ''' </summary>
 Public Class MDUpdaterTests
     Implements IDisposable
 
-    Private Const Address As String = "127.0.0.2"
+    Private Const Address As String = "127.0.0.1"
     Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "zalrivik-updater-" & Process.GetCurrentProcess().Id & "-" & Guid.NewGuid().ToString("N").Substring(0, 6))
     Private ReadOnly Desktop As String = Path.Combine(Work, "Desktop")
     Private ReadOnly Files As String = Path.Combine(Work, "Files")

@@ -71,9 +71,6 @@ Public Class SmartControllerTests
         Using dev = StandIn.Serial("Programmer", Link, "1.2.6")
             Dim hub = ZalriVik.My.MyProject.Forms.Form1
             hub.EXT_UPDATE_START = 0
-            ' The updater fetches no firmware from the maker's server in a test.
-            Dim download = ZalriVik.My.Settings.FirmwareDownload
-            ZalriVik.My.Settings.FirmwareDownload = "file:///tmp/zalrivik-sc-no-firmware/"
             Dim sc = Dialogs.Answering(DialogResult.Yes, Function()
                                                              Dim f = OpenConnected(True)
                                                              Dialogs.WaitFor(Function() ZalriVik.My.MyProject.Forms.MDUpdater.Visible, 5)
@@ -91,7 +88,6 @@ Public Class SmartControllerTests
                 hub.UpdateDevice = ""
                 hub.COM_PORT_UPDATE = ""
                 ZalriVik.My.MyProject.Forms.MDUpdater.Hide()
-                ZalriVik.My.Settings.FirmwareDownload = download
                 Leave(sc)
             End Try
         End Using
