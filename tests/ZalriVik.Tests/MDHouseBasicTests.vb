@@ -21,15 +21,8 @@ Public Class MDHouseBasicTests
         File.Delete(DeviceFile)
     End Sub
 
+    ''' <summary>Die Formulare hat OnThisMachineWithNewForms schon verworfen; ein Zugriff schüfe neue.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In {ZalriVik.My.MyProject.Forms.QR_CODE_HANDLER, ZalriVik.My.MyProject.Forms.Updater_Hilfedatei1, ZalriVik.My.MyProject.Forms.MDUpdater}
-            f.Hide()
-        Next
-        If Form.Visible Then Click(Form.LinkLabel2)
-        ZalriVik.My.MyProject.Forms.MDHouseBasic = Nothing
-        ZalriVik.My.MyProject.Forms.MDUpdater = Nothing
-        ' Ein neues Form1, wie beim Start (Shown kommt nur beim ersten Zeigen).
-        ZalriVik.My.MyProject.Forms.Form1 = Nothing
         ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
         Environment.SetEnvironmentVariable("ZALRIVIK_CAMERA_IMAGE", Nothing)
         File.Delete(DeviceFile)

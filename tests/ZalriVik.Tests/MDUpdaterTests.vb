@@ -16,7 +16,6 @@ Public Class MDUpdaterTests
     Private ReadOnly Files As String = Path.Combine(Work, "Files")
     Private ReadOnly State As String = Path.Combine(Work, "device.state")
     Private ReadOnly States As New List(Of String)
-    Private Opened As MDUpdater
 
     Public Sub New()
         Directory.CreateDirectory(Desktop)
@@ -38,12 +37,9 @@ Public Class MDUpdaterTests
         File.Delete(ZalriVik.My.MyProject.Forms.MDLightPilot.pathLP_DEVICES)
     End Sub
 
+    ''' <summary>The forms are disposed already (OnThisMachineWithNewForms); touching one would make a new one.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Dim hub = ZalriVik.My.MyProject.Forms.Form1
-        If Opened IsNot Nothing AndAlso Not Opened.IsDisposed Then Opened.Close()
-        hub.EXT_UPDATE_START = 0
         ZalriVik.My.Settings.FORM_START_DEF = "FORM1"
-        hub.Hide()
         Try
             Directory.Delete(Work, True)
         Catch
@@ -57,7 +53,6 @@ Public Class MDUpdaterTests
         ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDUpdater")
         Dim upd = ZalriVik.My.MyProject.Forms.MDUpdater
         AddHandler upd.labelState.TextChanged, Sub() States.Add(upd.labelState.Text)
-        Opened = upd
         Application.DoEvents()
         Return upd
     End Function
