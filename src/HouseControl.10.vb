@@ -62,9 +62,9 @@ Partial Public Class HouseControl
                 Kueche.TimVerbraucher1_UP = TimeUp
                 Kueche.TimVerbraucher1_DOWN = TimeDown
             End If
-        ElseIf Zimmer = "Zusatz" Then
-            ' In this branch Objekt is not tested. Any device name writes the outdoor pair,
-            ' TimDownOutdoor and TimUpOutdoor. Unlike the other branches, the down time is
+        ElseIf Zimmer = "Zusatz" AndAlso Objekt <> SwitchType1 AndAlso Objekt <> SwitchType2 Then
+            ' Shutter 1 and 2 are handled by the later Zusatz branch. Any other device name writes
+            ' the outdoor pair, TimDownOutdoor and TimUpOutdoor. Unlike the other branches, the down time is
             ' assigned before the up time.
             Zusatz.TimDownOutdoor = TimeDown
             Zusatz.TimUpOutdoor = TimeUp
