@@ -53,7 +53,7 @@ Partial Class HouseControl
                 Kueche.LDRVerbraucher1_UP = LDRUP
                 Kueche.LDRVerbraucher1_DOWN = LDRDOWN
             End If
-        ElseIf Zimmer = "Zusatz" Then
+        ElseIf Zimmer = "Zusatz" AndAlso Objekt <> SwitchType1 AndAlso Objekt <> SwitchType2 Then
             ' Down is assigned before up here, while the other branches assign up first. Both are
             ' plain field writes, so the result is the same.
             Zusatz.LDRDownOutdoor = LDRDOWN
