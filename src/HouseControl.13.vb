@@ -100,7 +100,7 @@ Partial Class HouseControl
             Else
                 ' SwitchType1 and SwitchType2 keep their sensor state under separate LDRsingle
                 ' keys. The other types reuse the LDR_STATE slots and also reload
-                ' TastbetriebSingle, even when TASTALLChecked is 1.
+                ' TastbetriebSingle, which the all-objects mode clears again below.
                 If ObjektNamen(ValueObjkt) = SwitchType1 Then
                     CheckBoxLDR.Checked = GetVarStructNmbr("LDRsingle1")
                 ElseIf ObjektNamen(ValueObjkt) = SwitchType2 Then
@@ -178,6 +178,9 @@ Partial Class HouseControl
 
         End If
 
+        ' The all-objects modes leave the single boxes cleared whatever the blocks above read.
+        If TASTALLChecked = 1 Then TastbetriebSingle.Checked = False
+        If LDRAllChecked = 1 Then CheckBoxLDR.Checked = False
 
         ' SwitchType1 and SwitchType2 store times and thresholds under the TimDown, TimUp, LDRDown
         ' and LDRUp keys. Every other type uses the TIMLicht and LDRLicht keys.
