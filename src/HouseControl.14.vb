@@ -79,9 +79,8 @@ Partial Public Class HouseControl
         ' Read for every room and object, independent of the branches above.
         CheckBoxcard.Checked = CBool(GetVarStructNmbr("DimmCard"))     'TCMkarte OBJEKT laden
 
-        ' With light-sensor mode for all objects the single box is cleared here. When
-        ' TIMAllChecked is not 1, the time block below runs later and sets CheckBoxLDR again for
-        ' outdoor lights and SwitchType3 to SwitchType6.
+        ' With light-sensor mode for all objects the single box is cleared here. The time block
+        ' below may set CheckBoxLDR again, so it is cleared once more after that block.
         If LDRAllChecked = 1 Then
             CheckBoxLDRALL.Checked = True
             CheckBoxLDR.Checked = False
@@ -133,8 +132,8 @@ Partial Public Class HouseControl
 
         End If
 
-        ' Runs last of the three checkbox blocks, so its CheckBoxTIME and CheckBoxLDR values are
-        ' the ones left on screen.
+        ' Runs last of the three checkbox blocks, so its CheckBoxTIME values are the ones left on
+        ' screen. CheckBoxLDR and TastbetriebSingle are cleared after it in the all-objects modes.
         If TIMAllChecked = 1 Then
             CheckBoxALLTIME.Checked = True
             CheckBoxTIME.Checked = False
@@ -191,6 +190,10 @@ Partial Public Class HouseControl
             End If
 
         End If
+
+        ' The all-objects modes leave the single boxes cleared whatever the blocks above read.
+        If TASTALLChecked = 1 Then TastbetriebSingle.Checked = False
+        If LDRAllChecked = 1 Then CheckBoxLDR.Checked = False
 
         'Für Ablauftiegen
 
