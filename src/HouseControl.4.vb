@@ -13,7 +13,7 @@ Partial Public Class HouseControl
 
     Public Function isDevicealive()
         ' The ping waits at most 50 ms.
-        If My.Computer.Network.IsAvailable And My.Computer.Network.Ping(Form1.IP_HouseControl, 50) = True Then
+        If My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping(Form1.IP_HouseControl, 50) = True Then
             Return True
         Else
             Return False
@@ -25,6 +25,7 @@ Partial Public Class HouseControl
 
             ' Any connect or stream failure is swallowed, so callers must check Client.Connected
             ' before using the streams.
+            If Client IsNot Nothing Then Client.Close()
             Client = New TcpClient
             Client.Connect(IP, 2020)
             ' These timeouts are set after Connect, so they govern reads and writes, not the
