@@ -115,34 +115,34 @@ Partial Public Class MDLightPilot
                 If Not WLAN_DEVICES.Items.Contains(DeviceName) Then
                     WLAN_DEVICES.Items.Add(DeviceName)
                     Me.Refresh()
-
-                    If File.Exists(pathLP_DEVICES) Then
-                        Dim lines() As String = File.ReadAllLines(pathLP_DEVICES)
-                        File.Delete(pathLP_DEVICES)
-                        File.Create(pathLP_DEVICES).Close()
-
-
-                        For Each line As String In lines
-                            ' This drops every line containing the old entry's text, including its
-                            ' "Sound" line.
-                            If InStr(1, line, WLAN_DEVICES.Text) <= 0 Then
-                                newFileText &= line & vbNewLine
-                            End If
-                        Next
-                        newFileText &= DeviceName & "|" & Form1.IP_TO_CONNECT & vbNewLine
-                        ' A smartlight also gets a " Sound" entry at the same address.
-                        If InStr(1, DeviceName, "smartlight") > 0 Then
-                            newFileText &= DeviceName & " Sound" & "|" & Form1.IP_TO_CONNECT & vbNewLine
-                        End If
-                        File.WriteAllText(pathLP_DEVICES, newFileText)
-                        Dim FileInfoo As FileInfo = My.Computer.FileSystem.GetFileInfo(pathLP_DEVICES)
-                        FileInfoo.Attributes = FileInfoo.Attributes Or IO.FileAttributes.Hidden
-                    End If
                 End If
 
-                ' This runs even when the new name was already listed and the file was left as it
-                ' was.
-                WLAN_DEVICES.Items.Remove(WLAN_DEVICES.Text)
+                If File.Exists(pathLP_DEVICES) Then
+                    Dim lines() As String = File.ReadAllLines(pathLP_DEVICES)
+                    File.Delete(pathLP_DEVICES)
+                    File.Create(pathLP_DEVICES).Close()
+
+
+                    For Each line As String In lines
+                        ' This drops the old entry's line and its "Sound" line, and any line
+                        ' already held under the new name.
+                        Dim LineName As String = Split(line, "|")(0)
+                        If LineName <> WLAN_DEVICES.Text And LineName <> WLAN_DEVICES.Text & " Sound" And LineName <> DeviceName And LineName <> DeviceName & " Sound" Then
+                            newFileText &= line & vbNewLine
+                        End If
+                    Next
+                    newFileText &= DeviceName & "|" & Form1.IP_TO_CONNECT & vbNewLine
+                    ' A smartlight also gets a " Sound" entry at the same address.
+                    If InStr(1, DeviceName, "smartlight") > 0 Then
+                        newFileText &= DeviceName & " Sound" & "|" & Form1.IP_TO_CONNECT & vbNewLine
+                    End If
+                    File.WriteAllText(pathLP_DEVICES, newFileText)
+                    Dim FileInfoo As FileInfo = My.Computer.FileSystem.GetFileInfo(pathLP_DEVICES)
+                    FileInfoo.Attributes = FileInfoo.Attributes Or IO.FileAttributes.Hidden
+                End If
+
+                ' The old entry is removed unless it already carries the new name.
+                If WLAN_DEVICES.Text <> DeviceName Then WLAN_DEVICES.Items.Remove(WLAN_DEVICES.Text)
                 WLAN_DEVICES.SelectedItem = DeviceName
 
                 Me.CheckDeviceVersion_NOW.Interval = 10
