@@ -49,9 +49,15 @@ Partial Public Class MDUpdater
                 subscriber.EnableBroadcast = True      'eventuell vl aber nicht nötig um broadcast zu empfangen?
                 subscriber.MulticastLoopback = False
                 ' Connect fixes the default destination for Send and drops datagrams from other
-                ' senders. IP_TEXTBOX must hold a valid address, because Parse throws outside the
-                ' Try.
-                subscriber.Connect(System.Net.IPAddress.Parse(IP_TEXTBOX.Text.Trim), 21105)
+                ' senders. IP_TEXTBOX must hold a valid address; when Parse or Connect throws, the
+                ' socket is closed, ServerOpen is cleared and the exception is passed on.
+                Try
+                    subscriber.Connect(System.Net.IPAddress.Parse(IP_TEXTBOX.Text.Trim), 21105)
+                Catch ex As Exception
+                    subscriber.Close()
+                    ServerOpen = False
+                    Throw
+                End Try
             End If
         End If
         ' Only sets the interval; the timer stays stopped from above.
@@ -341,6 +347,7 @@ Partial Public Class MDUpdater
                         'Weil log eintraege
                         If bo = False And InStr(1, COM_BOX.Items(u), "garleVex") <= 0 Then
                             COM_BOX.Items.RemoveAt(u)
+                            u -= 1
                         End If
                         bo = False
                     End If
@@ -510,6 +517,7 @@ Partial Public Class MDUpdater
 
                 ' A new TcpClient is made on every call. Bootloader transfers use port 2010,
                 ' normal traffic 2020.
+                If TcpCLIENT IsNot Nothing Then TcpCLIENT.Close()
                 TcpCLIENT = New System.Net.Sockets.TcpClient()
                 If BootloaderWithOtherPort = True And BootPortUsageNow = True Then 'Performs the Protocol and Hexfile Transfer to the Bootloader programms which are working under separate Ports
                     TcpCLIENT.Connect(IP, 2010)
