@@ -120,7 +120,8 @@ Partial Public Class MDUpdater
                     Form1.udpClient.Send(DateneinfuegenClient, DateneinfuegenClient.Length)
                 Else
                     ' Closes and reconnects before every TCP send and repeats until Connected is
-                    ' true. There is no retry cap, and tcpClient must not be Nothing here.
+                    ' true, up to 11 tries. tcpClient must not be Nothing here.
+                    Dim Counter As Integer = 0
                     While True
                         tcpClient.Close()
                         Thread.Sleep(20)
@@ -129,6 +130,10 @@ Partial Public Class MDUpdater
                         If tcpClient.Connected = True Then
                             wifi_write.WriteLine(value.ToString)
                             wifi_write.Flush()
+                            Exit While
+                        End If
+                        Counter += 1
+                        If Counter > 10 Then
                             Exit While
                         End If
                     End While
