@@ -126,7 +126,7 @@ Partial Public Class MDUpdater
                 For k = 1 To (WriteArray(i).Length - 1) Step 2
                     CheckSum += ASCII_TO_HEX2(WriteArray(i).Substring(k, 1), WriteArray(i).Substring(k + 1, 1))
                 Next
-                WriteArray(i) += CreateCheckSum_ToString(CheckSum)
+                If InStr(1, WriteArray(i), EXT_RECORD) <= 0 Then WriteArray(i) += CreateCheckSum_ToString(CheckSum)
             Else
                 DeleteLine += 1
                 Dim CountSt As Integer
@@ -149,7 +149,7 @@ Partial Public Class MDUpdater
         Return WriteArray
     End Function
     Private Sub MDUpdater_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If TextBoxFlash.Text <> "" Then
+        If TextBoxFlash.Text <> "" AndAlso TextBoxFlash.Text = (Form1.Speicherort_Desktop & Form1.UpdateDevice & "_firmware.md") Then
             Try
                 My.Computer.FileSystem.DeleteFile(TextBoxFlash.Text)
 
@@ -458,6 +458,7 @@ Partial Public Class MDUpdater
                     Catch ex As Exception
                         NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Parsen fehlgeschlagen", ToolTipIcon.Error)
                         Application.ExitThread()
+                        Exit Sub
                     End Try
 
                     HEXProcess = IntelJumper
