@@ -188,54 +188,60 @@ Partial Public Class MDUpdater
                 '################################################################
                 Dim Konvertfertig As Boolean = True
                 Dim mycrypt As New Simple3Des(key_enctrypt)
-                Dim Linestring() As String = System.IO.File.ReadAllLines(TextBoxFlash.Text)
-                Dim ASCII_Line As String
-                Dim entsschlusselt As String
-                '##################################################################################################
-                For Each ASCII_Line In Linestring
-                    If Konvertfertig Then
-                        Konvertfertig = False
-                        If InStr(1, ConDevice, "garleVex 30Z") > 0 Then
-                            ConDevice = "garleVex30Z"
-                        End If
-                        If InStr(1, ConDevice, "MULTI") > 0 Then
-                            ConDevice = "XP-Z21"
-                        End If
-                        If InStr(1, mycrypt.DecryptData(ASCII_Line), ConDevice) <= 0 Then
-                            NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Ungültige Firmware-Datei!", ToolTipIcon.Error)
-                            RestartOldFirmware()
-                            Konvertfertig = True
-                            ErrorOcoured = True
-                            GoTo Beenden
-                        End If
-                        If ConDevice = "garleVex30Z" Then
-                            ConDevice = "garleVex 30Z"
-                        End If
-                    Else
-                        If Not kommentar Then
-                            If Not OtherPortStarted Then
-                                IntelLineHEX(HEXProcess) = mycrypt.DecryptData(ASCII_Line.ToString)
-                                If kommentar Then
-                                    NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Programm größer als Flash, Bootloader wird überschrieben!", ToolTipIcon.Error)
-                                End If
-                                HEXProcess += 1
-                                If IntelLineHEX(HEXProcess - 1) = END_RECORD Then
-                                    OtherPortStarted = True
-                                End If
-                            Else
-                                IntelLineEEP(EEPProcess) = mycrypt.DecryptData(ASCII_Line.ToString)
-                                EEPProcess += 1
+                Try
+                    Dim Linestring() As String = System.IO.File.ReadAllLines(TextBoxFlash.Text)
+                    Dim ASCII_Line As String
+                    Dim entsschlusselt As String
+                    '##################################################################################################
+                    For Each ASCII_Line In Linestring
+                        If Konvertfertig Then
+                            Konvertfertig = False
+                            If InStr(1, ConDevice, "garleVex 30Z") > 0 Then
+                                ConDevice = "garleVex30Z"
+                            End If
+                            If InStr(1, ConDevice, "MULTI") > 0 Then
+                                ConDevice = "XP-Z21"
+                            End If
+                            If InStr(1, mycrypt.DecryptData(ASCII_Line), ConDevice) <= 0 Then
+                                NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Ungültige Firmware-Datei!", ToolTipIcon.Error)
+                                RestartOldFirmware()
+                                Konvertfertig = True
+                                ErrorOcoured = True
+                                GoTo Beenden
+                            End If
+                            If ConDevice = "garleVex30Z" Then
+                                ConDevice = "garleVex 30Z"
                             End If
                         Else
-                            entsschlusselt = mycrypt.DecryptData(ASCII_Line.ToString)
-                            If entsschlusselt = END_RECORD Then
-                                kommentar = False
-                                OtherPortStarted = True
+                            If Not kommentar Then
+                                If Not OtherPortStarted Then
+                                    IntelLineHEX(HEXProcess) = mycrypt.DecryptData(ASCII_Line.ToString)
+                                    If kommentar Then
+                                        NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Programm größer als Flash, Bootloader wird überschrieben!", ToolTipIcon.Error)
+                                    End If
+                                    HEXProcess += 1
+                                    If IntelLineHEX(HEXProcess - 1) = END_RECORD Then
+                                        OtherPortStarted = True
+                                    End If
+                                Else
+                                    IntelLineEEP(EEPProcess) = mycrypt.DecryptData(ASCII_Line.ToString)
+                                    EEPProcess += 1
+                                End If
+                            Else
+                                entsschlusselt = mycrypt.DecryptData(ASCII_Line.ToString)
+                                If entsschlusselt = END_RECORD Then
+                                    kommentar = False
+                                    OtherPortStarted = True
+                                End If
                             End If
                         End If
-                    End If
-                    '##################################################################################################
-                Next
+                        '##################################################################################################
+                    Next
+                Catch ex As Exception
+                    NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Firmware-Datei konnte nicht gelesen werden", ToolTipIcon.Error)
+                    ErrorOcoured = True
+                    GoTo Beenden
+                End Try
                 Try
                     IntelLineHEX = ParseHEX_Line(IntelLineHEX, HEXProcess)
                 Catch ex As Exception
