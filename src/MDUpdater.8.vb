@@ -271,7 +271,7 @@ Partial Public Class MDUpdater
                     If FileDataSubChunk.Data(iii) <> 128 Then
 
                         If iii Mod 264 > 0 And iii Mod 264 < 264 Then
-                            For o = 0 To (((264 - (iii Mod 264)) - 1))
+                            For o = 0 To Math.Min(((264 - (iii Mod 264)) - 1), FileDataSubChunk.Data.Length - 1 - iii)
 
                                 If FileDataSubChunk.Data(iii + o) = 128 Then
                                     i = i + 1
@@ -289,9 +289,9 @@ Partial Public Class MDUpdater
                     End If
                 Next
 
-                ' Assigning a Double to an Integer rounds to nearest, so 600 silent bytes give 600
-                ' / 264 = 2.27, stored as 2, and the offset becomes 2 * 264 = 528.
-                audio_file_active(audio_files) = i / (264)
+                ' Integer division truncates, so 600 silent bytes give 600 \ 264 = 2, and the
+                ' offset becomes 2 * 264 = 528.
+                audio_file_active(audio_files) = i \ (264)
                 Dim crValue As Integer = CR 'to ANSI HEX 13
 
                 ' With CR = 13 the limit is 251: a remainder of 251 to 263 silent bytes skips one
