@@ -15,8 +15,15 @@ Public Class QR_CODE_HANDLER
     ''' </summary>
     Private Sub Captured(ByVal sender As Object, ByVal eventArgs As NewFrameEventArgs)
         ' Frames are cloned because AForge reuses each frame after the handler returns.
+        Dim oldBmp As Bitmap = bmp
         bmp = CType(eventArgs.Frame.Clone, Bitmap)
-        PictureBox1.Image = CType(eventArgs.Frame.Clone, Bitmap)
+        If oldBmp IsNot Nothing Then oldBmp.Dispose()
+        Dim frame As Bitmap = CType(eventArgs.Frame.Clone, Bitmap)
+        Me.BeginInvoke(Sub()
+                           Dim oldImage As Image = PictureBox1.Image
+                           PictureBox1.Image = frame
+                           If oldImage IsNot Nothing Then oldImage.Dispose()
+                       End Sub)
         Try
             ' Decode returns Nothing when no code is found, so ToString throws and result becomes
             ' Nothing.
