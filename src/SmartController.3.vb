@@ -326,7 +326,7 @@ Partial Public Class SmartController
                     MyRes = StageCurrent
 
                     Dim SplitString() As String
-                    SplitString = ReadVStatus.Split(",")
+                    SplitString = SplitStatusFields(ReadVStatus)
 
                     ' Field 1 is the upper byte, even though it is stored in LowByte. Fields 1 =
                     ' Chr(1) and 2 = Chr(44) give 1 * 256 + 44 = 300 mA.
@@ -429,6 +429,21 @@ Partial Public Class SmartController
         End If
 
     End Sub
+
+    ' Field 0 is "STATUS:" plus one character. Every later field is one raw byte, which may itself
+    ' be a comma, so the fields are taken by position.
+    Private Function SplitStatusFields(status As String) As String()
+        Dim Start As Integer = status.IndexOf("STATUS:")
+        Dim Fields(0) As String
+        Fields(0) = status.Substring(Start, Math.Min(8, status.Length - Start))
+        Dim Pos As Integer = Start + 9
+        While Pos < status.Length
+            ReDim Preserve Fields(Fields.Length)
+            Fields(Fields.Length - 1) = status.Substring(Pos, 1)
+            Pos = Pos + 2
+        End While
+        Return Fields
+    End Function
 
     Private Sub LabelTimer_Tick(sender As Object, e As EventArgs) Handles LabelTimer.Tick
 
