@@ -14,6 +14,7 @@ Partial Public Class SmartController
             TimerCheckCurrent.Enabled = False
             ' Two retries allow up to three attempts at the CV17 read.
             Dim Retries As Integer = 2
+            Dim CV18Retries As Integer = 2
             Do
                 RW_LB.Text = "Lokadresse lesen"
                 RW_LB.ForeColor = Color.Red
@@ -110,8 +111,8 @@ Partial Public Class SmartController
                                 NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Kurzschluss am Programmiergleis!", ToolTipIcon.Error)
                             End If
                         ElseIf StatusByte = 1 Then
-                            If Retries > 0 Then
-                                Retries = Retries - 1
+                            If CV18Retries > 0 Then
+                                CV18Retries = CV18Retries - 1
                                 ' Restarts the whole loop, so CV17 is read again before CV18.
                                 Continue Do
                             End If
@@ -177,9 +178,9 @@ Partial Public Class SmartController
             TimerCheckCurrent.Enabled = False
 
             If IsNumeric(POM_SW_ADR.Text.Trim) And IsNumeric(POM_SW_VAL.Text.Trim) And IsNumeric(SwitchAddr.Text.Trim) Then
-                ' Accepts CV numbers from 1 to 1024 and values up to 255. The switch address is
+                ' Accepts CV numbers from 1 to 1024 and values from 0 to 255. The switch address is
                 ' only checked for being numeric.
-                If (CInt(POM_SW_ADR.Text.Trim) > 0 And CInt(POM_SW_ADR.Text.Trim) <= 1024) And CInt(POM_SW_VAL.Text.Trim) <= 255 Then
+                If (CInt(POM_SW_ADR.Text.Trim) > 0 And CInt(POM_SW_ADR.Text.Trim) <= 1024) And CInt(POM_SW_VAL.Text.Trim) >= 0 And CInt(POM_SW_VAL.Text.Trim) <= 255 Then
                     ' The CV number is sent zero-based. For example, CV 513 becomes 512, which is
                     ' sent as high byte 2 and low byte 0.
                     Dim myaddr As Integer = CInt(POM_SW_ADR.Text.Trim) - 1
