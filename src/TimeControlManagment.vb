@@ -232,7 +232,7 @@ Public Class TimeControlManagment
                     If time(0) < 0 Or time(1) < 0 Or time(0) >= 24 Or time(1) >= 60 Then
                         Me.NotifyIcon1.ShowBalloonTip(1500, "Zeitmanagment", "Bitte Beachten:" & vbNewLine & "Stunden: max. 23, Minuten: max. 59", ToolTipIcon.Error)
                         DataOK = False
-                    Else
+                    ElseIf DataOK Then
                         MDHouseBasic.time_hon = time(0)
                         MDHouseBasic.time_mon = time(1)
                     End If
@@ -275,7 +275,7 @@ Public Class TimeControlManagment
                         If time(0) < 0 Or time(1) < 0 Or time(0) >= 24 Or time(1) >= 60 Then
                             Me.NotifyIcon1.ShowBalloonTip(1500, "Zeitmanagment", "Bitte Beachten:" & vbNewLine & "Stunden: max. 23, Minuten: max. 59", ToolTipIcon.Error)
                             DataOK = False
-                        Else
+                        ElseIf DataOK Then
                             MDHouseBasic.time_hoff = time(0)
                             MDHouseBasic.time_moff = time(1)
                         End If
