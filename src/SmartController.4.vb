@@ -12,9 +12,8 @@ Partial Public Class SmartController
             Dim tries As Integer = 2
 
             If IsNumeric(cvaddr.Text.Trim) And IsNumeric(cvValue.Text.Trim) Then
-                ' Only the upper bound of the value is checked, keeping it within one byte for
-                ' Chr.
-                If CInt(cvaddr.Text.Trim) > 0 And CInt(cvaddr.Text.Trim) <= 1024 And CInt(cvValue.Text.Trim) <= 255 Then
+                ' The value must lie within one byte for Chr.
+                If CInt(cvaddr.Text.Trim) > 0 And CInt(cvaddr.Text.Trim) <= 1024 And CInt(cvValue.Text.Trim) >= 0 And CInt(cvValue.Text.Trim) <= 255 Then
                     'Write CV
 naarr:
                     RW_LB.Text = "CV schreiben (Versuch: " & 2 - tries + 1 & ")"
@@ -185,7 +184,7 @@ workaround:
             TimerCheckCurrent.Enabled = False
             Dim tries As Integer = 2
             If IsNumeric(RegisterRegValue.Text.Trim) And IsNumeric(RegisterValue.Text.Trim) Then
-                If CInt(RegisterRegValue.Text.Trim) > 0 And CInt(RegisterRegValue.Text.Trim) <= 8 And CInt(RegisterValue.Text.Trim) <= 255 Then
+                If CInt(RegisterRegValue.Text.Trim) > 0 And CInt(RegisterRegValue.Text.Trim) <= 8 And CInt(RegisterValue.Text.Trim) >= 0 And CInt(RegisterValue.Text.Trim) <= 255 Then
                     'Write Register
 naaarr:
                     RW_LB.Text = "Register schreiben (Versuch: " & 2 - tries + 1 & ")"

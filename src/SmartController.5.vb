@@ -212,7 +212,7 @@ Partial Public Class SmartController
         If SerialPort1.IsOpen Then
             TimerCheckCurrent.Enabled = False
             If IsNumeric(POM_LOC_ADDR.Text.Trim) And IsNumeric(POM_LOC_VALUE.Text.Trim) And IsNumeric(LokAdresse.Text.Trim) Then
-                If (CInt(POM_LOC_ADDR.Text.Trim) > 0 And CInt(POM_LOC_ADDR.Text.Trim) <= 1024) And CInt(POM_LOC_VALUE.Text.Trim) <= 255 Then
+                If (CInt(POM_LOC_ADDR.Text.Trim) > 0 And CInt(POM_LOC_ADDR.Text.Trim) <= 1024) And CInt(POM_LOC_VALUE.Text.Trim) >= 0 And CInt(POM_LOC_VALUE.Text.Trim) <= 255 Then
                     ' Zero-based like the switch POM, so CV 1 is sent as 0.
                     Dim myaddr As Integer = CInt(POM_LOC_ADDR.Text.Trim) - 1
                     Dim myswitch As Integer = CInt(LokAdresse.Text.Trim)
