@@ -11,6 +11,9 @@ Partial Public Class MDLightPilot
     ''' Kanäle und USB-Port kommen aus den Einstellungen; die Auswahl des Geräts baut die Form auf.
     ''' </summary>
     Private Sub MDLightPilot_Load(sender As Object, e As EventArgs) Handles Me.Load
+        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
         notifyIcon1.Icon = Me.Icon
         notifyIcon1.Text = "LightPilot"
 

@@ -28,6 +28,9 @@ Public Class NetworkRegistration
     End Sub
 
     Private Sub NetworkRegistration_Load(sender As Object, e As EventArgs) Handles Me.Load
+        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
 
     End Sub
 
