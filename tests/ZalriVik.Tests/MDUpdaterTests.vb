@@ -340,6 +340,14 @@ Public Class MDUpdaterTests
         Assert.Equal(Text(Samples(300, 2).Skip(264)) & "EOF", mds(5))
         Assert.Equal(Text(Samples(528, 3).Skip(264)) & "EOF", mds(7))
         Assert.Equal(8, mds.Length)
+        ' Stille (128) am Anfang wird in ganzen Zeilen zu 264 übersprungen, nie mehr als da ist:
+        ' 560 stille Bytes -> ab 528 (der erste Ton liegt in der letzten, kurzen Zeile), 150 -> ab 0
+        Dim silent = {Enumerable.Repeat(CByte(128), 560).Concat(Samples(40, 1)).ToArray(), Enumerable.Repeat(CByte(128), 150).Concat(Samples(150, 2)).ToArray(), Samples(528, 3)}
+        Choosing(upd.OpenFileDialog1, {0, 1, 2}.Select(Function(k) Wav(Path.Combine(Files, "s" & k & ".wav"), silent(k), 8000, 1, 8)).ToArray(), Sub() upd.SoundFileCreate.PerformClick())
+        mds = File.ReadAllLines(Path.Combine(Desktop, "smartlight Sounddateien.mds"), Encoding.UTF8)
+        Assert.Equal("0001" & "00000048" & "0001" & "0000012C" & "0001" & "00000210" & timer & timer & timer & ChrW(0) & ChrW(0) & ChrW(0), mds(0))
+        Assert.Equal(72 + 3, mds(1).Length)
+        Assert.EndsWith(Text(Samples(40, 1)) & "EOF", mds(1))
         upd.Close()
     End Sub
 
@@ -399,6 +407,9 @@ Public Class MDUpdaterTests
             Assert.Equal(WithSum(":10" & (256 + 16 * i).ToString("X4") & "00" & Hex(padded.Skip(16 * i).Take(16))), result(i))
         Next
         Assert.Equal(":00000001FF", result(3))
+        ' ein Satz für die Segmentadresse bleibt, wie er ist, mit seiner einen Prüfsumme
+        Dim segmented = {HexRecords(Bytes(16, 1))(0), ":020000021000EC", HexRecords(Bytes(16, 2))(0), ":00000001FF"}
+        Assert.Equal(segmented, upd.ParseHEX_Line(segmented, segmented.Length).Take(4))
         ' EEPROM-Satz: kurz wird aufgefüllt, voll bleibt, Endsatz bleibt
         Assert.Equal(WithSum(":10000000" & Hex(Bytes(3, 9)) & New String("F"c, 26)), upd.ParseEEP_Line(HexRecords(Bytes(3, 9))(0)))
         Assert.Equal(HexRecords(data)(0), upd.ParseEEP_Line(HexRecords(data)(0)))
@@ -411,6 +422,11 @@ Public Class MDUpdaterTests
         Using dev = StandIn.Network("Bootloader", "tcp", Address, "HouseControl.2.0.0", State)
             Dim upd = Open()
             Dim md = Path.Combine(Files, "HouseControlBase_firmware.md")
+            ' eine unverschlüsselte Datei: Meldung, das Formular kehrt zu "Verbinden" zurück, nichts wird gesendet
+            File.WriteAllLines(md, HexRecords(Bytes(32, 1)))
+            Update(upd, "HouseControl", md)
+            Assert.Equal("Verbinden", upd.TrennenVerbinden.Text)
+            Assert.DoesNotContain("HEX", States)
             ' ein voller EEPROM-Satz mit falscher Prüfsumme (der Konverter lässt volle Sätze, wie sie sind):
             ' das Gerät weist ihn zurück, die Aktualisierung endet, das Gerät bleibt im Bootloader
             Dim eep = HexRecords(Bytes(32, 2))
