@@ -351,17 +351,17 @@ Public Class MDLightPilotTests
         GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
     End Sub
 
-    ''' <summary>Rename sends the new name; the light answers the next search under it, list and file follow.</summary>
+    ''' <summary>Rename sends the new name; the light answers the next search under it, list and file follow, also over an entry of that name.</summary>
     <Fact>
     Public Sub RenameRenamesTheLightAndTheEntry()
-        Prepare("aerolightPro (unbenannt)|" & Light)
+        Prepare("aerolightPro (unbenannt)|" & Light, "aerolightPro (Bad)|127.0.0.9")
         Using StandIn.Network("Light", "net")
             Try
                 Open()
                 Typing("Bad", Sub() Lp.RenameDevice.PerformClick())
                 Assert.Equal("aerolightPro (Bad)", Lp.WLAN_DEVICES.Text)
                 Assert.DoesNotContain("aerolightPro (unbenannt)", Lp.WLAN_DEVICES.Items.Cast(Of String))
-                Assert.Contains("aerolightPro (Bad)|" & Light, File.ReadAllLines(Lp.pathLP_DEVICES))
+                Assert.Equal({"aerolightPro (Bad)|" & Light}, File.ReadAllLines(Lp.pathLP_DEVICES))
                 Using u As New UdpClient()
                     u.Connect(Light, 4040)
                     u.Send({AscW("Y"c)}, 1)
