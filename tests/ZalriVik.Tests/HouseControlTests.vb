@@ -205,6 +205,14 @@ Public Class HouseControlTests
                 Assert.False(hc.CheckBoxTIME.Checked)
                 Schieben(hc.SliderObjekt, 3)
                 Assert.True(hc.CheckBoxTIME.Checked)
+                ' Lichtsensor für alle: die Box des Objekts bleibt leer, auch nach Zimmer- und Objektwechsel
+                Schieben(hc.SliderZimmer, 13)         ' Aussenbeleuchtung, Licht Weg
+                Ausloesen(hc.CheckBoxLDR, "OnClick")
+                Ausloesen(hc.CheckBoxLDRALL, "OnClick")
+                Schieben(hc.SliderZimmer, 0) : Schieben(hc.SliderZimmer, 13)
+                Assert.False(hc.CheckBoxLDR.Checked)
+                Schieben(hc.SliderObjekt, 1) : Schieben(hc.SliderObjekt, 0)
+                Assert.False(hc.CheckBoxLDR.Checked)
             Finally
                 Schliessen()
             End Try
