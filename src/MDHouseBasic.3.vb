@@ -575,7 +575,7 @@ Partial Public Class MDHouseBasic
 
     Private Sub GerätelisteFürHandyübertragungAnzeigenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GerätelisteFürHandyübertragungAnzeigenToolStripMenuItem.Click
         ' NameLenghtMax serves here as the ping timeout in milliseconds.
-        If My.Computer.Network.IsAvailable And My.Computer.Network.Ping(My.Settings.IP_PingCheck, NameLenghtMax) Then
+        If My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping(My.Settings.IP_PingCheck, NameLenghtMax) Then
             'Liste vorher stets aktuell
             Dim strHouseBasicTransferDevice As String = ""
             Dim intCounterLine As Integer = 0

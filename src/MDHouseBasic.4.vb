@@ -76,6 +76,7 @@ Partial Public Class MDHouseBasic
             End Try
         Else
             Try
+                If tcpClient IsNot Nothing Then tcpClient.Close()
                 tcpClient = New TcpClient()
                 tcpClient.Connect(MyUsedIP, 2020)
                 tcpClient.ReceiveTimeout = 250

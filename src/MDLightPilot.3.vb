@@ -37,6 +37,7 @@ Partial Public Class MDLightPilot
             If _udp = False Then
                 Form1.udpClient.Connect(My.Settings.IP_Multicast, 4040)
             Else
+                If tcpClient IsNot Nothing Then tcpClient.Close()
                 tcpClient = New System.Net.Sockets.TcpClient()
                 tcpClient.Connect(Form1.IP_TO_CONNECT, 2020)
                 tcpClient.ReceiveTimeout = NormalUserID

@@ -194,38 +194,44 @@ Partial Public Class MDUpdater
         Dim writeFirstLine As Boolean
         writeFirstLine = True
         Dim engine As New Simple3Des(key_enctrypt)
-        Dim ReadedFirmwareFile() As String = (File.ReadAllLines(TextBoxFlash.Text))
+        Try
+            Dim ReadedFirmwareFile() As String = (File.ReadAllLines(TextBoxFlash.Text))
 
-        'Prepare and decrypt firmware update file
-        For Each DecrpytOneLine As String In ReadedFirmwareFile
+            'Prepare and decrypt firmware update file
+            For Each DecrpytOneLine As String In ReadedFirmwareFile
 
-            If writeFirstLine Then
-                writeFirstLine = False
+                If writeFirstLine Then
+                    writeFirstLine = False
 
-                If InStr(1, engine.DecryptData(DecrpytOneLine), "garleVex", CompareMethod.Binary) <= 0 Or InStr(1, engine.DecryptData(DecrpytOneLine), garleVexType, CompareMethod.Binary) <= 0 Then
-                    'Firmeware file not for that device. Exit.
-                    NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Ungültige Firmware-Datei!", ToolTipIcon.Error)
-                    RestartOldFirmware()
-                    writeFirstLine = True
-                    ErrorOcoured = True
-                    Exit Sub
-                End If
-
-            Else
-
-                If Not startEEP Then
-                    IntelLineHEX(HEXProcess) = engine.DecryptData(DecrpytOneLine.ToString)
-                    HEXProcess += 1
-                    If IntelLineHEX(HEXProcess - 1) = END_RECORD Then
-                        startEEP = True
+                    If InStr(1, engine.DecryptData(DecrpytOneLine), "garleVex", CompareMethod.Binary) <= 0 Or InStr(1, engine.DecryptData(DecrpytOneLine), garleVexType, CompareMethod.Binary) <= 0 Then
+                        'Firmeware file not for that device. Exit.
+                        NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Ungültige Firmware-Datei!", ToolTipIcon.Error)
+                        RestartOldFirmware()
+                        writeFirstLine = True
+                        ErrorOcoured = True
+                        Exit Sub
                     End If
-                Else
-                    IntelLineEEP(EEPProcess) = engine.DecryptData(DecrpytOneLine.ToString)
-                    EEPProcess += 1 'Process 
-                End If
 
-            End If
-        Next
+                Else
+
+                    If Not startEEP Then
+                        IntelLineHEX(HEXProcess) = engine.DecryptData(DecrpytOneLine.ToString)
+                        HEXProcess += 1
+                        If IntelLineHEX(HEXProcess - 1) = END_RECORD Then
+                            startEEP = True
+                        End If
+                    Else
+                        IntelLineEEP(EEPProcess) = engine.DecryptData(DecrpytOneLine.ToString)
+                        EEPProcess += 1 'Process 
+                    End If
+
+                End If
+            Next
+        Catch ex As Exception
+            NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Firmware-Datei konnte nicht gelesen werden", ToolTipIcon.Error)
+            ErrorOcoured = True
+            Exit Sub
+        End Try
 
         If (garleVexDeviceTypeIsDCC) Then
             'Read Version of mTrain Firmeware
