@@ -99,6 +99,6 @@ Namespace Global.AForge.Video.DirectShow
     End Class
 End Namespace
 
-' The namespace AForge itself, imported by SMART_S.2.vb.
+' The namespace AForge itself, imported by SMART_S.SlotData.vb.
 Namespace Global.AForge
 End Namespace

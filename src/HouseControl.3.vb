@@ -1,4 +1,0 @@
-Partial Public Class HouseControl
-    Inherits System.Windows.Forms.Form
-
-End Class
