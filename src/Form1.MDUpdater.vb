@@ -47,7 +47,7 @@ Partial Public Class MDUpdater
                     ' "SND 3" and then stops changing. EOF_cnt is a Byte, so counting past 255
                     ' raises OverflowException.
                     EOF_cnt += 1
-                    If EOF_cnt < 3 Then
+                    If EOF_cnt < NumberOfSounds Then
                         labelState.Text = "SND " & (EOF_cnt + 1)
                     End If
                 End If
@@ -55,8 +55,8 @@ Partial Public Class MDUpdater
                 ' Every page is padded to 528 characters with Chr(255). For a 500-character page,
                 ' c = 27, and the loop runs 0 to 27, adding 28 bytes to reach 528. A page of 528
                 ' or more is sent unpadded.
-                If BytesForPage.Length < 528 Then
-                    c = 528 - BytesForPage.Length - 1   'Hier lieg der Wehrmutstropfen..... Grosse Menge Füllbytes per 0xFF erhöhen des Übertragungszeiten Faktor 1.5 ca. --> Optimieren, oder Kompensieren mit kürzerem Timer
+                If BytesForPage.Length < BytesPerPage Then
+                    c = BytesPerPage - BytesForPage.Length - 1   'Hier lieg der Wehrmutstropfen..... Grosse Menge Füllbytes per 0xFF erhöhen des Übertragungszeiten Faktor 1.5 ca. --> Optimieren, oder Kompensieren mit kürzerem Timer
                     For d = 0 To c
                         BytesForPage &= Chr(255)
                     Next
@@ -64,7 +64,7 @@ Partial Public Class MDUpdater
 
                 SendLikeWLAN_STRING("DATA;" & BytesForPage, 9, True)
                 ' From the third EOF page on, each send is followed by a 20 ms wait.
-                If EOF_cnt < 3 Then
+                If EOF_cnt < NumberOfSounds Then
                 Else
                     Threading.Thread.Sleep(20)
                 End If

@@ -33,7 +33,7 @@ Partial Public Class MDUpdater
             If ucHandShake <> "" Then
                 ' Once EOF_cnt reaches 3, the reply is judged as the final result: only PRG_FNSHD
                 ' counts as success, and any other text is a failure.
-                If EOF_cnt >= 3 Then
+                If EOF_cnt >= NumberOfSounds Then
                     If InStr(1, ucHandShake, "PRG_FNSHD") > 0 Then
                         NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Programmierung erfolgreich", ToolTipIcon.Info)
                         ResetFormToBegin()

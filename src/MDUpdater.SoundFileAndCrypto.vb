@@ -195,7 +195,7 @@ Partial Public Class MDUpdater
         ' branches below close this writer.
         Dim SR_Writer As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Pfad, True)
 
-        For audio_files = 0 To 2
+        For audio_files = 0 To NumberOfSounds - 1
 
             OpenFileDialog1.Filter = "WAV-Datei PCM 8/16bit | *.wav"
             OpenFileDialog1.Title = "Soundfile " & audio_files + 1 & " auswählen"
@@ -240,8 +240,8 @@ Partial Public Class MDUpdater
 
                 Dim is_a_legal_sample_rate_found As Boolean = False
 
-                For Each som As Object In [Enum].GetValues(GetType(WavSampleRate))
-                    If FileFormatSubChunk.SampleRate = som Then
+                For Each Rate As Object In [Enum].GetValues(GetType(WavSampleRate))
+                    If FileFormatSubChunk.SampleRate = Rate Then
                         is_a_legal_sample_rate_found = True
                     End If
                 Next
@@ -270,8 +270,8 @@ Partial Public Class MDUpdater
 
                     If FileDataSubChunk.Data(iii) <> 128 Then
 
-                        If iii Mod 264 > 0 And iii Mod 264 < 264 Then
-                            For o = 0 To Math.Min(((264 - (iii Mod 264)) - 1), FileDataSubChunk.Data.Length - 1 - iii)
+                        If iii Mod NumberPerRow > 0 And iii Mod NumberPerRow < NumberPerRow Then
+                            For o = 0 To Math.Min(((NumberPerRow - (iii Mod NumberPerRow)) - 1), FileDataSubChunk.Data.Length - 1 - iii)
 
                                 If FileDataSubChunk.Data(iii + o) = 128 Then
                                     i = i + 1
@@ -291,21 +291,20 @@ Partial Public Class MDUpdater
 
                 ' Integer division truncates, so 600 silent bytes give 600 \ 264 = 2, and the
                 ' offset becomes 2 * 264 = 528.
-                audio_file_active(audio_files) = i \ (264)
-                Dim crValue As Integer = CR 'to ANSI HEX 13
+                audio_file_active(audio_files) = i \ NumberPerRow
 
                 ' With CR = 13 the limit is 251: a remainder of 251 to 263 silent bytes skips one
                 ' more frame. The offset is always a whole number of 264-byte frames.
-                If Not (i Mod 264 < (264 - crValue)) Then
+                If Not (i Mod NumberPerRow < (NumberPerRow - CR)) Then
                     audio_file_active(audio_files) += 1
                 End If
 
-                audio_file_active(audio_files) *= 264
+                audio_file_active(audio_files) *= NumberPerRow
                 mds_file_header_sum = mds_file_header_sum & Chr(GetBytesForTC_CONTROL(FileFormatSubChunk.SampleRate, True)) & Chr(GetBytesForTC_CONTROL(FileFormatSubChunk.SampleRate, False))
                 ' Packet count is the remaining length over 528 bytes, rounded up, as four hex
                 ' digits; the next line adds the remaining length as eight. Example: 10000 bytes
                 ' with offset 528 leaves 9472, giving 18 packets, "0012" and "00002500".
-                packcmd = packcmd & CInt(Math.Ceiling((FileDataSubChunk.Data.Length - audio_file_active(audio_files)) / (2 * 264))).ToString("X4") 'anzahl der pckete = daterlänge / (anzahl der frames * anzahl der kanäle)
+                packcmd = packcmd & CInt(Math.Ceiling((FileDataSubChunk.Data.Length - audio_file_active(audio_files)) / BytesPerPage)).ToString("X4") 'anzahl der pckete = daterlänge / (anzahl der frames * anzahl der kanäle)
                 packcmd = packcmd & (FileDataSubChunk.Data.Length - audio_file_active(audio_files)).ToString("X8")
 
                 audio_file_counter += 1
@@ -324,26 +323,26 @@ Partial Public Class MDUpdater
         pack_data_sum = packcmd & mds_file_header_sum & pack_data_sum
 
         'baue neue .mds file auf
-        If audio_file_counter >= 3 Then
+        If audio_file_counter >= NumberOfSounds Then
 
-            Dim sadsad As Integer = 0
+            Dim LineCount As Integer = 0
 
             SR_Writer.WriteLine(pack_data_sum)
-            For said_count = 0 To 2
+            For FileIndex = 0 To NumberOfSounds - 1
 
                 ' The shared chunk fields hold only the last file loaded, so each file is read
                 ' again for the write pass.
-                LoadFromFile(audio_file_path(said_count))
+                LoadFromFile(audio_file_path(FileIndex))
 
                 ' Stops one short of the end because the last byte is written below together with
                 ' "EOF".
-                For i = audio_file_active(said_count) To FileDataSubChunk.Data.Length - 2
+                For i = audio_file_active(FileIndex) To FileDataSubChunk.Data.Length - 2
                     ' The offset is a multiple of 264, so a break goes before every 264th byte
                     ' after it, giving full 264-byte lines; the test against the offset keeps the
                     ' first line from starting with a break.
-                    If i Mod 264 = 0 And i > audio_file_active(said_count) Then
+                    If i Mod NumberPerRow = 0 And i > audio_file_active(FileIndex) Then
                         SR_Writer.Write(vbCrLf)
-                        sadsad += 1
+                        LineCount += 1
                     End If
                     SR_Writer.Write(Chr(FileDataSubChunk.Data(i)))
 
@@ -353,11 +352,11 @@ Partial Public Class MDUpdater
 
 
             SR_Writer.Close()
-            sadsad += 3
+            LineCount += NumberOfSounds
 
-            ' sadsad counts line breaks plus the three EOF lines. Example: 16380 gives 8190 + 3 -
+            ' LineCount counts line breaks plus the three EOF lines. Example: 16380 gives 8190 + 3 -
             ' 1 = 8192, so the file is deleted; 16378 gives 8191 and the file is kept.
-            If ((Fix(sadsad / 2) + 3) - 1 >= 8192) Then
+            If ((Fix(LineCount / 2) + 3) - 1 >= PagesPerChipOfUse) Then
                 If My.Computer.FileSystem.FileExists(Pfad) Then
                     My.Computer.FileSystem.DeleteFile(Pfad)
                 End If
