@@ -62,7 +62,7 @@ Partial Public Class MDUpdater
                     Next
                 End If
 
-                SendLikeWLAN_STRING("DATA;" & BytesForPage, 9, True)
+                SendLikeWLAN_STRING("DATA;" & BytesForPage, NormalUserID, True)
                 ' From the third EOF page on, each send is followed by a 20 ms wait.
                 If EOF_cnt < NumberOfSounds Then
                 Else
@@ -118,9 +118,9 @@ Partial Public Class MDUpdater
                         If WriteByte = 0 Then
                             If ifWLAN_UPDATED() Then
                                 If garleVexZ21WLANUPDATE Then
-                                    SendLikeWLAN_STRING(":" & IntelLineHEX(IntelJumper), 9, True)                               'z21  HEX File senden
+                                    SendLikeWLAN_STRING(":" & IntelLineHEX(IntelJumper), NormalUserID, True)                               'z21  HEX File senden
                                 Else
-                                    SendLikeWLAN_STRING(IntelLineHEX(IntelJumper), 9, True)
+                                    SendLikeWLAN_STRING(IntelLineHEX(IntelJumper), NormalUserID, True)
                                 End If
                             Else
                                 SerialPort1.Write(IntelLineHEX(IntelJumper))
@@ -139,9 +139,9 @@ Partial Public Class MDUpdater
                             If WriteByte = 0 Then
                                 If ifWLAN_UPDATED() Then
                                     If garleVexZ21WLANUPDATE Then
-                                        SendLikeWLAN_STRING(":" & ParseEEP_Line(IntelLineEEP(IntelJumper)), 9, True)             'z21 HEX File senden
+                                        SendLikeWLAN_STRING(":" & ParseEEP_Line(IntelLineEEP(IntelJumper)), NormalUserID, True)             'z21 HEX File senden
                                     Else
-                                        SendLikeWLAN_STRING(ParseEEP_Line(IntelLineEEP(IntelJumper)), 9, True)
+                                        SendLikeWLAN_STRING(ParseEEP_Line(IntelLineEEP(IntelJumper)), NormalUserID, True)
                                     End If
 
                                 Else
@@ -175,12 +175,12 @@ Partial Public Class MDUpdater
                             statePrg = 5
                             If ifWLAN_UPDATED() Then
                                 If RealWLAN_UPDATE = False Then
-                                    SendLikeWLAN_STRING(vbLf, 9, False)
+                                    SendLikeWLAN_STRING(vbLf, NormalUserID, False)
                                     Threading.Thread.Sleep(2)
                                     receiveRead = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString()
                                 End If
                                 Threading.Thread.Sleep(10)
-                                SendLikeWLAN_STRING("g", 9, True)
+                                SendLikeWLAN_STRING("g", NormalUserID, True)
                             Else
                                 SerialPort1.Write(vbLf)
                                 Threading.Thread.Sleep(50)
@@ -244,7 +244,7 @@ Partial Public Class MDUpdater
                                 ' serial port.
                                 If InStr(1, ConDevice, "HouseControl") > 0 Or InStr(1, ConDevice, "housecontrol") > 0 Then
                                     If ifWLAN_UPDATED() Then
-                                        SendLikeWLAN_STRING("?5z", 9, True)                                          'MD-Controller Bootloader-start
+                                        SendLikeWLAN_STRING("?5z", NormalUserID, True)                                          'MD-Controller Bootloader-start
                                     Else
                                         SerialPort1.Write("?")
                                         SerialPort1.Write("5")
@@ -269,9 +269,9 @@ Partial Public Class MDUpdater
                                             For c As Integer = length_WLANSTR_Digital To 64
                                                 strTester &= vbNullChar
                                             Next
-                                            SendLikeWLAN_STRING(strTester & "zzzzzzzz", 9, True)
+                                            SendLikeWLAN_STRING(strTester & "zzzzzzzz", NormalUserID, True)
                                         Else
-                                            SendLikeWLAN_STRING("zzzzzzzz", 9, True)                                    'MD-Controller Bootloader-start
+                                            SendLikeWLAN_STRING("zzzzzzzz", NormalUserID, True)                                    'MD-Controller Bootloader-start
                                         End If
                                     Else
 
@@ -321,7 +321,7 @@ Partial Public Class MDUpdater
                                         For tryCount = 0 To 10 'Wg WDT
                                             If InStr(1, ConDevice, "HouseControl") > 0 Or InStr(1, ConDevice, "housecontrol") > 0 Then
                                                 If ifWLAN_UPDATED() Then
-                                                    SendLikeWLAN_STRING("?5z", 9, True)                                              'check for HouseControl
+                                                    SendLikeWLAN_STRING("?5z", NormalUserID, True)                                              'check for HouseControl
                                                 Else
                                                     SerialPort1.Write("?")
                                                     SerialPort1.Write("5")
@@ -344,9 +344,9 @@ Partial Public Class MDUpdater
                                                         For c As Integer = length_WLANSTR_Digital To 64
                                                             strTester &= vbNullChar
                                                         Next
-                                                        SendLikeWLAN_STRING(strTester & "zzzzzzzz", 9, True)
+                                                        SendLikeWLAN_STRING(strTester & "zzzzzzzz", NormalUserID, True)
                                                     Else
-                                                        SendLikeWLAN_STRING("zzzzzzzz", 9, True)
+                                                        SendLikeWLAN_STRING("zzzzzzzz", NormalUserID, True)
                                                     End If
                                                 Else
                                                     'Workaround um den ESP ohne Programm anzustoßen

@@ -383,7 +383,7 @@ Partial Public Class MDUpdater
 
                 If ifWLAN_UPDATED() = True Then
                     BootPortUsageNow = False
-                    SendLikeWLAN_STRING("E", 9, False)
+                    SendLikeWLAN_STRING("E", NormalUserID, False)
                 Else
                     SerialPort1.Write("E")
                     SerialPort1.Write(vbLf)
@@ -401,7 +401,7 @@ Partial Public Class MDUpdater
                 End If
 
                 If ifWLAN_UPDATED() = True Then
-                    SendLikeWLAN_STRING("g", 9, True)
+                    SendLikeWLAN_STRING("g", NormalUserID, True)
                 Else
                     SerialPort1.Write("g")
                     SerialPort1.Write(vbLf)

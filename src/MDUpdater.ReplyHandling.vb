@@ -401,7 +401,7 @@ Partial Public Class MDUpdater
                                         End If
                                         Threading.Thread.Sleep(10)
                                         If ifWLAN_UPDATED() Then
-                                            SendLikeWLAN_STRING("pe", 9, True)
+                                            SendLikeWLAN_STRING("pe", NormalUserID, True)
                                         Else
                                             SerialPort1.Write("p") : SerialPort1.Write("e") : SerialPort1.Write(vbLf)
                                         End If

@@ -272,9 +272,9 @@ Partial Public Class MDUpdater
                     ok = 0
 
                     If ifWLAN_UPDATED() Then
-                        SendLikeWLAN_STRING("E", 9, False)
+                        SendLikeWLAN_STRING("E", NormalUserID, False)
                         If BootloaderWithOtherPort Then
-                            SendLikeWLAN_STRING("E", 9, True)
+                            SendLikeWLAN_STRING("E", NormalUserID, True)
                             BootPortUsageNow = True
                         End If
                     Else
@@ -322,7 +322,7 @@ Partial Public Class MDUpdater
                     System.Threading.Thread.Sleep(RefreshTimerIntervall)
                     If InStr(1, ConDevice, "HouseControl") > 0 Then
                         If ifWLAN_UPDATED() Then
-                            SendLikeWLAN_STRING(SetBaseCardorDisplayPRG, 9, True)
+                            SendLikeWLAN_STRING(SetBaseCardorDisplayPRG, NormalUserID, True)
                         Else
                             SerialPort1.Write(SetBaseCardorDisplayPRG)
                             SerialPort1.Write(ChrW(10))
@@ -365,7 +365,7 @@ Partial Public Class MDUpdater
                         End If
                     End If
                     If ifWLAN_UPDATED() Then
-                        SendLikeWLAN_STRING("pf", 9, True)
+                        SendLikeWLAN_STRING("pf", NormalUserID, True)
                     Else
                         SerialPort1.Write("p")
                         SerialPort1.Write("f")

@@ -52,7 +52,7 @@ Partial Public Class MDUpdater
         If Not start Then
 
             'cleaning up the transmit mcu device
-            SendLikeWLAN_STRING("$" & zeile(0), 9, True)
+            SendLikeWLAN_STRING("$" & zeile(0), NormalUserID, True)
 
             Try
                 Thread.Sleep(15)
@@ -439,15 +439,15 @@ Partial Public Class MDUpdater
         While Not EndFirmwareProcess
             If Not notReadyUdp Then
                 If HEXAktiv = 1 And EEPAktiv = 0 Then
-                    SendLikeWLAN_STRING(":" & IntelLineHEX(IntelJumper), 9, True)
+                    SendLikeWLAN_STRING(":" & IntelLineHEX(IntelJumper), NormalUserID, True)
                     If IntelLineHEX(IntelJumper) = END_RECORD Then EEP_StartByteSend = True
                 ElseIf HEXAktiv = 0 And EEPAktiv = 1 Then
-                    SendLikeWLAN_STRING(":" & ParseEEP_Line(IntelLineEEP(IntelJumper)), 9, True)
+                    SendLikeWLAN_STRING(":" & ParseEEP_Line(IntelLineEEP(IntelJumper)), NormalUserID, True)
                     If IntelLineEEP(IntelJumper) = END_RECORD Then EEP_StartByteSend = True
                 End If
                 notReadyUdp = True
             Else
-                SendLikeWLAN_STRING(":XXXXX", 9, True)
+                SendLikeWLAN_STRING(":XXXXX", NormalUserID, True)
             End If
             If ReceiveAllUDP() Then
                 notReadyUdp = False
@@ -472,7 +472,7 @@ Partial Public Class MDUpdater
                         If NoEEProm.CheckState = CheckState.Unchecked And Not EEPROM_Trigger Then
                             Thread.Sleep(200)
                             EEPROM_Trigger = True
-                            SendLikeWLAN_STRING("pe", 9, True)
+                            SendLikeWLAN_STRING("pe", NormalUserID, True)
                             Thread.Sleep(RefreshTimerIntervall)
                             If ReceiveAllUDP() Then
                                 If InStr(1, rcvString, "e+G", CompareMethod.Binary) > 0 Then
@@ -493,7 +493,7 @@ Partial Public Class MDUpdater
                             End If
                         Else 'No EEPROM, finish the programming
                             Thread.Sleep(800)
-                            SendLikeWLAN_STRING("g", 9, True)
+                            SendLikeWLAN_STRING("g", NormalUserID, True)
                             Try
                                 If ifWLAN_UPDATED() Then
                                     Thread.Sleep(10)
