@@ -186,13 +186,13 @@ Partial Public Class MDHouseBasic
             GetStates.Stop()
             IPisWrong = False
             SendWLAN_STRING("z", YESReceiveData, method)
-            Dim stringghjk As String = ""
-            If method = TCP_USE Then stringghjk = GetReceivedData()
-            If stringghjk <> "" And START_BOOL = False Then
-                NotifyIcon1.ShowBalloonTip(1500, "HouseBasic", stringghjk, ToolTipIcon.Info)
+            Dim VersionReply As String = ""
+            If method = TCP_USE Then VersionReply = GetReceivedData()
+            If VersionReply <> "" And START_BOOL = False Then
+                NotifyIcon1.ShowBalloonTip(1500, "HouseBasic", VersionReply, ToolTipIcon.Info)
             End If
-            Dim ResultSplitt() As String = stringghjk.Split(".")
-            If InStr(1, stringghjk, "HouseBasic") > 0 And ResultSplitt.Length >= 4 Then
+            Dim ResultSplitt() As String = VersionReply.Split(".")
+            If InStr(1, VersionReply, "HouseBasic") > 0 And ResultSplitt.Length >= 4 Then
                 Dim Versnumber As Integer = CInt(ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3))
                 If Form1.Version_HouseBasic > Versnumber Then
                     Form1.MsgBoxResponse = MsgBox("Neues Update für 'HouseBasic' verfügbar. Möchten Sie auf neue Version updaten?", MsgBoxStyle.YesNo)

@@ -590,7 +590,7 @@ Partial Public Class MDLightPilot
 
         If CheckIfDeviceIsExisting() Then
 
-            Dim stringghjk As String = ""
+            Dim VersionReply As String = ""
             ' GetStates stays stopped while the version is read. It is started again on every path
             ' except an accepted update or an unrecognised reply.
             GetStates.Stop()
@@ -607,18 +607,18 @@ Partial Public Class MDLightPilot
 
             Try
 
-                stringghjk = GetLikeWLAN_DATA()
+                VersionReply = GetLikeWLAN_DATA()
 
 
 
-                If stringghjk <> "" Then
+                If VersionReply <> "" Then
                     If START_BOOL = False Then
-                        HandleNotifications(stringghjk, 1)
+                        HandleNotifications(VersionReply, 1)
                     End If
                 End If
 
             Catch ex As Exception
-                ' After a failed read, stringghjk is still empty, so no model branch matches and
+                ' After a failed read, VersionReply is still empty, so no model branch matches and
                 ' the final Else sets IPisWrong again.
                 RECBOOL = True
                 IPisWrong = True
@@ -630,17 +630,16 @@ Partial Public Class MDLightPilot
             ' Branch order matters: "aerolightPro" and "aerolightCompact" also contain
             ' "aerolight", so the generic "aerolight" test has to stay last or those replies would
             ' be treated as the plain model.
-            If InStr(1, stringghjk, "aerolightPro") > 0 Or InStr(1, stringghjk, "aeroPro") > 0 Then
+            If InStr(1, VersionReply, "aerolightPro") > 0 Or InStr(1, VersionReply, "aeroPro") > 0 Then
 
                 ' The reply is split on "." and fields 1 to 3 are joined as digits, so
                 ' "aerolightPro.1.2.3" gives "123" and then 123. A reply with fewer than four
                 ' fields throws here, outside the Try.
-                ResultSplitt = stringghjk.Split(".")
-                Dim strghjk As String = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
+                ResultSplitt = VersionReply.Split(".")
 
                 ' Digits are joined without padding, so "x.1.10.2" gives 1102. The Form1 version
                 ' values have to use the same joined form for the comparison to mean anything.
-                Versnumber = strghjk
+                Versnumber = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
 
                 If Form1.Version_aerolightPro > Versnumber Then
                     Form1.MsgBoxResponse = MsgBox("Neues Update für 'aerolightPro' verfügbar. Möchten Sie auf neue Version updaten?", MsgBoxStyle.YesNo)
@@ -664,12 +663,11 @@ Partial Public Class MDLightPilot
                 Else
                     GetStates.Start()
                 End If
-            ElseIf InStr(1, stringghjk, "smartlight") > 0 Or InStr(1, stringghjk, "smart") > 0 Then
+            ElseIf InStr(1, VersionReply, "smartlight") > 0 Or InStr(1, VersionReply, "smart") > 0 Then
 
-                ResultSplitt = stringghjk.Split(".")
-                Dim strghjk2 As String = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
+                ResultSplitt = VersionReply.Split(".")
 
-                Versnumber = strghjk2
+                Versnumber = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
 
                 If Form1.Version_smartlight > Versnumber Then
                     Form1.MsgBoxResponse = MsgBox("Neues Update für 'smartlight' verfügbar. Möchten Sie auf neue Version updaten?", MsgBoxStyle.YesNo)
@@ -691,12 +689,11 @@ Partial Public Class MDLightPilot
                     GetStates.Start()
                 End If
 
-            ElseIf InStr(1, stringghjk, "LaserLight") > 0 Or InStr(1, stringghjk, "Laser") > 0 Then
+            ElseIf InStr(1, VersionReply, "LaserLight") > 0 Or InStr(1, VersionReply, "Laser") > 0 Then
 
-                ResultSplitt = stringghjk.Split(".")
-                Dim strghjk As String = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
+                ResultSplitt = VersionReply.Split(".")
 
-                Versnumber = strghjk
+                Versnumber = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
 
                 If Form1.Version_LaserLight > Versnumber Then
                     Form1.MsgBoxResponse = MsgBox("Neues Update für 'LaserLight' verfügbar. Möchten Sie auf neue Version updaten?", MsgBoxStyle.YesNo)
@@ -718,12 +715,11 @@ Partial Public Class MDLightPilot
                     GetStates.Start()
                 End If
 
-            ElseIf InStr(1, stringghjk, "aerolightCompact") > 0 Or InStr(1, stringghjk, "aeroComp") > 0 Then
+            ElseIf InStr(1, VersionReply, "aerolightCompact") > 0 Or InStr(1, VersionReply, "aeroComp") > 0 Then
 
-                ResultSplitt = stringghjk.Split(".")
-                Dim strghjk As String = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
+                ResultSplitt = VersionReply.Split(".")
 
-                Versnumber = strghjk
+                Versnumber = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
 
                 If Form1.Version_aerolightComp > Versnumber Then
                     Form1.MsgBoxResponse = MsgBox("Neues Update für 'aerolightCompact' verfügbar. Möchten Sie auf neue Version updaten?", MsgBoxStyle.YesNo)
@@ -745,12 +741,11 @@ Partial Public Class MDLightPilot
                     GetStates.Start()
                 End If
 
-            ElseIf InStr(1, stringghjk, "aerolight") > 0 Or InStr(1, stringghjk, "aerol") > 0 Then
+            ElseIf InStr(1, VersionReply, "aerolight") > 0 Or InStr(1, VersionReply, "aerol") > 0 Then
 
-                ResultSplitt = stringghjk.Split(".")
-                Dim strghjk As String = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
+                ResultSplitt = VersionReply.Split(".")
 
-                Versnumber = strghjk
+                Versnumber = ResultSplitt(1) & ResultSplitt(2) & ResultSplitt(3)
 
                 If Form1.Version_aerolight > Versnumber Then
                     Form1.MsgBoxResponse = MsgBox("Neues Update für 'aerolight' verfügbar. Möchten Sie auf neue Version updaten?", MsgBoxStyle.YesNo)
