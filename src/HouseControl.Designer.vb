@@ -790,7 +790,7 @@ Partial Class HouseControl
         Me.linkhelp.LinkColor = System.Drawing.Color.Black
         Me.linkhelp.Location = New System.Drawing.Point(289, 4)
         Me.linkhelp.Name = "linkhelp"
-        Me.linkhelp.Size = New System.Drawing.Size(ReceiveWaitDelay, 16)
+        Me.linkhelp.Size = New System.Drawing.Size(15, 16)
         Me.linkhelp.TabIndex = 77
         Me.linkhelp.TabStop = True
         Me.linkhelp.Text = "?"
@@ -803,7 +803,7 @@ Partial Class HouseControl
         'SliderZimmer
         '
         Me.SliderZimmer.Location = New System.Drawing.Point(47, 111)
-        Me.SliderZimmer.Maximum = ReceiveWaitDelay
+        Me.SliderZimmer.Maximum = 15
         Me.SliderZimmer.Name = "SliderZimmer"
         Me.SliderZimmer.Size = New System.Drawing.Size(217, 45)
         Me.SliderZimmer.TabIndex = 86
@@ -811,7 +811,7 @@ Partial Class HouseControl
         'SliderObjekt
         '
         Me.SliderObjekt.Location = New System.Drawing.Point(47, 228)
-        Me.SliderObjekt.Maximum = ReceiveWaitDelay
+        Me.SliderObjekt.Maximum = 15
         Me.SliderObjekt.Name = "SliderObjekt"
         Me.SliderObjekt.Size = New System.Drawing.Size(217, 45)
         Me.SliderObjekt.TabIndex = 87
@@ -819,7 +819,7 @@ Partial Class HouseControl
         'SliderBrightness
         '
         Me.SliderBrightness.Location = New System.Drawing.Point(47, 425)
-        Me.SliderBrightness.Maximum = ReceiveWaitDelay
+        Me.SliderBrightness.Maximum = 15
         Me.SliderBrightness.Name = "SliderBrightness"
         Me.SliderBrightness.Size = New System.Drawing.Size(217, 45)
         Me.SliderBrightness.TabIndex = 88
@@ -921,7 +921,7 @@ Partial Class HouseControl
         Me.LinkLabel2.AutoSize = True
         Me.LinkLabel2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.LinkLabel2.LinkColor = System.Drawing.Color.White
-        Me.LinkLabel2.Location = New System.Drawing.Point(SendWaitDelaySHORT, 536)
+        Me.LinkLabel2.Location = New System.Drawing.Point(12, 536)
         Me.LinkLabel2.Name = "LinkLabel2"
         Me.LinkLabel2.Size = New System.Drawing.Size(61, 16)
         Me.LinkLabel2.TabIndex = 96

@@ -43,8 +43,8 @@ Partial Public Class MDHouseBasic
                 Label1.Location = New Point(144, 214)
                 Label2.Location = New Point(86, 268)
                 Label3.Location = New Point(270, 268)
-                LabelChannel1.Location = New Point(SendWaitDelaySHORT, 142)
-                Up.Location = New Point(ReceiveWaitDelay, 78)
+                LabelChannel1.Location = New Point(12, 142)
+                Up.Location = New Point(15, 78)
                 Down.Location = New Point(259, 78)
                 Stopp.Location = New Point(137, 78)
                 POWER_1.Location = New Point(137, 142)
@@ -82,8 +82,8 @@ Partial Public Class MDHouseBasic
                 Label1.Location = New Point(144, 177)
                 Label2.Location = New Point(86, 231)
                 Label3.Location = New Point(270, 231)
-                LabelChannel1.Location = New Point(SendWaitDelaySHORT, 105)
-                Up.Location = New Point(ReceiveWaitDelay, 149)
+                LabelChannel1.Location = New Point(12, 105)
+                Up.Location = New Point(15, 149)
                 Down.Location = New Point(259, 149)
                 Stopp.Location = New Point(137, 149)
                 POWER_1.Location = New Point(137, 105)
@@ -574,8 +574,7 @@ Partial Public Class MDHouseBasic
     End Sub
 
     Private Sub GerätelisteFürHandyübertragungAnzeigenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GerätelisteFürHandyübertragungAnzeigenToolStripMenuItem.Click
-        ' NameLenghtMax serves here as the ping timeout in milliseconds.
-        If My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping(My.Settings.IP_PingCheck, NameLenghtMax) Then
+        If My.Computer.Network.IsAvailable AndAlso My.Computer.Network.Ping(My.Settings.IP_PingCheck, 50) Then
             'Liste vorher stets aktuell
             Dim strHouseBasicTransferDevice As String = ""
             Dim intCounterLine As Integer = 0

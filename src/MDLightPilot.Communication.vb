@@ -31,16 +31,16 @@ Partial Public Class MDLightPilot
         End If
     End Function
 
-    Public Sub ConnectToIP(ByVal _udp As Boolean)
+    Public Sub ConnectToIP(ByVal _tcp As Boolean)
         Try
 
-            If _udp = False Then
+            If _tcp = False Then
                 Form1.udpClient.Connect(My.Settings.IP_Multicast, 4040)
             Else
                 If tcpClient IsNot Nothing Then tcpClient.Close()
                 tcpClient = New System.Net.Sockets.TcpClient()
                 tcpClient.Connect(Form1.IP_TO_CONNECT, 2020)
-                tcpClient.ReceiveTimeout = NormalUserID
+                tcpClient.ReceiveTimeout = 250
                 tcpClient.SendTimeout = 350
                 tcpClient.ReceiveBufferSize = 1500
 
@@ -56,7 +56,7 @@ Partial Public Class MDLightPilot
 
     End Sub
 
-    Public Overloads Sub SendLikeWLAN_STRING(ByVal value As String, ByVal ID_USER As Integer, ByVal _ReceiveSTH As Boolean, ByVal _udp As Boolean)
+    Public Overloads Sub SendLikeWLAN_STRING(ByVal value As String, ByVal ID_USER As Integer, ByVal _ReceiveSTH As Boolean, ByVal _tcp As Boolean)
 
         If SerialPort1.IsOpen = True Then
             SerialPort1.Write("+IPD,")
@@ -68,7 +68,7 @@ Partial Public Class MDLightPilot
             SerialPort1.Write(vbCr)
             SerialPort1.Write(vbLf)
         Else
-            If _udp = False Then
+            If _tcp = False Then
 
                 ConnectToIP(False)
 
@@ -93,7 +93,7 @@ Partial Public Class MDLightPilot
                         If _ReceiveSTH = False Then
                             tcpClient.Close()
                         Else
-                            Thread.Sleep(65)
+                            Thread.Sleep(ReceiveWaitDelay)
                         End If
 
                     End If

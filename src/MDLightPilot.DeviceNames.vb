@@ -27,8 +27,8 @@ Partial Public Class MDLightPilot
                     notifyIcon1.ShowBalloonTip(1500, "HouseBasic", "Gerätename darf kein '|' und ',' enthalten", ToolTipIcon.[Error])
                     RightInputText = False
                 End If
-                If DeviceName.Length > 65 Then
-                    notifyIcon1.ShowBalloonTip(1500, "LightPilot", "Maximale Länge von " & 65 & " Zeichen überschritten", ToolTipIcon.[Error])
+                If DeviceName.Length > NameLenghtMax Then
+                    notifyIcon1.ShowBalloonTip(1500, "LightPilot", "Maximale Länge von " & NameLenghtMax & " Zeichen überschritten", ToolTipIcon.[Error])
                     RightInputText = False
                 End If
 

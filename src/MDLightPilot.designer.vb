@@ -1360,7 +1360,7 @@ Partial Class MDLightPilot
         'CheckConnection
         '
         Me.CheckConnection.Enabled = True
-        Me.CheckConnection.Interval = NormalUserID
+        Me.CheckConnection.Interval = 250
         '
         'CheckDeviceVersion_NOW
         '
