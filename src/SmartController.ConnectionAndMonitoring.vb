@@ -146,7 +146,7 @@ Partial Public Class SmartController
                                 ' Discards whatever the probes left in the buffer, so the ReadLine
                                 ' below gets the reply to "z".
                                 ReadBuffer = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
-                                Dim OldGen As Integer = 0
+                                Dim DeviceVersion As Integer = 0
 
                                 Threading.Thread.Sleep(WaitTime)
                                 SerialPort1.Write("z")
@@ -165,15 +165,15 @@ Partial Public Class SmartController
                                 If InStr(1, ReadBuffer, "Programmer") > 0 Then
                                     SplitVersion = ReadBuffer.Split(".")
                                     ' Joins the three parts after the first dot. A reply ending
-                                    ' "V.1.2.6" gives "126", so OldGen = 126. Fewer than three
+                                    ' "V.1.2.6" gives "126", so DeviceVersion = 126. Fewer than three
                                     ' dots throws here, and the outer Catch closes the port.
                                     TrimVersion = SplitVersion(1) + SplitVersion(2) + SplitVersion(3)
 
                                     Try
-                                        ' If the text does not convert, OldGen stays 0. Every
+                                        ' If the text does not convert, DeviceVersion stays 0. Every
                                         ' version check below then treats the device as the oldest
                                         ' kind.
-                                        OldGen = TrimVersion
+                                        DeviceVersion = TrimVersion
                                     Catch ex As Exception
 
                                     End Try
@@ -182,13 +182,13 @@ Partial Public Class SmartController
                                     ' only the version text.
                                     Dim Versions_String As String = ReadBuffer.Replace("Electronics", "").Replace("ELECTRONICS", "").Replace("GALRARIX", "").Replace(" ", "").Replace("Programmer", "").Replace("V.", "").Trim
 
-                                    meDeviceVersionIs = OldGen
+                                    meDeviceVersionIs = DeviceVersion
                                     Me.Text = "CV-Programmer (GALRARIX-Programmer unterstützt Programmiervorlagen)   [Geräte-Version: " + Versions_String + "]"
 
 
                                     ' The "U" packet query is sent only to version 126 or later.
                                     ' Older devices keep the defaults set in Load (15 and 12).
-                                    If OldGen >= 126 Then
+                                    If DeviceVersion >= 126 Then
 
                                         '_________ CHK overload ____________
 
@@ -218,7 +218,7 @@ Partial Public Class SmartController
                                     '_________ CHK overload ____________
 
 
-                                    If Form1.Version_Programmer > OldGen Then
+                                    If Form1.Version_Programmer > DeviceVersion Then
 
                                         ' This box is modal, but Timer1 keeps ticking while it is
                                         ' open. Because the port is open, those ticks only save
@@ -318,8 +318,8 @@ Partial Public Class SmartController
 
                 ElseIf (meDeviceVersionIs >= 127) Then
 
-                    Dim HighByte As Byte = 0
                     Dim LowByte As Byte = 0
+                    Dim HighByte As Byte = 0
 
                     Dim MyRes As Integer = 0
 
@@ -328,13 +328,13 @@ Partial Public Class SmartController
                     Dim SplitString() As String
                     SplitString = SplitStatusFields(ReadVStatus)
 
-                    ' Field 1 is the upper byte, even though it is stored in LowByte. Fields 1 =
+                    ' Field 1 is the upper byte and field 2 the lower. Fields 1 =
                     ' Chr(1) and 2 = Chr(44) give 1 * 256 + 44 = 300 mA.
-                    HighByte = Asc(SplitString(2))
-                    LowByte = Asc(SplitString(1))
+                    LowByte = Asc(SplitString(2))
+                    HighByte = Asc(SplitString(1))
 
                     Try
-                        MyRes = (LowByte * 256) + HighByte
+                        MyRes = (HighByte * 256) + LowByte
                     Catch ex As Exception
                         MyRes = StageCurrent
                     End Try
@@ -361,13 +361,13 @@ Partial Public Class SmartController
 
 
 
-                        HighByte = Asc(SplitString(6))
+                        LowByte = Asc(SplitString(6))
                         ' Same layout as the current: field 5 is the upper byte and field 6 the
                         ' lower.
-                        LowByte = Asc(SplitString(5))
+                        HighByte = Asc(SplitString(5))
 
                         Try
-                            Current_Test_max = (LowByte * 256) + HighByte
+                            Current_Test_max = (HighByte * 256) + LowByte
                             ' The user's limit slider can never exceed the device's test maximum.
                             CurrentTrackbar.Maximum = (Current_Test_max)
                         Catch ex As Exception
@@ -380,11 +380,11 @@ Partial Public Class SmartController
                         '_______________________________________________
 
 
-                        HighByte = Asc(SplitString(8))
-                        LowByte = Asc(SplitString(7))
+                        LowByte = Asc(SplitString(8))
+                        HighByte = Asc(SplitString(7))
 
                         Try
-                            Current_Prog_max = (LowByte * 256) + HighByte
+                            Current_Prog_max = (HighByte * 256) + LowByte
                         Catch ex As Exception
 
                         End Try
@@ -650,12 +650,12 @@ Partial Public Class SmartController
                         Me.Refresh()
                         cvValue.Text = ""
 
-                        Dim ReadCurrent As String
+                        Dim ReadReply As String
 
                         ' Clears stale input before the request.
-                        ReadCurrent = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
+                        ReadReply = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
 
-                        Dim Read_Value As Integer = 0
+                        Dim StatusByte As Integer = 0
                         Dim CvResult As Integer = 0
                         ' CVs 1 to 1024 are sent zero-based. CV 29 becomes 28, sent as Chr(0) +
                         ' Chr(28).
@@ -669,23 +669,23 @@ Partial Public Class SmartController
                         Threading.Thread.Sleep(WaitReadOutTime)
 
                         Try
-                            ReadCurrent = SerialPort1.ReadLine()
+                            ReadReply = SerialPort1.ReadLine()
                             ' ReadLine drops the line end. Appending LF keeps Substring(1, 1)
                             ' valid when only the status character follows "Read-Value:".
-                            ReadCurrent = ReadCurrent + vbLf
+                            ReadReply = ReadReply + vbLf
 
-                            If InStr(1, ReadCurrent, "Read-Value:") > 0 Then
+                            If InStr(1, ReadReply, "Read-Value:") > 0 Then
 
-                                ReadCurrent = ReadCurrent.Replace("Read-Value:", "")
+                                ReadReply = ReadReply.Replace("Read-Value:", "")
 
-                                Read_Value = Asc(ReadCurrent.Substring(0, 1))
+                                StatusByte = Asc(ReadReply.Substring(0, 1))
 
-                                CvResult = Asc(ReadCurrent.Substring(1, 1))
+                                CvResult = Asc(ReadReply.Substring(1, 1))
 
                                 ' The first character is the status: above 1 means short circuit,
                                 ' 1 means read error (retried), and 0 means success with the value
                                 ' in the second character.
-                                If (Read_Value > 1) Then
+                                If (StatusByte > 1) Then
                                     cvValue.BackColor = Color.Red
                                     cvValue.ForeColor = Color.White
                                     cvValue.Text = ""
@@ -695,7 +695,7 @@ Partial Public Class SmartController
 
                                     If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "GALRARIX-Programmer", "Kurzschluss am Programmiergleis!", ToolTipIcon.Error)
 
-                                ElseIf (Read_Value = 1) Then
+                                ElseIf (StatusByte = 1) Then
                                     If Tryer > 0 Then
                                         Tryer = Tryer - 1
                                         ' Only this path repeats the loop. Every other outcome

@@ -15,7 +15,7 @@ Partial Public Class SmartController
                 ' The value must lie within one byte for Chr.
                 If CInt(cvaddr.Text.Trim) > 0 And CInt(cvaddr.Text.Trim) <= 1024 And CInt(cvValue.Text.Trim) >= 0 And CInt(cvValue.Text.Trim) <= 255 Then
                     'Write CV
-naarr:
+RetryCvWrite:
                     RW_LB.Text = "CV schreiben (Versuch: " & 2 - tries + 1 & ")"
                     RW_LB.ForeColor = Color.Red
                     Refresh()
@@ -24,11 +24,11 @@ naarr:
                     LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                     ' CVs are entered from 1 but sent from 0, so the 1..1024 range fits into two
                     ' bytes.
-                    Dim mywert As Integer = CInt(cvaddr.Text.Trim) - 1
+                    Dim CvIndex As Integer = CInt(cvaddr.Text.Trim) - 1
                     ' Telegram "C0", high byte, low byte of the zero-based CV number, value byte,
                     ' protocol index, line feed. CV 29 gives 28, so Chr(0) Chr(28). CV 1024 gives
                     ' 1023, so Chr(3) Chr(255). Fix truncates the floating-point division.
-                    Dim cmdtmp As String = "C0" & Chr(Fix(mywert / 256)) & Chr(mywert Mod 256) & Chr(CInt(cvValue.Text.Trim)) & Chr(ProtokollTrack.SelectedIndex) & Chr(10)
+                    Dim cmdtmp As String = "C0" & Chr(Fix(CvIndex / 256)) & Chr(CvIndex Mod 256) & Chr(CInt(cvValue.Text.Trim)) & Chr(ProtokollTrack.SelectedIndex) & Chr(10)
                     SerialPort1.Write(cmdtmp)
 
                     Threading.Thread.Sleep(WaitTime)
@@ -52,7 +52,7 @@ naarr:
                                         ' Jumps back to send again, which re-reads the text boxes
                                         ' and drains the port again. Only a TIMEOUT reply is
                                         ' retried. A short circuit is reported at once.
-                                        GoTo naarr
+                                        GoTo RetryCvWrite
                                     End If
 
                                     cvValue.BackColor = Color.Red
@@ -65,9 +65,9 @@ naarr:
                                     cvValue.ForeColor = Color.White
                                     RW_LB.Text = "OK"
                                     RW_LB.ForeColor = Color.Green
-                                    ' mywert 0 is CV1, so the written value is mirrored into the
+                                    ' CvIndex 0 is CV1, so the written value is mirrored into the
                                     ' address field.
-                                    If mywert = 0 Then
+                                    If CvIndex = 0 Then
                                         LokAdresse.Text = cvValue.Text
                                     End If
                                     If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "CV schreiben erfolgreich", ToolTipIcon.Info)
@@ -90,22 +90,22 @@ naarr:
     Private Sub RegisterRead_Click(sender As Object, e As EventArgs) Handles RegisterRead.Click
         If SerialPort1.IsOpen = True Then
             Dim LastMessage As String
-            Dim RegLowValue As Integer
-            Dim RegHighValue As Integer
+            Dim StatusByte As Integer
+            Dim ValueByte As Integer
             TimerCheckCurrent.Enabled = False
             Dim tries As Integer = 2
 
             If IsNumeric(RegisterRegValue.Text.Trim) Then
                 If CInt(RegisterRegValue.Text.Trim) > 0 And CInt(RegisterRegValue.Text.Trim) <= 8 Then
                     'READ Register
-workaround:
+RetryRegisterRead:
                     RW_LB.Text = "Register lesen (Versuch: " & 2 - tries + 1 & ")"
                     RW_LB.ForeColor = Color.Red
                     Refresh()
                     cvValue.Text = ""
                     LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
-                    RegLowValue = 0
-                    RegHighValue = 0
+                    StatusByte = 0
+                    ValueByte = 0
                     Dim myreg As Integer = CInt(RegisterRegValue.Text.Trim) - 1
                     ' Telegram "RR", zero-based register, protocol index, line feed. Register 1..8
                     ' is sent as 0..7.
@@ -126,22 +126,22 @@ workaround:
                         ' changes nothing and leaves the status text as it was.
                         If InStr(1, LastMessage, "Read-Value:") > 0 Then
                             LastMessage = LastMessage.Replace("Read-Value:", "")
-                            RegLowValue = Asc(LastMessage.Substring(0, 1))
-                            RegHighValue = Asc(LastMessage.Substring(1, 1))
+                            StatusByte = Asc(LastMessage.Substring(0, 1))
+                            ValueByte = Asc(LastMessage.Substring(1, 1))
 
-                            If RegLowValue > 1 Then
+                            If StatusByte > 1 Then
                                 RegisterValue.BackColor = Color.Red
                                 RegisterValue.ForeColor = Color.White
                                 cvValue.Text = ""
                                 RW_LB.Text = "KURZSCHLUSS"
                                 RW_LB.ForeColor = Color.Red
                                 If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Kurzschluss am Programmiergleis!", ToolTipIcon.Error)
-                            ElseIf RegLowValue = 1 Then
+                            ElseIf StatusByte = 1 Then
                                 ' Read error status: retried like a write timeout, with up to
                                 ' three attempts in all.
                                 If tries > 0 Then
                                     tries -= 1
-                                    GoTo workaround
+                                    GoTo RetryRegisterRead
                                 End If
                                 RegisterValue.BackColor = Color.Red
                                 RegisterValue.ForeColor = Color.White
@@ -153,15 +153,15 @@ workaround:
                             Else
                                 ' Only the second byte is the register value. The first byte was
                                 ' the status.
-                                RegisterValue.Text = RegHighValue.ToString
+                                RegisterValue.Text = ValueByte.ToString
                                 RegisterValue.BackColor = Color.Green
                                 RegisterValue.ForeColor = Color.White
                                 RW_LB.Text = "OK"
                                 RW_LB.ForeColor = Color.Green
-                                SetChannelValue(RegHighValue)
+                                SetChannelValue(ValueByte)
                                 cvValue.Text = ""
                                 Refresh()
-                                If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Gelesener Wert: " & RegHighValue.ToString, ToolTipIcon.Info)
+                                If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Gelesener Wert: " & ValueByte.ToString, ToolTipIcon.Info)
                             End If
                         End If
 
@@ -186,7 +186,7 @@ workaround:
             If IsNumeric(RegisterRegValue.Text.Trim) And IsNumeric(RegisterValue.Text.Trim) Then
                 If CInt(RegisterRegValue.Text.Trim) > 0 And CInt(RegisterRegValue.Text.Trim) <= 8 And CInt(RegisterValue.Text.Trim) >= 0 And CInt(RegisterValue.Text.Trim) <= 255 Then
                     'Write Register
-naaarr:
+RetryRegisterWrite:
                     RW_LB.Text = "Register schreiben (Versuch: " & 2 - tries + 1 & ")"
                     RW_LB.ForeColor = Color.Red
                     Refresh()
@@ -214,7 +214,7 @@ naaarr:
                                         tries -= 1
                                         ' Retry on TIMEOUT re-sends from the label above, with up
                                         ' to three attempts. CURRENT is not retried.
-                                        GoTo naaarr
+                                        GoTo RetryRegisterWrite
                                     End If
                                     RegisterValue.BackColor = Color.Red
                                     RegisterValue.ForeColor = Color.White
@@ -244,18 +244,18 @@ naaarr:
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim val1, val2 As Integer
+        Dim LongAddr, HighPart As Integer
         If IsNumeric(LangeAdrr.Text.Trim) Then
             If CInt(LangeAdrr.Text.Trim) <= 10239 Then
-                val1 = CInt(LangeAdrr.Text.Trim)
-                ' High part of the long address. The Fix truncation makes val1 - val2 * 256 the
+                LongAddr = CInt(LangeAdrr.Text.Trim)
+                ' High part of the long address. The Fix truncation makes LongAddr - HighPart * 256 the
                 ' low byte.
-                val2 = Fix(val1 / 256)
+                HighPart = Fix(LongAddr / 256)
 
-                ' CV17 is 192 plus the high part, CV18 the low byte. 2000 gives val2 7, so CV17 =
+                ' CV17 is 192 plus the high part, CV18 the low byte. 2000 gives HighPart 7, so CV17 =
                 ' 199 and CV18 = 208. The limit 10239 gives CV17 = 231 and CV18 = 255.
-                Label8.Text = "CV17 = " & (192 + val2).ToString
-                Label9.Text = "CV18 = " & (val1 - (val2 * 256)).ToString
+                Label8.Text = "CV17 = " & (192 + HighPart).ToString
+                Label9.Text = "CV18 = " & (LongAddr - (HighPart * 256)).ToString
             Else
                 If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Ungültige Werteingabe!", ToolTipIcon.Error)
             End If
@@ -266,16 +266,16 @@ naaarr:
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim val1, val2 As Integer
+        Dim SwitchAddress, HighPart As Integer
         If IsNumeric(Weichenaddr.Text.Trim) Then
             If CInt(Weichenaddr.Text.Trim) <= 2048 Then
-                val1 = CInt(Weichenaddr.Text.Trim)
+                SwitchAddress = CInt(Weichenaddr.Text.Trim)
                 ' Split into high part and low byte. 300 gives high 1 and low 44. The limit 2048
                 ' gives high 8 and low 0.
-                val2 = Fix(val1 / 256)
+                HighPart = Fix(SwitchAddress / 256)
 
-                Label10.Text = "CV hoch = " & val2.ToString
-                Label11.Text = "CV tief = " & (val1 - (val2 * 256)).ToString
+                Label10.Text = "CV hoch = " & HighPart.ToString
+                Label11.Text = "CV tief = " & (SwitchAddress - (HighPart * 256)).ToString
             Else
                 If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Ungültige Werteingabe!", ToolTipIcon.Error)
             End If
@@ -329,8 +329,8 @@ naaarr:
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         If SerialPort1.IsOpen = True Then
             TimerCheckCurrent.Enabled = False
-            Dim RegHighValue As Integer
-            Dim RegLowValue As Integer
+            Dim ValueByte As Integer
+            Dim StatusByte As Integer
             Dim LastMessage As String
             Dim Fehlerundvorzeitig As Boolean
             Dim cvadress As Integer
@@ -347,8 +347,8 @@ naaarr:
             Fehlerundvorzeitig = True
             LastMessage = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
             'Hersteller
-            RegLowValue = 0
-            RegHighValue = 0
+            StatusByte = 0
+            ValueByte = 0
             ' The four reads below run in order. Each later read happens only after the one before
             ' it succeeded.
             cvadress = 7
@@ -365,23 +365,23 @@ naaarr:
 
                 If InStr(1, LastMessage, "Read-Value:") > 0 Then
                     LastMessage = LastMessage.Replace("Read-Value:", "")
-                    RegLowValue = Asc(LastMessage.Substring(0, 1))
-                    RegHighValue = Asc(LastMessage.Substring(1, 1))
+                    StatusByte = Asc(LastMessage.Substring(0, 1))
+                    ValueByte = Asc(LastMessage.Substring(1, 1))
 
-                    If RegLowValue > 1 Then
+                    If StatusByte > 1 Then
                         If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Kurzschluss am Programmiergleis!", ToolTipIcon.Error)
                         Fehlerundvorzeitig = True
                         ' A short circuit stops the sequence at once. The read error branch below
                         ' leaves Fehlerundvorzeitig True, so it also stops, but it sets
                         ' SchonFehler.
                         GoTo weiter1
-                    ElseIf RegLowValue = 1 Then
+                    ElseIf StatusByte = 1 Then
                         If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Lesefehler aufgetreten!", ToolTipIcon.Error)
                         SchonFehler = True
                     Else
                         Fehlerundvorzeitig = False
-                        Label13.Text = "Hersteller: " & getDeveloperName(RegHighValue)
-                        If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Hersteller-ID: " & getDeveloperName(RegHighValue), ToolTipIcon.Info)
+                        Label13.Text = "Hersteller: " & getDeveloperName(ValueByte)
+                        If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Hersteller-ID: " & getDeveloperName(ValueByte), ToolTipIcon.Info)
                     End If
                 End If
 
@@ -407,19 +407,19 @@ weiter1:
 
                     If InStr(1, LastMessage, "Read-Value:") > 0 Then
                         LastMessage = LastMessage.Replace("Read-Value:", "")
-                        RegLowValue = Asc(LastMessage.Substring(0, 1))
-                        RegHighValue = Asc(LastMessage.Substring(1, 1))
+                        StatusByte = Asc(LastMessage.Substring(0, 1))
+                        ValueByte = Asc(LastMessage.Substring(1, 1))
 
-                        If RegLowValue > 1 Then
+                        If StatusByte > 1 Then
                             If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Kurzschluss am Programmiergleis!", ToolTipIcon.Error)
                             Fehlerundvorzeitig = True
                             GoTo weiter2
-                        ElseIf RegLowValue = 1 Then
+                        ElseIf StatusByte = 1 Then
                             If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Lesefehler aufgetreten!", ToolTipIcon.Error)
                             SchonFehler = True
                         Else
                             Fehlerundvorzeitig = False
-                            Dim zaehler As Double = RegHighValue
+                            Dim zaehler As Double = ValueByte
                             ' The byte is shown as major.minor in tenths: 23 gives "2.3", 105
                             ' gives "10.5".
                             Label14.Text = "Version: " & Fix(zaehler / 10).ToString & "." & (zaehler Mod 10).ToString
@@ -453,20 +453,20 @@ weiter2:
 
                         If InStr(1, LastMessage, "Read-Value:") > 0 Then
                             LastMessage = LastMessage.Replace("Read-Value:", "")
-                            RegLowValue = Asc(LastMessage.Substring(0, 1))
-                            RegHighValue = Asc(LastMessage.Substring(1, 1))
+                            StatusByte = Asc(LastMessage.Substring(0, 1))
+                            ValueByte = Asc(LastMessage.Substring(1, 1))
 
-                            If RegLowValue > 1 Then
+                            If StatusByte > 1 Then
                                 If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Kurzschluss am Programmiergleis!", ToolTipIcon.Error)
                                 Fehlerundvorzeitig = True
                                 GoTo weiter3
-                            ElseIf RegLowValue = 1 Then
+                            ElseIf StatusByte = 1 Then
                                 If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Lesefehler aufgetreten!", ToolTipIcon.Error)
                                 SchonFehler = True
                             Else
                                 Fehlerundvorzeitig = False
-                                Label15.Text = "Decodertyp 1: " & getMyDecoderTyp(RegHighValue)
-                                If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Decoder-ID 1: " & getMyDecoderTyp(RegHighValue), ToolTipIcon.Info)
+                                Label15.Text = "Decodertyp 1: " & getMyDecoderTyp(ValueByte)
+                                If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Decoder-ID 1: " & getMyDecoderTyp(ValueByte), ToolTipIcon.Info)
                             End If
                         End If
 
@@ -499,21 +499,21 @@ weiter3:
 
                         If InStr(1, LastMessage, "Read-Value:") > 0 Then
                             LastMessage = LastMessage.Replace("Read-Value:", "")
-                            RegLowValue = Asc(LastMessage.Substring(0, 1))
-                            RegHighValue = Asc(LastMessage.Substring(1, 1))
+                            StatusByte = Asc(LastMessage.Substring(0, 1))
+                            ValueByte = Asc(LastMessage.Substring(1, 1))
 
-                            If RegLowValue > 1 Then
+                            If StatusByte > 1 Then
                                 If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Kurzschluss am Programmiergleis!", ToolTipIcon.Error)
                                 ' Fehlerundvorzeitig is already True from the start of this step,
                                 ' so nothing more is needed before the jump.
                                 GoTo weiter4
-                            ElseIf RegLowValue = 1 Then
+                            ElseIf StatusByte = 1 Then
                                 If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Lesefehler aufgetreten!", ToolTipIcon.Error)
                                 SchonFehler = True
                             Else
                                 Fehlerundvorzeitig = False
-                                Label16.Text = "Decodertyp 2: " & getMyDecoderTyp2(RegHighValue)
-                                If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Decoder-ID 2: " & getMyDecoderTyp2(RegHighValue), ToolTipIcon.Info)
+                                Label16.Text = "Decodertyp 2: " & getMyDecoderTyp2(ValueByte)
+                                If CheckBox9.Checked = False Then NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "Decoder-ID 2: " & getMyDecoderTyp2(ValueByte), ToolTipIcon.Info)
                             End If
                         End If
 

@@ -215,10 +215,10 @@ Partial Public Class SmartController
                 If (CInt(POM_LOC_ADDR.Text.Trim) > 0 And CInt(POM_LOC_ADDR.Text.Trim) <= 1024) And CInt(POM_LOC_VALUE.Text.Trim) >= 0 And CInt(POM_LOC_VALUE.Text.Trim) <= 255 Then
                     ' Zero-based like the switch POM, so CV 1 is sent as 0.
                     Dim myaddr As Integer = CInt(POM_LOC_ADDR.Text.Trim) - 1
-                    Dim myswitch As Integer = CInt(LokAdresse.Text.Trim)
+                    Dim LokAddr As Integer = CInt(LokAdresse.Text.Trim)
                     ' Frame layout: "PL", locomotive address high/low, CV high/low, value, LF.
                     ' Unlike "PS", this frame has no Roco flag byte.
-                    Dim dataString As String = "PL" + Chr(Fix(myswitch / 256)) + Chr(myswitch Mod 256) + Chr(Fix(myaddr / 256)) + Chr(myaddr Mod 256) + Chr(CInt(POM_LOC_VALUE.Text.Trim)) + vbLf
+                    Dim dataString As String = "PL" + Chr(Fix(LokAddr / 256)) + Chr(LokAddr Mod 256) + Chr(Fix(myaddr / 256)) + Chr(myaddr Mod 256) + Chr(CInt(POM_LOC_VALUE.Text.Trim)) + vbLf
                     SerialPort1.Write(dataString)
                     If CheckBox9.Checked = False Then
                         NotifyIcon1.ShowBalloonTip(1500, "MD-Programmer", "POM gesendet", ToolTipIcon.Info)
