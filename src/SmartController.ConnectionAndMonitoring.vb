@@ -639,13 +639,13 @@ Partial Public Class SmartController
             ' turns it back on.
             TimerCheckCurrent.Enabled = False
 
-            ' Tryer = 2 allows up to three attempts. The label counts them as 1, 2, 3.
-            Dim Tryer As Integer = 2
+            ' Tryer = TRY_AGAIN_CNT allows up to three attempts. The label counts them as 1, 2, 3.
+            Dim Tryer As Integer = TRY_AGAIN_CNT
             If IsNumeric(cvaddr.Text().Trim) = True Then
                 If (CInt(cvaddr.Text().Trim) > 0) And (CInt(cvaddr.Text().Trim) <= 1024) Then
 
                     Do
-                        RW_LB.Text = "CV lesen (Versuch: " + (2 - Tryer + 1).ToString + ")"
+                        RW_LB.Text = "CV lesen (Versuch: " + (TRY_AGAIN_CNT - Tryer + 1).ToString + ")"
                         RW_LB.ForeColor = Color.Red
                         Me.Refresh()
                         cvValue.Text = ""

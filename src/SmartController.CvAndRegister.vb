@@ -7,16 +7,16 @@ Partial Public Class SmartController
             ' The current-check timer is switched off before the exchange, and this handler does
             ' not switch it back on.
             TimerCheckCurrent.Enabled = False
-            ' tries = 2 allows up to three attempts. The label shows attempt 2 - tries + 1, that
+            ' tries = TRY_AGAIN_CNT (2) allows up to three attempts. The label shows attempt 2 - tries + 1, that
             ' is 1, 2, 3.
-            Dim tries As Integer = 2
+            Dim tries As Integer = TRY_AGAIN_CNT
 
             If IsNumeric(cvaddr.Text.Trim) And IsNumeric(cvValue.Text.Trim) Then
                 ' The value must lie within one byte for Chr.
                 If CInt(cvaddr.Text.Trim) > 0 And CInt(cvaddr.Text.Trim) <= 1024 And CInt(cvValue.Text.Trim) >= 0 And CInt(cvValue.Text.Trim) <= 255 Then
                     'Write CV
 RetryCvWrite:
-                    RW_LB.Text = "CV schreiben (Versuch: " & 2 - tries + 1 & ")"
+                    RW_LB.Text = "CV schreiben (Versuch: " & TRY_AGAIN_CNT - tries + 1 & ")"
                     RW_LB.ForeColor = Color.Red
                     Refresh()
                     ' Discard whatever is already buffered so the ReadLine below sees the reply to
@@ -93,13 +93,13 @@ RetryCvWrite:
             Dim StatusByte As Integer
             Dim ValueByte As Integer
             TimerCheckCurrent.Enabled = False
-            Dim tries As Integer = 2
+            Dim tries As Integer = TRY_AGAIN_CNT
 
             If IsNumeric(RegisterRegValue.Text.Trim) Then
                 If CInt(RegisterRegValue.Text.Trim) > 0 And CInt(RegisterRegValue.Text.Trim) <= 8 Then
                     'READ Register
 RetryRegisterRead:
-                    RW_LB.Text = "Register lesen (Versuch: " & 2 - tries + 1 & ")"
+                    RW_LB.Text = "Register lesen (Versuch: " & TRY_AGAIN_CNT - tries + 1 & ")"
                     RW_LB.ForeColor = Color.Red
                     Refresh()
                     cvValue.Text = ""
@@ -182,12 +182,12 @@ RetryRegisterRead:
         If SerialPort1.IsOpen = True Then
             Dim LastMessage As String
             TimerCheckCurrent.Enabled = False
-            Dim tries As Integer = 2
+            Dim tries As Integer = TRY_AGAIN_CNT
             If IsNumeric(RegisterRegValue.Text.Trim) And IsNumeric(RegisterValue.Text.Trim) Then
                 If CInt(RegisterRegValue.Text.Trim) > 0 And CInt(RegisterRegValue.Text.Trim) <= 8 And CInt(RegisterValue.Text.Trim) >= 0 And CInt(RegisterValue.Text.Trim) <= 255 Then
                     'Write Register
 RetryRegisterWrite:
-                    RW_LB.Text = "Register schreiben (Versuch: " & 2 - tries + 1 & ")"
+                    RW_LB.Text = "Register schreiben (Versuch: " & TRY_AGAIN_CNT - tries + 1 & ")"
                     RW_LB.ForeColor = Color.Red
                     Refresh()
 

@@ -13,8 +13,8 @@ Partial Public Class SmartController
             ' handler switches it back on.
             TimerCheckCurrent.Enabled = False
             ' Two retries allow up to three attempts at the CV17 read.
-            Dim Retries As Integer = 2
-            Dim CV18Retries As Integer = 2
+            Dim Retries As Integer = TRY_AGAIN_CNT
+            Dim CV18Retries As Integer = TRY_AGAIN_CNT
             Do
                 RW_LB.Text = "Lokadresse lesen"
                 RW_LB.ForeColor = Color.Red
@@ -85,7 +85,7 @@ Partial Public Class SmartController
                     End If
                 End Try
                 Thread.Sleep(600)
-                Retries = 2
+                Retries = TRY_AGAIN_CNT
                 ' No CV18 read is attempted unless CV17 succeeded. A timeout or a reply without
                 ' the "Read-Value:" prefix also ends here.
                 If Not CV17Ok Then
