@@ -298,8 +298,8 @@ Partial Public Class SmartController
             If InStr(1, ReadVStatus, "STATUS:") > 0 Then
 
                 ' This also trips on the StageCurrent stored by the previous tick, but only for
-                ' version 129 or later. Before any "V" reply has been parsed, the limits are still
-                ' 0, so that 0 >= 0 trips.
+                ' version 129 or later. Before any "V" reply has been parsed, StageCurrent is 0 and
+                ' the device maximum still WaitReadOutTime (2000), so nothing trips yet.
                 If (InStr(1, ReadVStatus, "STATUS:1") > 0) Or ((meDeviceVersionIs >= 129) And (StageCurrent >= Current_Test_max)) Or ((meDeviceVersionIs >= 129) And (StageCurrent >= CurrentLimitSetter)) Then
 
                     RW_LB.Text = "ÜBERLAST"

@@ -6,8 +6,7 @@ Partial Public Class SmartController
     Private StageCurrent As Integer = 0
     Private OP_Voltage As Integer = 0
     ''' <summary>
-    ''' Both maxima start at WaitReadOutTime (2000), which can be used here although it is declared
-    ''' further down.
+    ''' Both maxima start at WaitReadOutTime (2000, declared in SmartController.vb).
     ''' </summary>
     Private Current_Test_max As Integer = WaitReadOutTime
     Private Current_Prog_max As Integer = WaitReadOutTime
