@@ -1,14 +1,14 @@
 Partial Public Class MDUpdater
     Inherits Form
 
-#Region "c - SendDataFunction (senden der HEX und EEPROM Inhalt)"
+#Region "c - HandleReply (Antworten auf HEX- und EEPROM-Zeilen auswerten)"
     ''' <summary>
     ''' Handles the reply to the last line sent and advances the transfer state. The sound, garleVex
     ''' and default serial/WLAN paths are mutually exclusive. startTimer decides whether
     ''' TimerSendData or TimerDataReceived is restarted, and whether read failures in the default
     ''' path are swallowed.
     ''' </summary>
-    Public Function SendDataFunction(startTimer As Boolean)
+    Public Function HandleReply(startTimer As Boolean)
         ' A Nothing string concatenates as an empty string, so the += reads below can start from
         ' Nothing. InStr on Nothing returns 0.
         Dim TIMEOUT_REQUESTED As String = Nothing

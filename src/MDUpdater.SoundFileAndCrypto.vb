@@ -413,10 +413,10 @@ Partial Public Class MDUpdater
         End If
     End Sub
     Private Sub TimerDataReceived_Tick(sender As Object, e As EventArgs) Handles TimerDataReceived.Tick
-        SendDataFunction(True)
+        HandleReply(True)
     End Sub
     Private Sub TimerSendData_Tick(sender As Object, e As EventArgs) Handles TimerSendData.Tick
-        ReceiveDataFunction(True)
+        SendNextLine(True)
     End Sub
 
     Private Sub TimerErrorOccoured_Tick(sender As Object, e As EventArgs) Handles TimerErrorOccoured.Tick

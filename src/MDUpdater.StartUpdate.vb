@@ -455,8 +455,8 @@ Partial Public Class MDUpdater
                                 TimerDataReceived.Stop()
                                 While Not myLoopError And Not UpdateFinished
                                     If Not myLoopError And Not UpdateFinished Then
-                                        ReceiveDataFunction(False)
-                                        SendDataFunction(False)
+                                        SendNextLine(False)
+                                        HandleReply(False)
                                     End If
                                 End While
                             End If

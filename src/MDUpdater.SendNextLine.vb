@@ -2,7 +2,7 @@ Partial Public Class MDUpdater
     Inherits System.Windows.Forms.Form
 
 
-    Function ReceiveDataFunction(startTimer As Boolean)
+    Function SendNextLine(startTimer As Boolean)
         Dim tryCount As Integer
 
 
@@ -458,7 +458,7 @@ exi:
             ResetFormToBegin()
         End If
 
-        Return ReceiveDataFunction
+        Return SendNextLine
     End Function
 
 
