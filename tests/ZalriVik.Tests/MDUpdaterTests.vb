@@ -109,7 +109,7 @@ Public Class MDUpdaterTests
         Return d
     End Function
 
-    ''' <summary>Ein HEX-Klartext (Programm + EEPROM) unter diesem Namen; durch den versteckten Konverter (J7) wird daraus die .md auf dem Desktop.</summary>
+    ''' <summary>Ein HEX-Klartext (Programm + EEPROM) unter diesem Namen; durch den versteckten Konverter wird daraus die .md auf dem Desktop.</summary>
     Private Function Converted(upd As MDUpdater, name As String, program As Byte(), eeprom As Byte()) As String
         Dim plain = Path.Combine(Files, name)
         File.WriteAllLines(plain, HexRecords(program).Concat(HexRecords(eeprom)))
@@ -145,7 +145,7 @@ Public Class MDUpdaterTests
         upd.start_updatebtn.PerformClick()
     End Sub
 
-    ' ---- J7, J1 ----
+    ' ---- Konverter und Aktualisierung ----
 
     <Fact>
     Public Sub ConverterTurnsPlainHexIntoRowAndEncryptedFile()
@@ -240,7 +240,7 @@ Public Class MDUpdaterTests
         End Using
     End Sub
 
-    ' ---- J2 ----
+    ' ---- Update aus einem Geräteformular ----
 
     <Fact>
     Public Sub UpdateOfferFromDmsaDownloadsUpdatesAndDeletes()
@@ -266,7 +266,7 @@ Public Class MDUpdaterTests
         End Using
     End Sub
 
-    ' ---- J3, J4 ----
+    ' ---- garleVex ----
 
     <Fact>
     Public Sub GarleVexDecoderThroughProgrammer()
@@ -304,7 +304,7 @@ Public Class MDUpdaterTests
         End Using
     End Sub
 
-    ' ---- J5, J6 ----
+    ' ---- Sounddateien ----
 
     Private Shared Function Wav(file As String, data As Byte(), rate As Integer, channels As Integer, bits As Integer) As String
         Using w As New BinaryWriter(IO.File.Create(file))
@@ -375,7 +375,7 @@ Public Class MDUpdaterTests
         End Using
     End Sub
 
-    ' ---- J9 ----
+    ' ---- Suche nach Geräten ----
 
     <Fact>
     Public Sub DiscoveryFindsPortsAndHouseControl()
