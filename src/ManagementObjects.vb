@@ -2,17 +2,17 @@
 ''' Only stores the query text; it exposes no members and runs no query.
 ''' </summary>
 Friend Class ManagementObjectSearcher
-    Private _queryA As String
+    Private _query As String
 
-    Public Sub New(queryA As String)
-        Me._queryA = queryA
+    Public Sub New(query As String)
+        Me._query = query
     End Sub
 End Class
 
 Friend Class ManagementObject
-    Private _p1 As String
+    Private _path As String
 
-    Public Sub New(p1 As String)
-        Me._p1 = p1
+    Public Sub New(path As String)
+        Me._path = path
     End Sub
 End Class
