@@ -22,7 +22,7 @@ Partial Public Class MDUpdater
         DevidingLength = 0
         i = 0
         DeleteLine = 0
-        ZeroLo = Calc16Bit(ParseSpecialLine(Lines(0), 0))
+        ZeroLo = Calc16Bit(ParseSpecialLine(Lines(0), GetAdress))
         HighAddOn = False
         ZeroLineCleared = True
         EndNotReached = 0
@@ -30,10 +30,10 @@ Partial Public Class MDUpdater
         EndIsSet = False
 
         While i < SizeOF
-            If (ParseSpecialLine(Lines(i), 1) = "01" Or ParseSpecialLine(Lines(i), 1) = "02") Then
+            If (ParseSpecialLine(Lines(i), GetRekord) = "01" Or ParseSpecialLine(Lines(i), GetRekord) = "02") Then
                 CopyArray(i) = Lines(i)
             Else
-                CopyArray(i) = ParseSpecialLine(Lines(i), 2)
+                CopyArray(i) = ParseSpecialLine(Lines(i), GetData)
             End If
             i += 1
         End While
@@ -45,7 +45,7 @@ Partial Public Class MDUpdater
                 ' do some with copy array
                 If InStr(1, CopyArray(i), EXT_RECORD) > 0 Then ' new ExtendirungsZeile
                     WriteArray(i) = CopyArray(i)
-                    ZeroLo = Calc16Bit(ParseSpecialLine(Lines(i + 1), 0))
+                    ZeroLo = Calc16Bit(ParseSpecialLine(Lines(i + 1), GetAdress))
                     If (EndNotReached Mod 2 = 0) And CopyArray(i + 1).Length >= 32 Then
                         ZeroLineCleared = True
                     End If
@@ -427,12 +427,12 @@ Partial Public Class MDUpdater
                             If Not (HEXstartet) Then ' In HEX
                                 IntelLineHEX(HEXProcess) = line.ToString  'Gesamter Text in HEX
                                 If InStr(1, TextBoxFlash.Text, "EEPromMatix") > 0 Then
-                                    If ParseSpecialLine(IntelLineHEX(HEXProcess), 0) = "0B60" Then
+                                    If ParseSpecialLine(IntelLineHEX(HEXProcess), GetAdress) = "0B60" Then
                                         IntelLineHEX(HEXProcess) = END_RECORD
                                         Epromstartet = True
                                     End If
                                 ElseIf InStr(1, TextBoxFlash.Text, "Security") > 0 Then
-                                    If ParseSpecialLine(IntelLineHEX(HEXProcess), 0) = "0B60" Then
+                                    If ParseSpecialLine(IntelLineHEX(HEXProcess), GetAdress) = "0B60" Then
                                         IntelLineHEX(HEXProcess) = END_RECORD
                                         Epromstartet = True
                                     End If

@@ -169,7 +169,7 @@ Partial Public Class MDUpdater
                                         If garleVexDeviceTypeIsDCC = True Then
                                             SerialPort1.Write("e")
                                             SerialPort1.Write(Chr(0))
-                                            SerialPort1.Write(Chr(6))
+                                            SerialPort1.Write(Chr(garleVexDCC_VersionAdress))
                                             SerialPort1.Write(Chr(garleVexDCC_Version))
                                             SerialPort1.Write(vbLf)
                                             Threading.Thread.Sleep(RefreshTimerIntervall)
@@ -259,7 +259,7 @@ Partial Public Class MDUpdater
                                     If garleVexDeviceTypeIsDCC = True Then
                                         SerialPort1.Write("e")
                                         SerialPort1.Write(Chr(0))
-                                        SerialPort1.Write(Chr(6))
+                                        SerialPort1.Write(Chr(garleVexDCC_VersionAdress))
                                         SerialPort1.Write(Chr(garleVexDCC_Version))
                                         SerialPort1.Write(vbLf)
                                         Threading.Thread.Sleep(RefreshTimerIntervall)

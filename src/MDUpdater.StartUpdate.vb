@@ -279,7 +279,7 @@ Partial Public Class MDUpdater
                         End If
                     Else
                         SerialPort1.Write("E")
-                        SerialPort1.Write(ChrW(10))
+                        SerialPort1.Write(ChrW(LF))
                     End If
 
                     If isHouseBsaic() Then
@@ -314,7 +314,7 @@ Partial Public Class MDUpdater
                         Dim dataBuffer3 As String
                         dataBuffer3 = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "") '///array empty in 1 position when reading from sBuf
                         dataBuffer3 = 0
-                        SerialPort1.Write(ChrW(10))
+                        SerialPort1.Write(ChrW(LF))
                         System.Threading.Thread.Sleep(10)
                         dataBuffer3 = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString()
                     End If
@@ -325,7 +325,7 @@ Partial Public Class MDUpdater
                             SendLikeWLAN_STRING(SetBaseCardorDisplayPRG, NormalUserID, True)
                         Else
                             SerialPort1.Write(SetBaseCardorDisplayPRG)
-                            SerialPort1.Write(ChrW(10))
+                            SerialPort1.Write(ChrW(LF))
                         End If
                         System.Threading.Thread.Sleep(65)
 
@@ -360,7 +360,7 @@ Partial Public Class MDUpdater
                             GoTo Beenden
                         End If
                         If Not RealWLAN_UPDATE Then
-                            SerialPort1.Write(ChrW(10))
+                            SerialPort1.Write(ChrW(LF))
                             System.Threading.Thread.Sleep(15)
                         End If
                     End If
@@ -369,7 +369,7 @@ Partial Public Class MDUpdater
                     Else
                         SerialPort1.Write("p")
                         SerialPort1.Write("f")
-                        SerialPort1.Write(ChrW(10))
+                        SerialPort1.Write(ChrW(LF))
                     End If
                     Me.Refresh()
                     System.Threading.Thread.Sleep(4000)

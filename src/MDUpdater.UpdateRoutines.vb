@@ -549,7 +549,7 @@ Partial Public Class MDUpdater
 
         If Line.Length < NORMALLINELENGH And Line <> END_RECORD Then
 
-            ausgabe = ":10" & ParseSpecialLine(Line, 0) & ParseSpecialLine(Line, 1) & ParseSpecialLine(Line, 2)
+            ausgabe = ":10" & ParseSpecialLine(Line, GetAdress) & ParseSpecialLine(Line, GetRekord) & ParseSpecialLine(Line, GetData)
             Dim o As Integer
             For o = 0 To NORMALLINELENGH - ausgabe.Length - 3
                 ausgabe += "F"
