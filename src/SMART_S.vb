@@ -27,10 +27,7 @@ Partial Public Class SMART_S
     Private Const SilentError As Byte = 5
     Private Const NumberOfSounds As Byte = 3
     Private Const BytesPerPage As Integer = 528  '(4*128+16) = 528 Bytes per Page
-    ''' <summary>
-    ''' Same value as BytesPerPage; if the page size changes, this must change with it.
-    ''' </summary>
-    Private Const NumberPerRow As Integer = 528
+    Private Const NumberPerRow As Integer = BytesPerPage
     ''' <summary>
     ''' Half of NumberPerRow.
     ''' </summary>
@@ -41,10 +38,9 @@ Partial Public Class SMART_S
     Private Const NumberPagesAT45DB161 As Integer = 4096
     Private Const NumberPagesAT45DB321 As Integer = 8192
     ''' <summary>
-    ''' Equal to NumberPagesAT45DB321, so capacity is sized for the larger chip; MaxBytes stays one
-    ''' page below it.
+    ''' Capacity is sized for the larger chip; MaxBytes stays one page below it.
     ''' </summary>
-    Private Const PagesPerChipOfUse As Integer = 8192
+    Private Const PagesPerChipOfUse As Integer = NumberPagesAT45DB321
     ''' <summary>
     ''' 528 * 8191 = 4,324,848 bytes, one page less than PagesPerChipOfUse pages (4,325,376 bytes).
     ''' </summary>
