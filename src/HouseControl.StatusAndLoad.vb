@@ -30,7 +30,7 @@ Partial Public Class HouseControl
                 ' 20-23 brightness PIR 1-4, 24-27 PIR 5-8, 28-31 brightness PIR 5-8, 32 rain
                 ' sensor, 33 gong type.
                 If charArray.Length > 1 Then
-                    If CStr(charArray(1)) = "1" Then
+                    If charArray(1) = "1" Then
                         Zusatz.ButtonSwitchText(0) = "ausschalten"
                     Else
                         Zusatz.ButtonSwitchText(0) = "einschalten"
@@ -38,7 +38,7 @@ Partial Public Class HouseControl
                 End If
 
                 If charArray.Length > 3 Then
-                    If CStr(charArray(3)) = "1" Then
+                    If charArray(3) = "1" Then
                         ' Flag 3 is carried forward as text instead of being handled here, so the
                         ' error handling below runs once for both error sources.
                         RD = RD & "/ERR"
@@ -46,7 +46,7 @@ Partial Public Class HouseControl
                 End If
 
                 If charArray.Length > 8 Then
-                    If CStr(charArray(8)) = "1" Then
+                    If charArray(8) = "1" Then
                         ' This runs on every read in which flag 8 is set, not only when the flag
                         ' changes.
                         KlingelIvent = 1 : KlingelAction = 0
@@ -57,28 +57,28 @@ Partial Public Class HouseControl
                 End If
 
                 If charArray.Length > 10 Then
-                    If CStr(charArray(10)) = "1" Then
+                    If charArray(10) = "1" Then
                         PIR1StripMenue.Text = "PIR 1 (aktiv)"
                     Else
                         PIR1StripMenue.Text = "PIR 1 (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 11 Then
-                    If CStr(charArray(11)) = "1" Then
+                    If charArray(11) = "1" Then
                         PIR2StripMenue.Text = "PIR 2 (aktiv)"
                     Else
                         PIR2StripMenue.Text = "PIR 2 (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 12 Then
-                    If CStr(charArray(12)) = "1" Then
+                    If charArray(12) = "1" Then
                         PIR3StripMenue.Text = "PIR 3 (aktiv)"
                     Else
                         PIR3StripMenue.Text = "PIR 3 (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 13 Then
-                    If CStr(charArray(13)) = "1" Then
+                    If charArray(13) = "1" Then
                         PIR4StripMenue.Text = "PIR 4 (aktiv)"
                     Else
                         PIR4StripMenue.Text = "PIR 4 (inaktiv)"
@@ -86,7 +86,7 @@ Partial Public Class HouseControl
                 End If
 
                 If charArray.Length > 14 Then
-                    If CStr(charArray(14)) = "1" Then
+                    If charArray(14) = "1" Then
                         UrlaubsmodusAktivierenToolStripMenuItem.Text = "Urlaubsmodus deaktivieren"
                     Else
                         UrlaubsmodusAktivierenToolStripMenuItem.Text = "Urlaubsmodus aktivieren"
@@ -94,7 +94,7 @@ Partial Public Class HouseControl
                 End If
 
                 If charArray.Length > 15 Then
-                    If CStr(charArray(15)) = "1" Then
+                    If charArray(15) = "1" Then
                         ÖffnungsmelderAktivierenToolStripMenuItem.Text = "Alarmsystem deaktivieren"
                     Else
                         ÖffnungsmelderAktivierenToolStripMenuItem.Text = "Alarmsystem aktivieren"
@@ -102,28 +102,28 @@ Partial Public Class HouseControl
                 End If
 
                 If charArray.Length > 20 Then
-                    If CStr(charArray(20)) = "1" Then
+                    If charArray(20) = "1" Then
                         HelligkeitPIR1.Text = "Helligkeitseinstellung (aktiv)"
                     Else
                         HelligkeitPIR1.Text = "Helligkeitseinstellung (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 21 Then
-                    If CStr(charArray(21)) = "1" Then
+                    If charArray(21) = "1" Then
                         HelligkeitPIR2.Text = "Helligkeitseinstellung (aktiv)"
                     Else
                         HelligkeitPIR2.Text = "Helligkeitseinstellung (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 22 Then
-                    If CStr(charArray(22)) = "1" Then
+                    If charArray(22) = "1" Then
                         HelligkeitPIR3.Text = "Helligkeitseinstellung (aktiv)"
                     Else
                         HelligkeitPIR3.Text = "Helligkeitseinstellung (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 23 Then
-                    If CStr(charArray(23)) = "1" Then
+                    If charArray(23) = "1" Then
                         HelligkeitPIR4.Text = "Helligkeitseinstellung (aktiv)"
                     Else
                         HelligkeitPIR4.Text = "Helligkeitseinstellung (inaktiv)"
@@ -132,28 +132,28 @@ Partial Public Class HouseControl
 
 
                 If charArray.Length > 24 Then
-                    If CStr(charArray(24)) = "1" Then
+                    If charArray(24) = "1" Then
                         PIR5StripMenue.Text = "PIR 5 (aktiv)"
                     Else
                         PIR5StripMenue.Text = "PIR 5 (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 25 Then
-                    If CStr(charArray(25)) = "1" Then
+                    If charArray(25) = "1" Then
                         PIR6StripMenue.Text = "PIR 6 (aktiv)"
                     Else
                         PIR6StripMenue.Text = "PIR 6 (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 26 Then
-                    If CStr(charArray(26)) = "1" Then
+                    If charArray(26) = "1" Then
                         PIR7StripMenue.Text = "PIR 7 (aktiv)"
                     Else
                         PIR7StripMenue.Text = "PIR 7 (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 27 Then
-                    If CStr(charArray(27)) = "1" Then
+                    If charArray(27) = "1" Then
                         PIR8StripMenue.Text = "PIR 8 (aktiv)"
                     Else
                         PIR8StripMenue.Text = "PIR 8 (inaktiv)"
@@ -162,28 +162,28 @@ Partial Public Class HouseControl
 
 
                 If charArray.Length > 28 Then
-                    If CStr(charArray(28)) = "1" Then
+                    If charArray(28) = "1" Then
                         HelligkeitPIR5.Text = "Helligkeitseinstellung (aktiv)"
                     Else
                         HelligkeitPIR5.Text = "Helligkeitseinstellung (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 29 Then
-                    If CStr(charArray(29)) = "1" Then
+                    If charArray(29) = "1" Then
                         HelligkeitPIR6.Text = "Helligkeitseinstellung (aktiv)"
                     Else
                         HelligkeitPIR6.Text = "Helligkeitseinstellung (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 30 Then
-                    If CStr(charArray(30)) = "1" Then
+                    If charArray(30) = "1" Then
                         HelligkeitPIR7.Text = "Helligkeitseinstellung (aktiv)"
                     Else
                         HelligkeitPIR7.Text = "Helligkeitseinstellung (inaktiv)"
                     End If
                 End If
                 If charArray.Length > 31 Then
-                    If CStr(charArray(31)) = "1" Then
+                    If charArray(31) = "1" Then
                         HelligkeitPIR8.Text = "Helligkeitseinstellung (aktiv)"
                     Else
                         HelligkeitPIR8.Text = "Helligkeitseinstellung (inaktiv)"
@@ -192,7 +192,7 @@ Partial Public Class HouseControl
 
 
                 If charArray.Length > 32 Then
-                    If CStr(charArray(32)) = "1" Then
+                    If charArray(32) = "1" Then
                         RegensensorMenu.Text = "Regensensor deaktivieren"
                     Else
                         RegensensorMenu.Text = "Regensensor aktivieren"
@@ -200,7 +200,7 @@ Partial Public Class HouseControl
                 End If
 
                 If charArray.Length > 33 Then
-                    If CStr(charArray(33)) = "1" Then
+                    If charArray(33) = "1" Then
                         MechanischerGongAktiviertToolStripMenuItem.Text = "Melodischer-Gong aktiviert"
                     Else
                         MechanischerGongAktiviertToolStripMenuItem.Text = "Mechanischer-Gong aktiviert"

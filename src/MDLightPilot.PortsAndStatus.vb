@@ -277,17 +277,17 @@ Partial Public Class MDLightPilot
                 ' True, and the load is retried on the next poll.
                 If ChangeTimeModeValues And characters.Length > 18 Then
                     Try
-                        NumericUpDown1.Value = CInt(Asc(characters(7).ToString) - 48)
+                        NumericUpDown1.Value = Asc(characters(7)) - 48
                         NumericUpDown11.Value = NumericUpDown1.Value
-                        NumericUpDown2.Value = CInt(Asc(characters(8).ToString) - 48)
+                        NumericUpDown2.Value = Asc(characters(8)) - 48
                         NumericUpDown4.Value = NumericUpDown2.Value
-                        NumericUpDown3.Value = CInt(Asc(characters(9).ToString) - 48)
+                        NumericUpDown3.Value = Asc(characters(9)) - 48
                         NumericUpDown6.Value = NumericUpDown3.Value
-                        NumericUpDown5.Value = CInt(Asc(characters(10).ToString) - 48)
+                        NumericUpDown5.Value = Asc(characters(10)) - 48
                         NumericUpDown8.Value = NumericUpDown5.Value
-                        NumericUpDown7.Value = CInt(Asc(characters(11).ToString) - 48)
+                        NumericUpDown7.Value = Asc(characters(11)) - 48
                         NumericUpDown10.Value = NumericUpDown7.Value
-                        NumericUpDown9.Value = CInt(Asc(characters(12).ToString) - 48)
+                        NumericUpDown9.Value = Asc(characters(12)) - 48
                         NumericUpDown12.Value = NumericUpDown9.Value
 
                         ComboBox1.Text = GetCharacterColor(characters(13))
