@@ -455,7 +455,7 @@ Partial Public Class MDUpdater
     Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles TimerUDPTimeOut.Tick
         ' One-shot: stops itself, then marks that the UDP reply did not arrive in time.
         TimerUDPTimeOut.Stop()
-        isNotReceivedUDPTimeout = True
+        UDPWaitTimedOut = True
     End Sub
 
 End Class

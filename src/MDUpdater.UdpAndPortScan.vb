@@ -110,25 +110,25 @@ Partial Public Class MDUpdater
     End Sub
     ''' <summary>
     ''' Returns True only when compareStr was found before TimerUDPTimeOut set
-    ''' isNotReceivedUDPTimeout.
+    ''' UDPWaitTimedOut.
     ''' </summary>
     Public Function IsUDPdataReceived(compareStr As String) As Boolean 'vl 200 aufgerufen // stoppt aber abbruch des wait for sether daten beim form shunk funzt nicht
-        'Restart Receive Function until isnot Receivedstr compares to first Encoded String \\ isNotReceivedUDP is set True when Compare is confirmed
-        isNotReceivedUDPTimeout = False
-        isNotReceivedUDP = False
+        'Restart Receive Function until isnot Receivedstr compares to first Encoded String \\ UDPWaitDone is set True when Compare is confirmed
+        UDPWaitTimedOut = False
+        UDPWaitDone = False
         'Receive while udp data is received for first time in subroutine
 
         TimerUDPTimeOut.Start()
-        While isNotReceivedUDP = False 'only when cancel button clicked or confirmed ; and Timeout is reached of 30 sec
+        While UDPWaitDone = False 'only when cancel button clicked or confirmed ; and Timeout is reached of 30 sec
 
             ' Each datagram is searched on its own, so compareStr must arrive within one datagram.
             ' An empty compareStr matches on the first pass, since InStr returns 1 for an empty
             ' search string.
             If InStr(1, ReceiveUDP, compareStr) > 0 Then
-                isNotReceivedUDP = True     'Stops the While loop / is set True after the Compare is confirmed
+                UDPWaitDone = True     'Stops the While loop / is set True after the Compare is confirmed
             End If
-            If isNotReceivedUDPTimeout = True Then
-                isNotReceivedUDP = True
+            If UDPWaitTimedOut = True Then
+                UDPWaitDone = True
             End If
             ' Keeps the form responsive while this loop holds the UI thread, so user actions can
             ' run inside this call.
@@ -136,36 +136,36 @@ Partial Public Class MDUpdater
         End While
 
         TimerUDPTimeOut.Stop()
-        If isNotReceivedUDPTimeout = True Then
+        If UDPWaitTimedOut = True Then
             Return False
         Else
-            Return isNotReceivedUDP 'Returns true when the aimed comparision is executed 
+            Return UDPWaitDone 'Returns true when the aimed comparision is executed 
         End If
     End Function
     Public Function ReceiveAllUDP() As Boolean 'vl 200 aufgerufen // stoppt aber abbruch des wait for sether daten beim form shunk funzt nicht
         'keeps receiving until everything has been stored to written variable ; Variable rcvString is reset before every statement and used by other functions
-        isNotReceivedUDPTimeout = False
-        isNotReceivedUDP = False
+        UDPWaitTimedOut = False
+        UDPWaitDone = False
         rcvString = ""
         'Receive as long as udp data is received for first time in subroutine
         TimerUDPTimeOut.Start()
-        While isNotReceivedUDP = False 'only when cancel button clicked or confirmed ; and Timeout is reached of 30 sec
+        While UDPWaitDone = False 'only when cancel button clicked or confirmed ; and Timeout is reached of 30 sec
             ' ReceiveUDP resets rcvString itself, and the loop leaves on the first non-empty
             ' result. rcvString therefore ends up holding exactly one datagram, or "" on timeout.
             rcvString += ReceiveUDP()
             Application.DoEvents()
             If rcvString <> "" Then
-                isNotReceivedUDP = True     'Stops the While loop / is set True after the Compare is confirmed
+                UDPWaitDone = True     'Stops the While loop / is set True after the Compare is confirmed
                 Exit While
             End If
-            If isNotReceivedUDPTimeout = True Then
+            If UDPWaitTimedOut = True Then
                 rcvString = ""
                 Exit While
             End If
         End While
 
         TimerUDPTimeOut.Stop()
-        If isNotReceivedUDPTimeout = True Then
+        If UDPWaitTimedOut = True Then
             Return False
         Else
             Return True 'Returns only after everything has been printed(received) 

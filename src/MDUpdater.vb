@@ -71,8 +71,8 @@ Partial Public Class MDUpdater
     Dim MyUsedIP As String = "0.0.0.1"
     Friend WithEvents RunningMode As Microsoft.Win32.SystemEvents
 
-    Dim isNotReceivedUDP As Boolean = False
-    Dim isNotReceivedUDPTimeout As Boolean = False
+    Dim UDPWaitDone As Boolean = False
+    Dim UDPWaitTimedOut As Boolean = False
     Dim rcvString As String = ""
     Dim ServerOpen As Boolean = False
     Dim subscriber As New UdpClient
