@@ -5,9 +5,9 @@ Public Class IPCamera_Inputs
     ''' Set to 1 only after OK has stored all three values; FormClosing uses it to tell an accepted
     ''' close from any other close.
     ''' </summary>
-    Dim bit As Integer = 0
+    Dim Bestaetigt As Integer = 0
     Private Sub btn_cn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_cn.Click
-        HouseControl.KlingelBrowser = False : bit = 0 : Me.Close()
+        HouseControl.KlingelBrowser = False : Bestaetigt = 0 : Me.Close()
     End Sub
     Private Sub btn_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ok.Click
 
@@ -16,10 +16,10 @@ Public Class IPCamera_Inputs
         ' dialog stays open.
         If BOX_NAME.Text <> "" And BOX_PW.Text <> "" And BOX_IP.Text <> "" Then
             HouseControl.KlingelBrowser = True
-            HouseControl.KlingelIP = BOX_IP.Text.ToString
-            HouseControl.KlingelNAME = BOX_NAME.Text.ToString
-            HouseControl.KlingelPW = BOX_PW.Text.ToString
-            bit = 1
+            HouseControl.KlingelIP = BOX_IP.Text
+            HouseControl.KlingelNAME = BOX_NAME.Text
+            HouseControl.KlingelPW = BOX_PW.Text
+            Bestaetigt = 1
             Me.Close()
         Else
             MsgBox("Bitte alle Felder korrekt ausfüllen")
@@ -29,10 +29,10 @@ Public Class IPCamera_Inputs
 
     ''' <summary>
     ''' Runs for every close, including the title-bar button, so KlingelBrowser is reset unless OK
-    ''' set bit first.
+    ''' set Bestaetigt first.
     ''' </summary>
     Private Sub IPCamera_Inputs_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If bit = 0 Then
+        If Bestaetigt = 0 Then
             HouseControl.KlingelBrowser = False
         End If
 
