@@ -6,8 +6,7 @@ Partial Public Class HouseControl
     ''' equal to 1. This method only ever writes 1, so a flag set by an earlier call stays set.
     ''' </summary>
     Public Function IsTASTmodeAKTIV()
-        ' Or evaluates every operand without short-circuiting, so all 18 fields must be assigned
-        ' before this runs.
+        ' Or evaluates every operand without short-circuiting.
         If Tore.TAST1 = 1 Or Zusatz.TAST1 = 1 Or Aussenlicht.TAST1 = 1 Or Esszimmer.TAST1 = 1 Or Wohnzimmer1.TAST1 = 1 Or Wohnzimmer2.TAST1 = 1 Or Schlafzimmer1.TAST1 = 1 Or Schlafzimmer2.TAST1 = 1 Or Kinderzimmer1.TAST1 = 1 Or Kinderzimmer2.TAST1 = 1 Or Bad1.TAST1 = 1 Or Bad2.TAST1 = 1 Or Flur1.TAST1 = 1 Or Flur2.TAST1 = 1 Or Kueche.TAST1 = 1 Or Arbeitszimmer.TAST1 = 1 Or Zimmer1.TAST1 = 1 Or Zimmer2.TAST1 = 1 Then TASTSingleChecked = 1
         If Tore.TAST2 = 1 Or Zusatz.TAST2 = 1 Or Aussenlicht.TAST2 = 1 Or Esszimmer.TAST2 = 1 Or Wohnzimmer1.TAST2 = 1 Or Wohnzimmer2.TAST2 = 1 Or Schlafzimmer1.TAST2 = 1 Or Schlafzimmer2.TAST2 = 1 Or Kinderzimmer1.TAST2 = 1 Or Kinderzimmer2.TAST2 = 1 Or Bad1.TAST2 = 1 Or Bad2.TAST2 = 1 Or Flur1.TAST2 = 1 Or Flur2.TAST2 = 1 Or Kueche.TAST2 = 1 Or Arbeitszimmer.TAST2 = 1 Or Zimmer1.TAST2 = 1 Or Zimmer2.TAST2 = 1 Then TASTSingleChecked = 1
         If Tore.TAST3 = 1 Or Zusatz.TAST3 = 1 Or Aussenlicht.TAST3 = 1 Or Esszimmer.TAST3 = 1 Or Wohnzimmer1.TAST3 = 1 Or Wohnzimmer2.TAST3 = 1 Or Schlafzimmer1.TAST3 = 1 Or Schlafzimmer2.TAST3 = 1 Or Kinderzimmer1.TAST3 = 1 Or Kinderzimmer2.TAST3 = 1 Or Bad1.TAST3 = 1 Or Bad2.TAST3 = 1 Or Flur1.TAST3 = 1 Or Flur2.TAST3 = 1 Or Kueche.TAST3 = 1 Or Arbeitszimmer.TAST3 = 1 Or Zimmer1.TAST3 = 1 Or Zimmer2.TAST3 = 1 Then TASTSingleChecked = 1

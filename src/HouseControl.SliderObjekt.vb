@@ -214,7 +214,7 @@ Partial Public Class HouseControl
 
         ElseIf (ZimmerNamen(ValueChmbr) <> "Aussenbeleuchtung") And (ZimmerNamen(ValueChmbr) <> "Zusatz") Then
 
-            ' Covers every room other than Aussenbeleuchtung and Zusatz, Torsysteme included.
+            ' Covers every room other than Aussenbeleuchtung and Zusatz.
             Dim TIMupSTR As String
 
             Dim TimeDOWNSTR As String

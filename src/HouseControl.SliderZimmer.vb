@@ -198,8 +198,7 @@ Partial Class HouseControl
             BoxLDRUP.SelectedIndex = GetVarStructNmbr("LDRUp2")
         ElseIf ZimmerNamen(ValueChmbr) <> "Aussenbeleuchtung" And ZimmerNamen(ValueChmbr) <> "Zusatz" Then
             ' Slot 1 keys are the default, so an object name that matches none of the branches
-            ' below loads the first light's times and thresholds. Torsysteme also reaches this
-            ' branch, because it is not excluded above and is matched against ObjektNamen.
+            ' below loads the first light's times and thresholds.
             Dim TimeUP = "TIMLicht1UP"
             Dim TimeDOWN = "TIMLicht1_DOWN"
             Dim LDRUP = "LDRLicht1UP"

@@ -4,8 +4,6 @@ Imports System.IO.Ports
 Partial Public Class HouseControl
     Inherits System.Windows.Forms.Form
 
-    'Erforderlich für den Designer
-
     Public KlingelAction As Integer = 0
     Public KlingelBrowser As Boolean = False
     Public KlingelNAME As String = "admin"

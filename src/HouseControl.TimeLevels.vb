@@ -6,7 +6,7 @@ Partial Public Class HouseControl
     ''' The device is chosen by Objekt. The strings are stored as passed, with no parsing or format
     ''' check, so an empty or malformed time is written unchanged. If Zimmer or Objekt matches no
     ''' branch, nothing is written and no error is raised. At most one pair of properties changes
-    ''' per call, except in the Zusatz branch.
+    ''' per call.
     ''' </summary>
     Function WriteTimeLevels(TimeUp As String, TimeDown As String, Zimmer As String, Objekt As String)
         ' Rooms are matched by their display text, not by field name. The text can differ from the

@@ -129,7 +129,7 @@ Partial Public Class HouseControl
     ''' <summary>
     ''' These String fields start as Nothing, not as an empty string. The &amp; operator treats
     ''' Nothing as empty, but calling a member such as Length on one before it is assigned throws a
-    ''' NullReferenceException. The same holds for time_anzahl and the Klingel strings.
+    ''' NullReferenceException. The same holds for time_anzahl.
     ''' </summary>
     Dim pin_nummer As String
     Dim pin_zahl As String
@@ -167,7 +167,7 @@ Partial Public Class HouseControl
     Private Const NOReceiveData As Boolean = False
 
     ''' <summary>
-    ''' Network link to the house controller, the alternative to the serial port. All four start as
+    ''' Network link to the house controller, the alternative to the serial port. All three start as
     ''' Nothing until assigned.
     ''' </summary>
     Private wifi As Net.Sockets.NetworkStream

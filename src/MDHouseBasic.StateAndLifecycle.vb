@@ -11,8 +11,6 @@ Imports Microsoft.VisualBasic.Devices
 Partial Public Class MDHouseBasic
     Inherits System.Windows.Forms.Form
 
-    'Wird vom Windows Form-Designer benötigt.
-
     ''' <summary>
     ''' Built from the user's Documents folder, so each Windows user gets a separate device file.
     ''' </summary>
@@ -22,7 +20,7 @@ Partial Public Class MDHouseBasic
     Dim DriveModeNew As Integer = 0, CalcedDriveTime As Integer = 0
     Dim cnt As Integer = Nothing, getIpCnt As Integer = Nothing
     ''' <summary>
-    ''' Created once per form instance, when the form is constructed.
+    ''' Starts with a client; every TCP send replaces it.
     ''' </summary>
     Dim tcpClient As New System.Net.Sockets.TcpClient()
     Dim control_bool As Boolean = True

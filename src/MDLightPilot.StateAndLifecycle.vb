@@ -1,8 +1,6 @@
 Partial Public Class MDLightPilot
     Inherits System.Windows.Forms.Form
 
-    'Wird vom Windows Form-Designer benötigt.
-
     Friend WithEvents notifyIcon1 As New System.Windows.Forms.NotifyIcon()
 
     ''' <summary>

@@ -662,10 +662,9 @@ Partial Public Class MDUpdater
                 End If
             End If
         End If
-' Every exit except the Exit Function in the "Vorstartbedingung" handler lands here. ErrorOcoured
-' is only ever set in this method and never cleared, so it must be reset before the next transfer;
-' otherwise every later call resets the form. When there is no error, TimerDataReceived is started
-' only if no acknowledgement restarted TimerSendData.
+' Every exit except the Exit Function in the "Vorstartbedingung" handler lands here. An error
+' resets the form, which also clears ErrorOcoured. When there is no error, TimerDataReceived is
+' started only if no acknowledgement restarted TimerSendData.
 Error1:
         TimerErrorOccoured.Stop()
         TimerErrorOccoured.Enabled = False

@@ -172,7 +172,7 @@ Partial Public Class MDUpdater
                 End If
             Else
                 If MyUsedIP <> "" And MyUsedIP <> "0.0.0.1" Then
-                    method = True '// true for TCP/IP, false for 8 bit prg conversion
+                    method = True '// true for TCP/IP, false for UDP
                 Else
                     method = False
                 End If

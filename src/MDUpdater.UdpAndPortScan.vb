@@ -88,7 +88,7 @@ Partial Public Class MDUpdater
         Try
             ' On the non-blocking socket, an empty queue makes Receive throw at once, and the
             ' Catch leaves receiveBytes Nothing. ep receives the sender's endpoint.
-            receiveBytes = subscriber.Receive(ep)  'execution is blocked until data is available
+            receiveBytes = subscriber.Receive(ep)
         Catch ex As Exception
             'FEHLER WIRD NACH DEM ABSCHALTEN VON LP AUßERHALB DES VERGLEICHS NOCH EINMAL IN DIE FUNCTION HINEINGESPRUNGEN
         End Try
@@ -119,7 +119,7 @@ Partial Public Class MDUpdater
         'Receive while udp data is received for first time in subroutine
 
         TimerUDPTimeOut.Start()
-        While UDPWaitDone = False 'only when cancel button clicked or confirmed ; and Timeout is reached of 30 sec
+        While UDPWaitDone = False 'until confirmed or TimerUDPTimeOut fires
 
             ' Each datagram is searched on its own, so compareStr must arrive within one datagram.
             ' An empty compareStr matches on the first pass, since InStr returns 1 for an empty
@@ -149,7 +149,7 @@ Partial Public Class MDUpdater
         rcvString = ""
         'Receive as long as udp data is received for first time in subroutine
         TimerUDPTimeOut.Start()
-        While UDPWaitDone = False 'only when cancel button clicked or confirmed ; and Timeout is reached of 30 sec
+        While UDPWaitDone = False 'until confirmed or TimerUDPTimeOut fires
             ' ReceiveUDP resets rcvString itself, and the loop leaves on the first non-empty
             ' result. rcvString therefore ends up holding exactly one datagram, or "" on timeout.
             rcvString += ReceiveUDP()
@@ -499,7 +499,7 @@ Partial Public Class MDUpdater
     End Sub
     Public Sub ConnectToIP(ByVal IP As String)
         Try
-            If method = False Then          '  TIME OUT
+            If method = False Then          '  UDP
                 If BootloaderWithOtherPort = True And BootPortUsageNow = True Then
                     If isHouseBsaic() = True Then
                         Form1.udpClient.Connect(My.Settings.IP_Multicast, 3020)

@@ -9,8 +9,6 @@ Imports System.ComponentModel
 Partial Public Class SMART_S
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
 #Region "LAB Button Actions"
     Dim Rows As Byte = 1
     Dim BytesForPage As String = ""
