@@ -108,21 +108,21 @@ Partial Public Class HouseControl
             ' The frame is "?9h", then GiveChambreValue(), then one character per lamp combo
             ' carrying its SelectedIndex as the char code. Indices 0, 2, 1, 0 append Chr(0),
             ' Chr(2), Chr(1), Chr(0), so the order of the four combos must stay fixed.
-            Dim an As String = ""
-            an += "?"
-            an += "9"
-            an += "h"
-            an += GiveChambreValue()
-            an += Chr(LampTypeDecke1.SelectedIndex)
-            an += Chr(LampTypeDecke2.SelectedIndex)
-            an += Chr(LampTypeWand.SelectedIndex)
-            an += Chr(LampTypeVerbraucher.SelectedIndex)
-            SendWLAN_STRING(an, True)
+            Dim Befehl As String = ""
+            Befehl += "?"
+            Befehl += "9"
+            Befehl += "h"
+            Befehl += GiveChambreValue()
+            Befehl += Chr(LampTypeDecke1.SelectedIndex)
+            Befehl += Chr(LampTypeDecke2.SelectedIndex)
+            Befehl += Chr(LampTypeWand.SelectedIndex)
+            Befehl += Chr(LampTypeVerbraucher.SelectedIndex)
+            SendWLAN_STRING(Befehl, True)
             Thread.Sleep(ReceiveWaitDelay)
             Try
                 daten = ""
                 daten = GetWLAN_DATA()
-                ' "Y-LMP" succeeds silently. Only "N-LMP" or an exception shows the error balloon,
+                ' "Y-LMP" succeeds silently. Only "N-LMP" or Befehl exception shows the error balloon,
                 ' and any other reply is ignored.
                 If daten = "Y-LMP" Then
                 ElseIf daten = "N-LMP" Then

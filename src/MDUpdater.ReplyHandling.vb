@@ -11,11 +11,11 @@ Partial Public Class MDUpdater
     Public Function HandleReply(startTimer As Boolean)
         ' A Nothing string concatenates as an empty string, so the += reads below can start from
         ' Nothing. InStr on Nothing returns 0.
-        Dim TIMEOUT_REQUESTED As String = Nothing
-        Dim ErrorTimeOutStart As String = Nothing
-        Dim ErrorTimeOutStart2 As String = Nothing
+        Dim PeReply As String = Nothing
+        Dim DiscardedInput As String = Nothing
+        Dim PeAckReply As String = Nothing
         ' A Boolean set to Nothing starts as False.
-        Dim TimeOutPRG As Boolean = Nothing
+        Dim PeAckReceived As Boolean = Nothing
         Dim Percents As Integer
         ' Cleared so text from an earlier call cannot satisfy the InStr tests. The += reads then
         ' start from empty.
@@ -386,7 +386,7 @@ Partial Public Class MDUpdater
                                         If SerialPort1.IsOpen Then
                                             ' Bytes still buffered are read off so they do not mix
                                             ' with the reply to "pe".
-                                            ErrorTimeOutStart = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
+                                            DiscardedInput = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
                                         End If
 
                                         startProgramm = 0
@@ -397,7 +397,7 @@ Partial Public Class MDUpdater
                                         End If
                                         If SerialPort1.IsOpen Then
                                             Threading.Thread.Sleep(2)
-                                            ErrorTimeOutStart = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString
+                                            DiscardedInput = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "").ToString
                                         End If
                                         Threading.Thread.Sleep(10)
                                         If ifWLAN_UPDATED() Then
@@ -413,15 +413,15 @@ Partial Public Class MDUpdater
                                             ' the code still goes on to look for a G below.
                                             For x As Integer = 0 To 10
                                                 If ifWLAN_UPDATED() Then
-                                                    TIMEOUT_REQUESTED += GetLikeWLAN_DATA(Switch_USB_WLAN_RECEIVE)
+                                                    PeReply += GetLikeWLAN_DATA(Switch_USB_WLAN_RECEIVE)
                                                 Else
-                                                    TIMEOUT_REQUESTED += SerialPort1.ReadLine().ToString()
+                                                    PeReply += SerialPort1.ReadLine().ToString()
                                                 End If
-                                                If InStr(1, TIMEOUT_REQUESTED, "pe+") > 0 Then
+                                                If InStr(1, PeReply, "pe+") > 0 Then
                                                     startProgramm += 1
                                                     x = 10
-                                                    ErrorTimeOutStart2 = TIMEOUT_REQUESTED
-                                                    TimeOutPRG = True
+                                                    PeAckReply = PeReply
+                                                    PeAckReceived = True
                                                     Exit For
                                                 Else
                                                     If ExitTryNow = True Then
@@ -432,12 +432,12 @@ Partial Public Class MDUpdater
                                         Catch tex As TimeoutException
                                             ' A timeout while waiting for "pe+" ends the transfer
                                             ' as an error.
-                                            If Not TimeOutPRG Then
+                                            If Not PeAckReceived Then
                                                 NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Zeitüberschreitung. Bitte erneut versuchen", ToolTipIcon.Error)
                                                 ErrorOcoured = True
                                                 GoTo Error1
                                             Else
-                                                TimeOutPRG = False
+                                                PeAckReceived = False
                                             End If
                                         Catch ex As Exception
                                             NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "EEPROM-Startbedingung nicht erhalten", ToolTipIcon.Error)
@@ -448,19 +448,19 @@ Partial Public Class MDUpdater
                                             Try
                                                 System.Threading.Thread.Sleep(25)
                                                 If ifWLAN_UPDATED() Then
-                                                    TIMEOUT_REQUESTED = TIMEOUT_REQUESTED
+                                                    PeReply = PeReply
                                                 Else
                                                     ' If "pe+G" already arrived, no further line is
                                                     ' read. Any failure of the extra read, timeout
                                                     ' included, is caught here and falls back to the
                                                     ' text saved when "pe+" arrived.
-                                                    If InStr(1, ErrorTimeOutStart2, "pe+G") > 0 Then
-                                                        TIMEOUT_REQUESTED = ErrorTimeOutStart2
+                                                    If InStr(1, PeAckReply, "pe+G") > 0 Then
+                                                        PeReply = PeAckReply
                                                     Else
                                                         Try
-                                                            TIMEOUT_REQUESTED += SerialPort1.ReadLine().ToString()
+                                                            PeReply += SerialPort1.ReadLine().ToString()
                                                         Catch ex As Exception
-                                                            TIMEOUT_REQUESTED = ErrorTimeOutStart2
+                                                            PeReply = PeAckReply
                                                         End Try
                                                     End If
                                                 End If
@@ -468,7 +468,7 @@ Partial Public Class MDUpdater
                                                 ' sent, so a G in any earlier line also counts.
                                                 ' Reaching "pe+G" switches to the EEPROM image,
                                                 ' whose index starts again at 0.
-                                                If InStr(1, TIMEOUT_REQUESTED, "G") > 0 Or InStr(1, ErrorTimeOutStart2, "pe+G") > 0 Then
+                                                If InStr(1, PeReply, "G") > 0 Or InStr(1, PeAckReply, "pe+G") > 0 Then
                                                     startProgramm += 1
                                                     IntelJumper = 0 : statePrg = 1
                                                     labelState.BackColor = Color.Blue
