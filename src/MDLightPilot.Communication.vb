@@ -12,13 +12,13 @@ Partial Public Class MDLightPilot
 
     Private WithEvents RunningMode As SystemEvents
 
-    Public Overloads Function HandleNotifications(ByVal str As String, ByVal HandleError As Byte)
+    Public Overloads Function HandleNotifications(ByVal str As String, ByVal TipIcon As Byte)
 
         If SerialPort1.IsOpen = True Then
-            notifyIcon1.ShowBalloonTip(1500, "aerolightPro", str, HandleError)
+            notifyIcon1.ShowBalloonTip(1500, "aerolightPro", str, TipIcon)
 
         Else
-            notifyIcon1.ShowBalloonTip(1500, WLAN_DEVICES.Text, str, HandleError)
+            notifyIcon1.ShowBalloonTip(1500, WLAN_DEVICES.Text, str, TipIcon)
 
         End If
     End Function

@@ -613,7 +613,7 @@ Partial Public Class MDLightPilot
 
                 If VersionReply <> "" Then
                     If START_BOOL = False Then
-                        HandleNotifications(VersionReply, 1)
+                        HandleNotifications(VersionReply, ToolTipIcon.Info)
                     End If
                 End If
 
@@ -623,7 +623,7 @@ Partial Public Class MDLightPilot
                 RECBOOL = True
                 IPisWrong = True
                 If START_BOOL = False Then
-                    HandleNotifications("Die Versionsnummer konnte nicht gelesen werden", 3)
+                    HandleNotifications("Die Versionsnummer konnte nicht gelesen werden", ToolTipIcon.Error)
                 End If
             End Try
 

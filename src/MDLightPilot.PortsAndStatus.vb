@@ -158,7 +158,7 @@ Partial Public Class MDLightPilot
 
         myport = GetPortAndIDNamesLP()
         If toolboxcom.Items.Count > 0 Then
-            Dim test_bool As Boolean = False
+            Dim FoundInPorts As Boolean = False
             Dim Count As Byte = CByte(toolboxcom.Items.Count - 1)
 
             For i = 0 To Count
@@ -174,14 +174,14 @@ Partial Public Class MDLightPilot
                                         InStr(1, toolboxcom.Items.Item(i), "aerolightPro") > 0)) Then
                         For z = 0 To myport.Length - 1
                             If InStr(1, myport(z), toolboxcom.Items.Item(i)) > 0 Then
-                                test_bool = True
+                                FoundInPorts = True
 
                             End If
                         Next
-                        If test_bool = False And InStr(1, toolboxcom.Items.Item(i), "garleVex") <= 0 Then
+                        If FoundInPorts = False And InStr(1, toolboxcom.Items.Item(i), "garleVex") <= 0 Then
                             toolboxcom.Items.RemoveAt(i)
                         End If
-                        test_bool = False
+                        FoundInPorts = False
                     End If
                 End If
             Next
@@ -206,19 +206,19 @@ Partial Public Class MDLightPilot
     ''' </summary>
     Sub SetValuesFromDevice()
         If CheckIfDeviceIsExisting() And Not ColorMirroring.Enabled Then
-            Dim test As Boolean = False
+            Dim ReplyValid As Boolean = False
             Dim myvalue As String = ""
             SendLikeWLAN_STRING("Z", NormalUserID, YESReceiveData, method)
             Threading.Thread.Sleep(5)
             Try
                 myvalue = GetLikeWLAN_DATA()
                 If (myvalue <> "" And myvalue <> "ERROR") Then
-                    test = True
+                    ReplyValid = True
                 End If
             Catch ex As Exception
-                test = False
+                ReplyValid = False
             End Try
-            If test Then
+            If ReplyValid Then
                 ' Positional flags: 0 alarm, 1 fade/strobe, 2 sensors, 3 light on, 4 pattern,
                 ' 5 timer, 6 sleep timer. 7 to 12 are digits, 13 to 18 colour codes.
                 ' Comma-separated fields follow.
