@@ -349,10 +349,10 @@ Partial Public Class MDUpdater
         End If
     End Sub
 
-    Public Sub RefreshMeifOK(ByVal RefreshCounterOld As Int32)
+    Public Sub RefreshMeifOK(ByVal NewRefreshCounter As Int32)
         ' Repaints only when the counter has changed, which limits redraws during an upload.
-        If Not RefreshCounter = RefreshCounterOld Then
-            RefreshCounter = RefreshCounterOld
+        If Not RefreshCounter = NewRefreshCounter Then
+            RefreshCounter = NewRefreshCounter
             HEXpercent.Refresh()
             labelState.Refresh()
         End If

@@ -418,13 +418,13 @@ Partial Public Class MDUpdater
                     HouseControlFlag = False
 
                     Dim Epromstartet As Boolean = False
-                    Dim HEXstartet As Boolean = False
+                    Dim EEPSectionStarted As Boolean = False
 
                     Dim AllProgCodes() As String = IO.File.ReadAllLines(TextBoxFlash.Text)
 
                     For Each line As String In AllProgCodes
                         If Not Epromstartet Then
-                            If Not (HEXstartet) Then ' In HEX
+                            If Not (EEPSectionStarted) Then ' In HEX
                                 IntelLineHEX(HEXProcess) = line.ToString  'Gesamter Text in HEX
                                 If InStr(1, TextBoxFlash.Text, "EEPromMatix") > 0 Then
                                     If ParseSpecialLine(IntelLineHEX(HEXProcess), GetAdress) = "0B60" Then
@@ -443,7 +443,7 @@ Partial Public Class MDUpdater
                                 End If
                                 HEXProcess += 1
                                 If (IntelLineHEX((HEXProcess - 1)) = END_RECORD) Then
-                                    HEXstartet = True
+                                    EEPSectionStarted = True
                                 End If
                             Else ' In EEPAktiv   'Nur Eeprom Daten werden ein zweites mal eingelesen
                                 IntelLineEEP(EEPProcess) = line.ToString
@@ -452,7 +452,7 @@ Partial Public Class MDUpdater
                         Else  ' Ende 
                             If line.ToString = END_RECORD Then
                                 Epromstartet = False
-                                HEXstartet = True
+                                EEPSectionStarted = True
                             End If
                         End If
                     Next

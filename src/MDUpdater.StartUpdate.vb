@@ -179,7 +179,7 @@ Partial Public Class MDUpdater
                 TimerDataReceived.Interval = 5
                 TimerSendData.Interval = 1
                 Dim kommentar As Boolean = False
-                Dim OtherPortStarted As Boolean = False
+                Dim EEPSectionStarted As Boolean = False
                 HEXProcess = 0
                 EEPProcess = 0
                 If SerialPort1.IsOpen Then
@@ -214,14 +214,14 @@ Partial Public Class MDUpdater
                             End If
                         Else
                             If Not kommentar Then
-                                If Not OtherPortStarted Then
+                                If Not EEPSectionStarted Then
                                     IntelLineHEX(HEXProcess) = mycrypt.DecryptData(ASCII_Line.ToString)
                                     If kommentar Then
                                         NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Programm größer als Flash, Bootloader wird überschrieben!", ToolTipIcon.Error)
                                     End If
                                     HEXProcess += 1
                                     If IntelLineHEX(HEXProcess - 1) = END_RECORD Then
-                                        OtherPortStarted = True
+                                        EEPSectionStarted = True
                                     End If
                                 Else
                                     IntelLineEEP(EEPProcess) = mycrypt.DecryptData(ASCII_Line.ToString)
@@ -231,7 +231,7 @@ Partial Public Class MDUpdater
                                 entsschlusselt = mycrypt.DecryptData(ASCII_Line.ToString)
                                 If entsschlusselt = END_RECORD Then
                                     kommentar = False
-                                    OtherPortStarted = True
+                                    EEPSectionStarted = True
                                 End If
                             End If
                         End If

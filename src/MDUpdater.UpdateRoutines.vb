@@ -288,13 +288,13 @@ Partial Public Class MDUpdater
                 If SerialPort1.IsOpen Then
                     'Start procedure and wait for terminal MODUS ANSWER!
                     Dim counter As Integer = 0
-                    Dim outpost As String
+                    Dim SerialInput As String
 
                     Do
                         SerialPort1.Write(garlevex_start_sequence)
                         Thread.Sleep(20)
-                        outpost = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
-                        If InStr(1, outpost, "MDTERM", CompareMethod.Binary) > 0 Then
+                        SerialInput = If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting(), "")
+                        If InStr(1, SerialInput, "MDTERM", CompareMethod.Binary) > 0 Then
                             Exit Do
                         Else
                             counter += 1
