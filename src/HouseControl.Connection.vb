@@ -58,7 +58,7 @@ Partial Public Class HouseControl
     Public Function Add5Sek_toPIR_TIME(pir_str As String) As String
         ' Splits on single spaces, so doubled spaces produce empty fields and shift the indices
         ' below.
-        Dim setings_array() As String = pir_str.Split(CChar(" "))
+        Dim setings_array() As String = pir_str.Split(" "c)
         ' Field 3 is replaced by field 1 plus five seconds; its old value is ignored.
         setings_array(3) = CInt(setings_array(1)) + 5
 

@@ -636,9 +636,9 @@ Partial Public Class MDHouseBasic
 
                     ' The scanned text has the form "name|ip,name|ip". Only the name part goes
                     ' into the list, while the file keeps the full entries.
-                    Dim ComplettedList() As String = My.Settings.HouseBasicTransferDevice.Split(CChar(","))
+                    Dim ComplettedList() As String = My.Settings.HouseBasicTransferDevice.Split(","c)
                     For i = 0 To ComplettedList.Length - 1
-                        Dim SubList() As String = ComplettedList(i).Split(CChar("|"))
+                        Dim SubList() As String = ComplettedList(i).Split("|"c)
                         WLAN_DEVICES.Items.Add(SubList(0))
                     Next
 

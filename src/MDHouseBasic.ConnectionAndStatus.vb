@@ -107,8 +107,8 @@ Partial Public Class MDHouseBasic
     Public Function GetIPforName(ByVal _usedDev As String) As String
         If File.Exists(pathHC_DEVICES) Then
             For Each line As String In File.ReadAllLines(pathHC_DEVICES)
-                If line.Split(CChar("|"))(0) = _usedDev And InStr(1, line, "|") > 0 Then
-                    Return line.Split(CChar("|"))(1)
+                If line.Split("|"c)(0) = _usedDev And InStr(1, line, "|") > 0 Then
+                    Return line.Split("|"c)(1)
                 End If
             Next
         End If
@@ -126,7 +126,7 @@ Partial Public Class MDHouseBasic
             finfo.Attributes = finfo.Attributes Or FileAttributes.Hidden
         End If
         For Each line As String In File.ReadAllLines(pathHC_DEVICES)
-            Dim _name As String = line.Split(CChar("|"))(0)
+            Dim _name As String = line.Split("|"c)(0)
             If _name <> "" And Not WLAN_DEVICES.Items.Contains(_name) Then WLAN_DEVICES.Items.Add(_name)
         Next
     End Sub
@@ -139,7 +139,7 @@ Partial Public Class MDHouseBasic
         Dim _new As Boolean = True
         If File.Exists(pathHC_DEVICES) Then
             For Each line As String In File.ReadAllLines(pathHC_DEVICES)
-                If line.Split(CChar("|"))(0) = _name Then
+                If line.Split("|"c)(0) = _name Then
                     line = _name & "|" & _ip
                     _new = False
                 End If
@@ -225,8 +225,8 @@ Partial Public Class MDHouseBasic
         If Not isDevicealive() Or method = UDP_USE Then Exit Sub
         SendWLAN_STRING("s", YESReceiveData, method)
         Dim st As New Dictionary(Of String, String)
-        For Each kv As String In GetReceivedData().Split(CChar(";"))
-            If InStr(1, kv, "=") > 0 Then st(kv.Split(CChar("="))(0)) = kv.Split(CChar("="))(1)
+        For Each kv As String In GetReceivedData().Split(";"c)
+            If InStr(1, kv, "=") > 0 Then st(kv.Split("="c)(0)) = kv.Split("="c)(1)
         Next
         If Not st.ContainsKey("c1") Then Exit Sub
         ' The boxed version has a second dimming channel: its form is tall enough to show channel 2.
@@ -447,7 +447,7 @@ Partial Public Class MDHouseBasic
         Dim _data As String = Form1.UDP_Receive(False, False).Replace(vbCr, "").Replace(vbLf, "")
         If _data = "" Then Exit Sub
         If InStr(1, _data, "#PING{") > 0 And InStr(1, _data, "}") > 0 Then
-            Dim messageObject() As String = _data.Replace("#PING{", "").Replace("}", "").Split(CChar("|"))
+            Dim messageObject() As String = _data.Replace("#PING{", "").Replace("}", "").Split("|"c)
             If messageObject.Length < 3 Then Exit Sub
             Dim _ip As String = messageObject(0)
             Dim _name As String = messageObject(2).Replace("ae", "ä").Replace("ue", "ü").Replace("oe", "ö")

@@ -148,7 +148,7 @@ Partial Public Class MDLightPilot
             For Each line In cText
                 If InStr(1, line, _usedDev) > 0 Then
                     If InStr(1, line, "|") > 0 Then
-                        Dim _currentDevice As String() = line.Split(CChar("|"))
+                        Dim _currentDevice As String() = line.Split("|"c)
                         Return _currentDevice(1).Replace(vbCr, "").Replace(vbLf, "")
                     Else
                         Return "-"
@@ -184,10 +184,10 @@ Partial Public Class MDLightPilot
         If SearchDevicesNow = True Then
             If InStr(1, _data, "#PING") > 0 And InStr(1, _data, "{") > 0 And InStr(1, _data, "}") > 0 And InStr(1, _data, "|") > 0 Then
                 _data = _data.Replace("#PING", "").Replace("{", "").Replace("}", "").Replace(vbCr, "").Replace(vbLf, "")
-                Dim messageObject() As String = _data.Split(CChar("|"))
+                Dim messageObject() As String = _data.Split("|"c)
                 If messageObject.Length < 3 Then Exit Sub
 
-                Dim _name As String() = messageObject(2).Split(CChar("("))
+                Dim _name As String() = messageObject(2).Split("("c)
                 If _name.Length < 2 Then Exit Sub
                 Dim _infos As String = _name(0) & "(" & _name(1).Replace("ae", "ä").Replace("ue", "ü").Replace("oe", "ö")
                 Dim _ID As String = messageObject(1)

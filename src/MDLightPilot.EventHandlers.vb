@@ -30,7 +30,7 @@ Partial Public Class MDLightPilot
             info.Attributes = info.Attributes Or IO.FileAttributes.Hidden
         Else
             For Each line As String In File.ReadAllLines(pathLP_DEVICES)
-                Dim dev As String = line.Split(CChar("|"))(0)
+                Dim dev As String = line.Split("|"c)(0)
                 If dev <> "" And Not dev.EndsWith(" Sound") And Not WLAN_DEVICES.Items.Contains(dev) Then
                     WLAN_DEVICES.Items.Add(dev)
                 End If
