@@ -135,9 +135,7 @@ Public Class DMSA
 
 
   Private Sub DMSA_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-    RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-    AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-    AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+    Form1.FollowPowerModes(Me, AddressOf PowerChanged)
     read_math_bool(0) = False
     read_math_bool(1) = False
     read_math_bool(2) = False

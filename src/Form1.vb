@@ -133,4 +133,14 @@ Public Class Form1
     Public Function WhichDeviceMustUse(ByVal Device As String) As String
         Return My.Settings.FirmwareDownload & Device & "_firmware.md"
     End Function
+
+    ''' <summary>
+    ''' Hands a form's PowerChanged the system's suspend and resume for as long as the form lives:
+    ''' attached once, however often the form loads, and detached when it is disposed.
+    ''' </summary>
+    Public Shared Sub FollowPowerModes(form As Form, handler As Microsoft.Win32.PowerModeChangedEventHandler)
+        RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, handler
+        AddHandler Microsoft.Win32.SystemEvents.PowerModeChanged, handler
+        AddHandler form.Disposed, Sub() RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, handler
+    End Sub
 End Class

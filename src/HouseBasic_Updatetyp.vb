@@ -38,12 +38,7 @@ Public Class HouseBasic_Updatetyp
 
         ' Zero marks that no choice has been made yet.
         Form1.HouseControlTyp = 0
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-    End Sub
-
-    Private Sub HouseBasic_Updatetyp_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
     End Sub
     Private Sub PowerChanged(ByVal sender As Object, ByVal e As Microsoft.Win32.PowerModeChangedEventArgs) Handles RunningMode.PowerModeChanged
         If e.Mode = PowerModes.Resume Then

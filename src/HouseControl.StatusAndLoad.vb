@@ -255,9 +255,7 @@ Partial Public Class HouseControl
     End Sub
 
     Private Sub HouseControl_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
         ' Timer4 and Timer5 are stopped before the first ReadAllStatus, which may start Timer4
         ' again on an error.
         Timer4.Stop()

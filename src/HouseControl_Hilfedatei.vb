@@ -3,8 +3,7 @@ Partial Public Class HouseControl_Hilfedatei
 
     Public Sub New()
         InitializeComponent()
-        AddHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Me.Disposed, Sub() RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
     End Sub
 
     Private Sub HouseControl_Hilfedatei_Load(sender As Object, e As EventArgs) Handles MyBase.Load

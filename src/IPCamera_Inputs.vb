@@ -39,9 +39,7 @@ Public Class IPCamera_Inputs
     End Sub
 
     Private Sub IPCamera_Inputs_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
         ' Name and password are cleared on every load.
         BOX_NAME.Text = ""
         BOX_PW.Text = ""

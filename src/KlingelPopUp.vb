@@ -20,9 +20,7 @@ Public Class KlingelPopUp
     End Sub
 
     Private Sub KlingelPopUp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
         ' With the camera enabled, the form opens at maximum size to fit the browser. Otherwise it
         ' opens at minimum size, with just the two buttons.
         WebBrowser1.Visible = HouseControl.KlingelBrowser

@@ -1,9 +1,7 @@
 Imports Microsoft.Win32
 Public Class LightPilot_hilfe
     Private Sub LightPilot_hilfe_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
 
     End Sub
 

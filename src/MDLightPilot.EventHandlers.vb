@@ -11,9 +11,7 @@ Partial Public Class MDLightPilot
     ''' Kanäle und USB-Port kommen aus den Einstellungen; die Auswahl des Geräts baut die Form auf.
     ''' </summary>
     Private Sub MDLightPilot_Load(sender As Object, e As EventArgs) Handles Me.Load
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
         notifyIcon1.Icon = Me.Icon
         notifyIcon1.Text = "LightPilot"
 

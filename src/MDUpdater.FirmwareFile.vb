@@ -178,9 +178,7 @@ Partial Public Class MDUpdater
     End Sub
 
     Private Sub MDUpdater_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
         BringToFront()
         Activate()
         Timer2.Interval = 5

@@ -5,8 +5,7 @@ Partial Public Class MDUpdater_Hilfedatei
 
     Public Sub New()
         InitializeComponent()
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Me.Disposed, Sub(s, ev) RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
     End Sub
 
     Private Sub MDUpdater_Hilfedatei_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load

@@ -28,9 +28,7 @@ Public Class NetworkRegistration
     End Sub
 
     Private Sub NetworkRegistration_Load(sender As Object, e As EventArgs) Handles Me.Load
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
 
     End Sub
 

@@ -472,9 +472,7 @@ Partial Public Class SmartController
     End Sub
 
     Private Sub _30Z_Z21_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
 
         ResetPakets.Text = "12"
         DatenPakets.Text = "15"

@@ -6,9 +6,7 @@ Partial Public Class Updater_Hilfedatei1
     End Sub
 
     Private Sub Updater_Hilfedatei1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler Microsoft.Win32.SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
     End Sub
     ''' <summary>
     ''' The system suspending pauses this form's layout, and waking resumes it. Each

@@ -25,9 +25,7 @@ Public Class garleVexFirmwareSelection
     ''' SelectedIndex to 0 throws.
     ''' </summary>
     Private Sub garleVexFirmwareSelection_Load(sender As Object, e As EventArgs) Handles Me.Load
-        RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
-        AddHandler Disposed, Sub() RemoveHandler SystemEvents.PowerModeChanged, AddressOf PowerChanged
+        Form1.FollowPowerModes(Me, AddressOf PowerChanged)
         TextBox1.Text = "Wählen Sie die zu programmierende Firmware-Version aus dem Reiter aus und bestätigen Sie diese mit der unteren Schaltfläche. Informationen zu den einzelnen Funktionen dieser Firmware finden Sie in der entsprechenden Bedienungsanleitung bzw. gehen vom Namen aus."
         FirmwareSelection.Items.Clear()
         If MDUpdater.garleVexType = "PGS" Then
