@@ -340,10 +340,14 @@ Public Class DMSA
         End If
       Catch
       End Try
-      ' After 500 empty reads in a row, G1 is sent again and counting restarts.
+      ' After 500 empty reads in a row, G1 is sent again and counting restarts, also when the
+      ' write fails.
       If (cntError >= 500) Then
-        SerialPort1.Write("G1")
-        SerialPort1.Write(vbLf)
+        Try
+          SerialPort1.Write("G1")
+          SerialPort1.Write(vbLf)
+        Catch
+        End Try
         cntError = 0
       End If
     End If
@@ -452,17 +456,17 @@ Public Class DMSA
       ' Each read timer disables itself first so it runs once, then enables the next: MATH,
       ' PROTOCOLL, FONT, UNIT, then RELOAD_READ, which starts MATH again after 1555 ms.
       READ_MATH.Enabled = False
-      ' Every query is wrapped in G0 before and G1 after. The G1 is written even when the read
-      ' failed.
-      SerialPort1.Write("G0")
-      SerialPort1.Write(vbLf)
-      System.Threading.Thread.Sleep(50)
-      SerialPort1.Write("L")
-      SerialPort1.Write(vbLf)
-      ' Discards whatever is buffered so that ReadLine below returns the reply to the query just
-      ' sent.
-      If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
       Try
+        ' Every query is wrapped in G0 before and G1 after. The G1 is written even when the read
+        ' failed.
+        SerialPort1.Write("G0")
+        SerialPort1.Write(vbLf)
+        System.Threading.Thread.Sleep(50)
+        SerialPort1.Write("L")
+        SerialPort1.Write(vbLf)
+        ' Discards whatever is buffered so that ReadLine below returns the reply to the query just
+        ' sent.
+        If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
         ' Blocks the UI thread for up to ReadTimeout (1850 ms). All timers tick on the UI thread,
         ' so ReadDRO cannot read from the port during this call.
         getData = SerialPort1.ReadLine()
@@ -483,8 +487,11 @@ Public Class DMSA
       Catch
       End Try
       Array.Clear(read_math_bool, 0, 4)
-      SerialPort1.Write("G1")
-      SerialPort1.Write(vbLf)
+      Try
+        SerialPort1.Write("G1")
+        SerialPort1.Write(vbLf)
+      Catch
+      End Try
       READ_PROTOCOLL.Enabled = True
     End If
   End Sub
@@ -493,13 +500,13 @@ Public Class DMSA
     Dim getData As String
     If SerialPort1.IsOpen Then
       READ_FONT.Enabled = False
-      SerialPort1.Write("G0")
-      SerialPort1.Write(vbLf)
-      System.Threading.Thread.Sleep(50)
-      SerialPort1.Write("H")
-      SerialPort1.Write(vbLf)
-      If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
       Try
+        SerialPort1.Write("G0")
+        SerialPort1.Write(vbLf)
+        System.Threading.Thread.Sleep(50)
+        SerialPort1.Write("H")
+        SerialPort1.Write(vbLf)
+        If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
         getData = SerialPort1.ReadLine()
         If (InStr(1, getData, "Font:") > 0) Then
           ' Set before the index changes so Schriftart_SelectedIndexChanged does not send the
@@ -513,8 +520,11 @@ Public Class DMSA
       Catch
       End Try
       lock_font = False
-      SerialPort1.Write("G1")
-      SerialPort1.Write(vbLf)
+      Try
+        SerialPort1.Write("G1")
+        SerialPort1.Write(vbLf)
+      Catch
+      End Try
       READ_UNIT.Enabled = True
     End If
   End Sub
@@ -590,13 +600,13 @@ Public Class DMSA
     Dim getData As String
     If SerialPort1.IsOpen Then
       READ_PROTOCOLL.Enabled = False
-      SerialPort1.Write("G0")
-      SerialPort1.Write(vbLf)
-      System.Threading.Thread.Sleep(50)
-      SerialPort1.Write("S")
-      SerialPort1.Write(vbLf)
-      If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
       Try
+        SerialPort1.Write("G0")
+        SerialPort1.Write(vbLf)
+        System.Threading.Thread.Sleep(50)
+        SerialPort1.Write("S")
+        SerialPort1.Write(vbLf)
+        If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
         getData = SerialPort1.ReadLine()
         If (InStr(1, getData, "Protocoll:") > 0) Then
           Dim split_string As String() = getData.Split(",")
@@ -612,8 +622,11 @@ Public Class DMSA
       Catch
       End Try
       Array.Clear(read_protocoll_bool, 0, 4)
-      SerialPort1.Write("G1")
-      SerialPort1.Write(vbLf)
+      Try
+        SerialPort1.Write("G1")
+        SerialPort1.Write(vbLf)
+      Catch
+      End Try
       READ_FONT.Enabled = True
     End If
   End Sub
@@ -671,13 +684,13 @@ Public Class DMSA
     Dim getData As String
     If SerialPort1.IsOpen Then
       READ_UNIT.Enabled = False
-      SerialPort1.Write("G0")
-      SerialPort1.Write(vbLf)
-      System.Threading.Thread.Sleep(50)
-      SerialPort1.Write("Y")
-      SerialPort1.Write(vbLf)
-      If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
       Try
+        SerialPort1.Write("G0")
+        SerialPort1.Write(vbLf)
+        System.Threading.Thread.Sleep(50)
+        SerialPort1.Write("Y")
+        SerialPort1.Write(vbLf)
+        If SerialPort1.BytesToRead > 0 Then getData = SerialPort1.ReadExisting()
         getData = SerialPort1.ReadLine()
         If (InStr(1, getData, "Protocoll:") > 0) Then
           Dim split_string As String() = getData.Split(",")
@@ -694,8 +707,11 @@ Public Class DMSA
       End Try
       Array.Clear(read_unit_bool, 0, 4)
 
-      SerialPort1.Write("G1")
-      SerialPort1.Write(vbLf)
+      Try
+        SerialPort1.Write("G1")
+        SerialPort1.Write(vbLf)
+      Catch
+      End Try
       RELOAD_READ.Enabled = True
     End If
   End Sub

@@ -55,11 +55,14 @@ Public Class DMSATests
     <Fact>
     Public Sub ConnectsHandshakesAndStreams()
         Dim stateFile As String = Nothing
-        Using StartBox(stateFile, "1.0.4")
+        Using standIn = StartBox(stateFile, "1.0.4")
             Try
                 Connect()
                 Assert.Equal(0, ZalriVik.My.MyProject.Forms.Form1.EXT_UPDATE_START)
                 Assert.False(UpdaterShown())
+                ' abgezogene Box bei offenem Port: die Lese- und Schreibtakte laufen ohne Ausnahme weiter
+                standIn.Dispose()
+                Assert.False(Dialogs.WaitFor(Function() False, 5))
             Finally
                 CloseAll()
             End Try
