@@ -473,10 +473,9 @@ Partial Public Class MDHouseBasic
                             File.Delete(pathHC_DEVICES)
                             File.Create(pathHC_DEVICES).Close()
                             For Each dev1 As String In fo
-                                ' Lines are dropped by substring match on the current (old) name,
-                                ' so a name contained in another entry also removes that entry.
-                                ' The unbenannt line is always kept.
-                                If Not InStr(1, dev1, WLAN_DEVICES.Text) > 0 Or InStr(1, dev1, "HouseBasic (unbenannt)") > 0 Then
+                                ' The line of the current (old) name is dropped. The unbenannt
+                                ' line is always kept.
+                                If Not Split(dev1, "|")(0) = WLAN_DEVICES.Text Or InStr(1, dev1, "HouseBasic (unbenannt)") > 0 Then
                                     Temp = Temp & dev1
                                     Temp = Temp & vbNewLine
                                 End If
@@ -518,8 +517,8 @@ Partial Public Class MDHouseBasic
                 File.Delete(pathHC_DEVICES)
                 File.Create(pathHC_DEVICES).Close()
                 For Each dev1 As String In fo
-                    ' Removal matches by substring, so every line containing the name is dropped.
-                    If InStr(1, dev1, HouseBasicDevice) = 0 Then
+                    ' Only the line of this name is dropped.
+                    If Split(dev1, "|")(0) <> HouseBasicDevice Then
                         Temp = Temp & dev1
                         Temp = Temp & vbNewLine
                     End If

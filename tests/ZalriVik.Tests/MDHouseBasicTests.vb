@@ -272,6 +272,7 @@ Public Class MDHouseBasicTests
 
     <Fact>
     Public Sub RenamedDeviceIsFoundUnderItsNewName()
+        File.WriteAllText(DeviceFile, "HouseBasic (unbenannt)|-" & vbCrLf & "HouseBasic (alle)|-" & vbCrLf & "Küche oben|127.0.0.9" & vbCrLf)
         Using StandIn.Network("HouseBasic", Addr)
             Assert.True(OpenConnected())
             Typing("Gerätenamen ändern", "Küche", Sub() Form.GerätenamenKonfigurierenToolStripMenuItem.PerformClick())
@@ -279,6 +280,11 @@ Public Class MDHouseBasicTests
             Assert.Equal("Kueche", Device()("name"))
             Assert.True(WaitFor(Function() File.ReadAllLines(DeviceFile).Contains("Küche|" & Addr)))
             Assert.Contains("HouseBasic (unbenannt)|" & Addr, File.ReadAllLines(DeviceFile))
+            ' ein Name, der in einem anderen steckt: nur seine Zeile wird ersetzt
+            Typing("Gerätenamen ändern", "Bad", Sub() Form.GerätenamenKonfigurierenToolStripMenuItem.PerformClick())
+            Assert.True(WaitFor(Function() File.ReadAllLines(DeviceFile).Contains("Bad|" & Addr)))
+            Assert.Contains("Küche oben|127.0.0.9", File.ReadAllLines(DeviceFile))
+            Assert.DoesNotContain("Küche|" & Addr, File.ReadAllLines(DeviceFile))
         End Using
     End Sub
 
@@ -295,14 +301,14 @@ Public Class MDHouseBasicTests
 
     <Fact>
     Public Sub DeletingKeepsTheFixedEntries()
-        File.WriteAllText(DeviceFile, "HouseBasic (unbenannt)|-" & vbCrLf & "HouseBasic (alle)|-" & vbCrLf & "Küche|127.0.0.9" & vbCrLf)
+        File.WriteAllText(DeviceFile, "HouseBasic (unbenannt)|-" & vbCrLf & "HouseBasic (alle)|-" & vbCrLf & "Küche|127.0.0.9" & vbCrLf & "Küche oben|127.0.0.8" & vbCrLf)
         ZalriVik.My.MyProject.Forms.Form1.OpenDeviceForm("MDHouseBasic")
         Form.WLAN_DEVICES.Text = "HouseBasic (alle)"
         Form.GerätAusListeLöschenToolStripMenuItem.PerformClick()
         Form.WLAN_DEVICES.Text = "Küche"
         Form.GerätAusListeLöschenToolStripMenuItem.PerformClick()
-        Assert.Equal({"HouseBasic (unbenannt)", "HouseBasic (alle)"}, Form.WLAN_DEVICES.Items.Cast(Of String)().ToArray())
-        Assert.Equal({"HouseBasic (unbenannt)|-", "HouseBasic (alle)|-"}, File.ReadAllLines(DeviceFile))
+        Assert.Equal({"HouseBasic (unbenannt)", "HouseBasic (alle)", "Küche oben"}, Form.WLAN_DEVICES.Items.Cast(Of String)().ToArray())
+        Assert.Equal({"HouseBasic (unbenannt)|-", "HouseBasic (alle)|-", "Küche oben|127.0.0.8"}, File.ReadAllLines(DeviceFile))
     End Sub
 
     <Fact>
