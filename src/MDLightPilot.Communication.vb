@@ -213,10 +213,13 @@ Partial Public Class MDLightPilot
 
                             Dim cText As String() = File.ReadAllLines(pathLP_DEVICES)
                             For Each line In cText
-                                If InStr(1, line, _infos) > 0 Then
+                                If Split(line, "|")(0) = _infos & " Sound" Then
+                                    ' A smartlight's Sound line is written anew after its entry.
+                                    Continue For
+                                ElseIf Split(line, "|")(0) = _infos Then
                                     buff = buff & _infos & "|" & _ip
                                     If InStr(1, _infos, "smartlight") > 0 Then
-                                        buff = buff & _infos & " Sound|" & _ip & vbNewLine
+                                        buff = buff & vbNewLine & _infos & " Sound|" & _ip
                                     End If
                                     _new = False
                                 Else
@@ -268,10 +271,13 @@ Partial Public Class MDLightPilot
 
                         Dim cText As String() = File.ReadAllLines(pathLP_DEVICES)
                         For Each line In cText
-                            If InStr(1, line, _infos) > 0 Then
+                            If Split(line, "|")(0) = _infos & " Sound" Then
+                                ' A smartlight's Sound line is written anew after its entry.
+                                Continue For
+                            ElseIf Split(line, "|")(0) = _infos Then
                                 buff = buff & _infos & "|" & _ip
                                 If InStr(1, _infos, "smartlight") > 0 Then
-                                    buff = buff & _infos & " Sound|" & _ip & vbNewLine
+                                    buff = buff & vbNewLine & _infos & " Sound|" & _ip
                                 End If
                                 _new = False
                             Else

@@ -365,7 +365,7 @@ Partial Public Class MDLightPilot
     End Sub
 
     ''' <summary>
-    ''' Entfernt das gewählte Gerät aus Liste und Datei (alle Zeilen, die seinen Namen enthalten);
+    ''' Entfernt das gewählte Gerät aus Liste und Datei (seine Zeile und seine " Sound"-Zeile);
     ''' die Standardgeräte "(unbenannt)" bleiben.
     ''' </summary>
     Private Sub DeleteDevice_Click(sender As Object, e As EventArgs) Handles DeleteDevice.Click
@@ -379,7 +379,7 @@ Partial Public Class MDLightPilot
                 File.Delete(pathLP_DEVICES)
                 File.Create(pathLP_DEVICES).Close()
                 For Each dev1 As String In fo
-                    If InStr(1, dev1, LightPilotDevice) = 0 Then
+                    If Split(dev1, "|")(0) <> LightPilotDevice And Split(dev1, "|")(0) <> LightPilotDevice & " Sound" Then
                         Temp = Temp & dev1 & vbNewLine
                     End If
                 Next

@@ -225,35 +225,37 @@ Partial Public Class MDLightPilot
                 Dim characters() As Char = myvalue.ToCharArray() 'passende Zeichenanzahl
                 ' Patterns 2 and 3 have different names on aerolightPro: Tanz and Tempo
                 ' instead of Feuer and Wald.
-                If characters(4) = "0" Then
-                    LichtMusterStrip.Text = "Lichtmuster (deaktiv)"
-                ElseIf characters(4) = "1" Then
-                    If ConnectedDevice <> "aerolightPro" Then
-                        LichtMusterStrip.Text = "Lichtmuster (aktiv: Wellen)"
-                    Else
-                        LichtMusterStrip.Text = "Lichtmuster (aktiv: Wellen)"
+                If characters.Length > 4 Then
+                    If characters(4) = "0" Then
+                        LichtMusterStrip.Text = "Lichtmuster (deaktiv)"
+                    ElseIf characters(4) = "1" Then
+                        If ConnectedDevice <> "aerolightPro" Then
+                            LichtMusterStrip.Text = "Lichtmuster (aktiv: Wellen)"
+                        Else
+                            LichtMusterStrip.Text = "Lichtmuster (aktiv: Wellen)"
+                        End If
+                    ElseIf characters(4) = "2" Then
+                        If ConnectedDevice <> "aerolightPro" Then
+                            LichtMusterStrip.Text = "Lichtmuster (aktiv: Feuer)"
+                        Else
+                            LichtMusterStrip.Text = "Lichtmuster (aktiv: Tanz)"
+                        End If
+                    ElseIf characters(4) = "3" Then
+                        If ConnectedDevice <> "aerolightPro" Then
+                            LichtMusterStrip.Text = "Lichtmuster (aktiv: Wald)"
+                        Else
+                            LichtMusterStrip.Text = "Lichtmuster (aktiv: Tempo)"
+                        End If
                     End If
-                ElseIf characters(4) = "2" Then
-                    If ConnectedDevice <> "aerolightPro" Then
-                        LichtMusterStrip.Text = "Lichtmuster (aktiv: Feuer)"
-                    Else
-                        LichtMusterStrip.Text = "Lichtmuster (aktiv: Tanz)"
-                    End If
-                ElseIf characters(4) = "3" Then
-                    If ConnectedDevice <> "aerolightPro" Then
-                        LichtMusterStrip.Text = "Lichtmuster (aktiv: Wald)"
-                    Else
-                        LichtMusterStrip.Text = "Lichtmuster (aktiv: Tempo)"
-                    End If
-                End If
-                ' The slider switches to volume only for smartlight with an active pattern.
-                ' Otherwise it controls brightness.
-                If ConnectedDevice = "smartlight" And characters(4) <> "0" Then
-                    ChangeSliderMode("T")
+                    ' The slider switches to volume only for smartlight with an active pattern.
+                    ' Otherwise it controls brightness.
+                    If ConnectedDevice = "smartlight" And characters(4) <> "0" Then
+                        ChangeSliderMode("T")
 
-                Else
-                    ChangeSliderMode("E")
+                    Else
+                        ChangeSliderMode("E")
 
+                    End If
                 End If
 
                 If ConnectedDevice <> "aerolightPro" And characters.Length > 3 Then

@@ -398,7 +398,7 @@ Public Class MDLightPilotTests
 
     <Fact>
     Public Sub DeleteRemovesANamedDeviceButNotTheDefaults()
-        Prepare("aerolightPro (unbenannt)|-", "aerolightPro (Flur)|127.0.0.9")
+        Prepare("aerolightPro (unbenannt)|-", "aerolightPro (Flur)|127.0.0.9", "aerolightPro (Flur) oben|-")
         Using StandIn.Network("Light", "net", "Flur")
         Try
             Assert.Equal("-", Lp.GetIPforName("aerolightPro (fehlt)"))
@@ -406,7 +406,7 @@ Public Class MDLightPilotTests
             Open()
             Lp.DeleteDevice.PerformClick()
             Assert.DoesNotContain("aerolightPro (Flur)", Lp.WLAN_DEVICES.Items.Cast(Of String))
-            Assert.Equal({"aerolightPro (unbenannt)|-"}, File.ReadAllLines(Lp.pathLP_DEVICES))
+            Assert.Equal({"aerolightPro (unbenannt)|-", "aerolightPro (Flur) oben|-"}, File.ReadAllLines(Lp.pathLP_DEVICES))
             Lp.DeleteDevice.PerformClick()
             Assert.Contains("aerolightPro (unbenannt)", Lp.WLAN_DEVICES.Items.Cast(Of String))
         Finally
