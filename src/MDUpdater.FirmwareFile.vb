@@ -381,6 +381,12 @@ Partial Public Class MDUpdater
             TextBoxFlash.Text = OpenFileDialog1.FileName
             If (InStr(1, TextBoxFlash.Text, ".md") > 0 And SoundConversion = False) Or (InStr(1, TextBoxFlash.Text, ".mds") > 0 And SoundConversion) Then
                 If Conversion Then
+                    ' The encrypted file is written to the Desktop under the source's name, which
+                    ' would delete a source lying there.
+                    If String.Equals(System.IO.Path.GetFullPath(Form1.Speicherort_Desktop & "\" & System.IO.Path.GetFileName(TextBoxFlash.Text)), System.IO.Path.GetFullPath(TextBoxFlash.Text), StringComparison.OrdinalIgnoreCase) Then
+                        NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Die Datei liegt auf dem Desktop und würde überschrieben. Bitte eine Datei aus einem anderen Ordner wählen", ToolTipIcon.Error)
+                        Exit Sub
+                    End If
                     Conversion = False
                     SoundConversion = False
                     garleVexUpdate = False

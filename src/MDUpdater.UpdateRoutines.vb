@@ -57,7 +57,8 @@ Partial Public Class MDUpdater
             Try
                 Thread.Sleep(15)
                 StabilizeIO = GetLikeWLAN_DATA(Switch_USB_WLAN_RECEIVE.ToString)
-                If InStr(1, StabilizeIO, "G", CompareMethod.Binary) > 0 Then
+                ' "FILE_TO_BIG" holds a G too, so it does not count as the go.
+                If InStr(1, StabilizeIO, "G", CompareMethod.Binary) > 0 And InStr(1, StabilizeIO, "FILE_TO_BIG", CompareMethod.Binary) = 0 Then
                     ControlByte = True
                 ElseIf InStr(1, StabilizeIO, "FILE_TO_BIG", CompareMethod.Binary) > 0 Then
                     ControlByte = False
@@ -376,6 +377,10 @@ Partial Public Class MDUpdater
                         RestartOldFirmware()
                         ErrorOcoured = True
                         Exit Sub
+                    Else
+                        NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Vorstartbedingung nicht erhalten", ToolTipIcon.Error)
+                        RestartOldFirmware()
+                        ErrorOcoured = True
                     End If
 
 
@@ -403,6 +408,10 @@ Partial Public Class MDUpdater
                     Thread.Sleep(50)
                     Me.Refresh()
                     TimerSendData.Start()
+                Else
+                    NotifyIcon1.ShowBalloonTip(1500, "MD-Updater", "Vorstartbedingung nicht erhalten", ToolTipIcon.Error)
+                    RestartOldFirmware()
+                    ErrorOcoured = True
                 End If
 
             Catch ex As System.TimeoutException
@@ -464,7 +473,8 @@ Partial Public Class MDUpdater
                         Exit While
                     End If
                 Else
-                    If InStr(1, rcvString, "H.+>G", CompareMethod.Binary) > 0 Or InStr(1, rcvString, "H.*+>G", CompareMethod.Binary) > 0 Or InStr(1, rcvString, ">G", CompareMethod.Binary) > 0 Then
+                    ' The negative answer "H.->G" holds ">G" too and is handled below.
+                    If InStr(1, rcvString, "H.+>G", CompareMethod.Binary) > 0 Or InStr(1, rcvString, "H.*+>G", CompareMethod.Binary) > 0 Or (InStr(1, rcvString, ">G", CompareMethod.Binary) > 0 And InStr(1, rcvString, "->G", CompareMethod.Binary) = 0) Then
                         HEXAktiv = 0
                         EEPAktiv = 1
                         IntelJumper = 0

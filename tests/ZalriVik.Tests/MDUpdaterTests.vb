@@ -162,6 +162,12 @@ Public Class MDUpdaterTests
         Dim plain = File.ReadAllLines(md).Select(Function(l) des.DecryptData(l)).ToArray()
         Assert.Equal(":100000000,DMSA_firmware_1.0.4.md,4,2,1.0.4,C94160235", plain(0))
         Assert.Equal(row.Skip(3).ToArray(), plain.Skip(1).ToArray())
+        ' eine Klartextdatei auf dem Desktop bliebe nicht erhalten: sie wird nicht umgewandelt
+        Dim onDesktop = Path.Combine(Desktop, "Desk_firmware.md")
+        File.WriteAllLines(onDesktop, HexRecords(Bytes(20, 4)))
+        upd.ParseDateiToolStripMenuItem.PerformClick()
+        Choosing(upd.OpenFileDialog1, {onDesktop}, Sub() upd.flashbutton.PerformClick())
+        Assert.Equal(HexRecords(Bytes(20, 4)), File.ReadAllLines(onDesktop))
         upd.Close()
     End Sub
 
@@ -372,6 +378,14 @@ Public Class MDUpdaterTests
             Assert.Contains("SND 3", States)
             ' je Datei alle Abtastwerte, ihr letztes Paket mit FF auf 528 Bytes aufgefüllt
             Assert.Equal(Hex(tones.SelectMany(Function(t) t.Concat(Enumerable.Repeat(CByte(255), (528 - t.Length Mod 528) Mod 528)))), Device()("pages"))
+            ' kündigt die Datei mehr Seiten an, als der Chip fasst, antwortet er FILE_TO_BIG: keine Seite geht hinaus
+            Dim big = Path.Combine(Files, "gross Sounddateien.mds")
+            File.WriteAllText(big, "1001" & File.ReadAllText(Path.Combine(Desktop, "smartlight Sounddateien.mds"), Encoding.UTF8).Substring(4), Encoding.UTF8)
+            States.Clear()
+            Update(upd, "smartlight (unbenannt) Sound", big)
+            Dim announced = Function() Device().ContainsKey("sound") AndAlso Device()("sound") = "0/4099"
+            Assert.True(Dialogs.WaitFor(announced, 5))
+            Assert.False(Dialogs.WaitFor(Function() States.Contains("SND 1") OrElse Not announced(), 3))
         End Using
     End Sub
 
