@@ -213,10 +213,11 @@ Partial Public Class MDLightPilot
 
                             Dim cText As String() = File.ReadAllLines(pathLP_DEVICES)
                             For Each line In cText
-                                If Split(line, "|")(0) = _infos & " Sound" Then
+                                Dim LineName As String = Split(line, "|")(0)
+                                If LineName = _infos & " Sound" Then
                                     ' A smartlight's Sound line is written anew after its entry.
                                     Continue For
-                                ElseIf Split(line, "|")(0) = _infos Then
+                                ElseIf LineName = _infos Then
                                     buff = buff & _infos & "|" & _ip
                                     If InStr(1, _infos, "smartlight") > 0 Then
                                         buff = buff & vbNewLine & _infos & " Sound|" & _ip
@@ -271,10 +272,11 @@ Partial Public Class MDLightPilot
 
                         Dim cText As String() = File.ReadAllLines(pathLP_DEVICES)
                         For Each line In cText
-                            If Split(line, "|")(0) = _infos & " Sound" Then
+                            Dim LineName As String = Split(line, "|")(0)
+                            If LineName = _infos & " Sound" Then
                                 ' A smartlight's Sound line is written anew after its entry.
                                 Continue For
-                            ElseIf Split(line, "|")(0) = _infos Then
+                            ElseIf LineName = _infos Then
                                 buff = buff & _infos & "|" & _ip
                                 If InStr(1, _infos, "smartlight") > 0 Then
                                     buff = buff & vbNewLine & _infos & " Sound|" & _ip

@@ -379,7 +379,8 @@ Partial Public Class MDLightPilot
                 File.Delete(pathLP_DEVICES)
                 File.Create(pathLP_DEVICES).Close()
                 For Each dev1 As String In fo
-                    If Split(dev1, "|")(0) <> LightPilotDevice And Split(dev1, "|")(0) <> LightPilotDevice & " Sound" Then
+                    Dim LineName As String = Split(dev1, "|")(0)
+                    If LineName <> LightPilotDevice And LineName <> LightPilotDevice & " Sound" Then
                         Temp = Temp & dev1 & vbNewLine
                     End If
                 Next
